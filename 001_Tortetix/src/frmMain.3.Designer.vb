@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem36 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIMonthlyCustomerAnalysis1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIWeeklyCustomerAnalysis1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem39 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem40 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIUsersPass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem42 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem43 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem44 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem47 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayeesName1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayName1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem28 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIDepositChequesold1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayCheqTable1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptcheques1old As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayeesName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptchequesold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DepositChequesToolStripMenuItemold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSBUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatabaseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIBackup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIRestore As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatabaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIBackup1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIRestore1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIChequesForASpecifiedPayee As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIChequesForASpecifiedPayee1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIImportPayableChqFromExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIImportPayableChqFromExcel1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMISettingPaymentCheques2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMISettingPaymentCheques As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbl3DaysReceipt As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel7 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel10 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents lbl7DaysReceipt As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel11 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents lbl30DaysReceipt As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel8 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel12 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel13 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+End Class

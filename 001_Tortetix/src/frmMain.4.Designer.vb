@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TSMIImportReceiptFromExcelold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIImportReceiptFromExcelold1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptchequessettingsiold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMIReceiptchequessettingsold1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIClearReceiptChequesold1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIClearReceiptChequesold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblDBSelect As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TSMIChangeDatabase As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIChangeDatabase2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PaymentVoucherSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PaymentVoucherSettingsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ReceiptVoucherSettingsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceiptVoucherSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblLOGO As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TSMICompanyLogo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMICompanyLogo1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblUserName As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMISettingsPayCheqTable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMSettingsPayCheqTable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMIPayCheqTableDeleted1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIImportPayeesName1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIPayCheqTableDeleted As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIImportPayeesName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMICostCenter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMIClearPaymentCheques As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearPayeesNamesTSMI As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIClearPaymentCheques2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearPayeesNamesTSM1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblComName As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TSMIChangePassword1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptcheques As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptcheques1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIReceiptchequessettings1 As System.Windows.Forms.ToolStripMenuItem
+End Class

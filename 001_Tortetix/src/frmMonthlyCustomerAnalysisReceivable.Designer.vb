@@ -1,0 +1,325 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmMonthlyCustomerAnalysisReceivable
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMonthlyCustomerAnalysisReceivable))
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.DGVPayCheq = New System.Windows.Forms.DataGridView()
+        Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ClientName = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Month6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.btnClose = New System.Windows.Forms.Button()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.ToolStrip2 = New System.Windows.Forms.ToolStrip()
+        Me.TSBRefresh = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.TSBPrint = New System.Windows.Forms.ToolStripButton()
+        Me.TSBFont = New System.Windows.Forms.ToolStripButton()
+        Me.TSBToExcel = New System.Windows.Forms.ToolStripButton()
+        Me.TSBClosed = New System.Windows.Forms.ToolStripButton()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox2 = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
+        CType(Me.DGVPayCheq, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        resources.ApplyResources(Me.Label1, "Label1")
+        Me.Label1.BackColor = System.Drawing.Color.FromArgb(CType(CType(79, Byte), Integer), CType(CType(129, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.Label1.ForeColor = System.Drawing.Color.White
+        Me.Label1.Name = "Label1"
+        '
+        'DGVPayCheq
+        '
+        Me.DGVPayCheq.AllowUserToAddRows = False
+        Me.DGVPayCheq.AllowUserToDeleteRows = False
+        Me.DGVPayCheq.AllowUserToOrderColumns = True
+        resources.ApplyResources(Me.DGVPayCheq, "DGVPayCheq")
+        Me.DGVPayCheq.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DGVPayCheq.BackgroundColor = System.Drawing.Color.White
+        Me.DGVPayCheq.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Arial", 14.25!)
+        DataGridViewCellStyle1.ForeColor = System.Drawing.Color.Black
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DGVPayCheq.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.DGVPayCheq.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DGVPayCheq.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.id, Me.ClientName, Me.Month1, Me.Month2, Me.Month3, Me.Month4, Me.Month5, Me.Month6})
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Arial", 14.25!)
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.Padding = New System.Windows.Forms.Padding(0, 5, 0, 5)
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGVPayCheq.DefaultCellStyle = DataGridViewCellStyle2
+        Me.DGVPayCheq.EnableHeadersVisualStyles = False
+        Me.DGVPayCheq.MultiSelect = False
+        Me.DGVPayCheq.Name = "DGVPayCheq"
+        Me.DGVPayCheq.RowHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle3.BackColor = System.Drawing.Color.White
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Arial", 14.25!)
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGVPayCheq.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
+        DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGVPayCheq.RowsDefaultCellStyle = DataGridViewCellStyle6
+        Me.DGVPayCheq.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.DGVPayCheq.ShowCellErrors = False
+        Me.DGVPayCheq.ShowEditingIcon = False
+        '
+        'id
+        '
+        Me.id.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.id.DataPropertyName = "id"
+        Me.id.FillWeight = 10.0!
+        resources.ApplyResources(Me.id, "id")
+        Me.id.Name = "id"
+        '
+        'ClientName
+        '
+        Me.ClientName.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.ClientName.DataPropertyName = "ClientName"
+        DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        Me.ClientName.DefaultCellStyle = DataGridViewCellStyle7
+        Me.ClientName.FillWeight = 80.0!
+        resources.ApplyResources(Me.ClientName, "ClientName")
+        Me.ClientName.Name = "ClientName"
+        '
+        'Month1
+        '
+        Me.Month1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
+        Me.Month1.DataPropertyName = "Month1"
+        DataGridViewCellStyle8.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Month1.DefaultCellStyle = DataGridViewCellStyle8
+        resources.ApplyResources(Me.Month1, "Month1")
+        Me.Month1.MaxInputLength = 20
+        Me.Month1.Name = "Month1"
+        '
+        'Month2
+        '
+        Me.Month2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
+        Me.Month2.DataPropertyName = "Month2"
+        DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Month2.DefaultCellStyle = DataGridViewCellStyle4
+        resources.ApplyResources(Me.Month2, "Month2")
+        Me.Month2.MaxInputLength = 200
+        Me.Month2.Name = "Month2"
+        '
+        'Month3
+        '
+        Me.Month3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Month3.DataPropertyName = "Month3"
+        resources.ApplyResources(Me.Month3, "Month3")
+        Me.Month3.MaxInputLength = 9
+        Me.Month3.Name = "Month3"
+        '
+        'Month4
+        '
+        Me.Month4.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Month4.DataPropertyName = "Month4"
+        resources.ApplyResources(Me.Month4, "Month4")
+        Me.Month4.MaxInputLength = 60
+        Me.Month4.Name = "Month4"
+        '
+        'Month5
+        '
+        Me.Month5.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Month5.DataPropertyName = "Month5"
+        DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Month5.DefaultCellStyle = DataGridViewCellStyle5
+        resources.ApplyResources(Me.Month5, "Month5")
+        Me.Month5.Name = "Month5"
+        '
+        'Month6
+        '
+        Me.Month6.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Month6.DataPropertyName = "Month6"
+        resources.ApplyResources(Me.Month6, "Month6")
+        Me.Month6.Name = "Month6"
+        '
+        'btnClose
+        '
+        resources.ApplyResources(Me.btnClose, "btnClose")
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'ToolTip1
+        '
+        Me.ToolTip1.OwnerDraw = True
+        '
+        'ToolStrip2
+        '
+        Me.ToolStrip2.BackColor = System.Drawing.SystemColors.ButtonFace
+        resources.ApplyResources(Me.ToolStrip2, "ToolStrip2")
+        Me.ToolStrip2.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSBRefresh, Me.ToolStripSeparator1, Me.TSBPrint, Me.TSBFont, Me.TSBToExcel, Me.TSBClosed})
+        Me.ToolStrip2.Name = "ToolStrip2"
+        '
+        'TSBRefresh
+        '
+        resources.ApplyResources(Me.TSBRefresh, "TSBRefresh")
+        Me.TSBRefresh.Image = My.Resources.Resources.iconfinder_Folder_Subscription_icon_88584
+        Me.TSBRefresh.Name = "TSBRefresh"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        resources.ApplyResources(Me.ToolStripSeparator1, "ToolStripSeparator1")
+        '
+        'TSBPrint
+        '
+        resources.ApplyResources(Me.TSBPrint, "TSBPrint")
+        Me.TSBPrint.Image = My.Resources.Resources.iconfinder_printer_118861__1_
+        Me.TSBPrint.Margin = New System.Windows.Forms.Padding(5, 1, 5, 2)
+        Me.TSBPrint.Name = "TSBPrint"
+        '
+        'TSBFont
+        '
+        resources.ApplyResources(Me.TSBFont, "TSBFont")
+        Me.TSBFont.Image = My.Resources.Resources.iconfinder_Folder_Fonts_icon_88571
+        Me.TSBFont.Margin = New System.Windows.Forms.Padding(5, 1, 5, 2)
+        Me.TSBFont.Name = "TSBFont"
+        '
+        'TSBToExcel
+        '
+        resources.ApplyResources(Me.TSBToExcel, "TSBToExcel")
+        Me.TSBToExcel.Image = My.Resources.Resources.iconfinder_Office_Excel_icon_88595
+        Me.TSBToExcel.Margin = New System.Windows.Forms.Padding(5, 1, 5, 2)
+        Me.TSBToExcel.Name = "TSBToExcel"
+        '
+        'TSBClosed
+        '
+        Me.TSBClosed.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        resources.ApplyResources(Me.TSBClosed, "TSBClosed")
+        Me.TSBClosed.Image = My.Resources.Resources.close1
+        Me.TSBClosed.Name = "TSBClosed"
+        '
+        'Label2
+        '
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.BackColor = System.Drawing.Color.FromArgb(CType(CType(79, Byte), Integer), CType(CType(129, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.Label2.Name = "Label2"
+        '
+        'ComboBox1
+        '
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox1.FormattingEnabled = True
+        Me.ComboBox1.Items.AddRange(New Object() {resources.GetString("ComboBox1.Items"), resources.GetString("ComboBox1.Items1"), resources.GetString("ComboBox1.Items2")})
+        resources.ApplyResources(Me.ComboBox1, "ComboBox1")
+        Me.ComboBox1.Name = "ComboBox1"
+        '
+        'ComboBox2
+        '
+        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox2.FormattingEnabled = True
+        Me.ComboBox2.Items.AddRange(New Object() {resources.GetString("ComboBox2.Items"), resources.GetString("ComboBox2.Items1")})
+        resources.ApplyResources(Me.ComboBox2, "ComboBox2")
+        Me.ComboBox2.Name = "ComboBox2"
+        '
+        'Label3
+        '
+        resources.ApplyResources(Me.Label3, "Label3")
+        Me.Label3.BackColor = System.Drawing.Color.FromArgb(CType(CType(79, Byte), Integer), CType(CType(129, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.Label3.Name = "Label3"
+        '
+        'frmMonthlyCustomerAnalysis
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.CancelButton = Me.btnClose
+        Me.ControlBox = False
+        Me.Controls.Add(Me.ComboBox2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.ToolStrip2)
+        Me.Controls.Add(Me.DGVPayCheq)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.btnClose)
+        Me.DoubleBuffered = True
+        Me.KeyPreview = True
+        Me.Name = "frmMonthlyCustomerAnalysis"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        CType(Me.DGVPayCheq, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip2.ResumeLayout(False)
+        Me.ToolStrip2.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents DGVPayCheq As System.Windows.Forms.DataGridView
+    Friend WithEvents Name1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents TSBRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSBPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBFont As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBToExcel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBClosed As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Label2 As Windows.Forms.Label
+    Friend WithEvents ComboBox1 As Windows.Forms.ComboBox
+    Friend WithEvents ComboBox2 As Windows.Forms.ComboBox
+    Friend WithEvents Label3 As Windows.Forms.Label
+    Friend WithEvents id As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ClientName As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month1 As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month2 As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month3 As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month4 As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month5 As Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Month6 As Windows.Forms.DataGridViewTextBoxColumn
+End Class
