@@ -584,4 +584,22 @@ Partial Public Class FrmRegistercheks
             + (linePt2.X - linePt1.X) ^ 2)
         Return distance <= 10
     End Function
+
+    Private Function CalculateHeight(Optional lbl As Label = Nothing) As Single
+        If IsNothing(lbl) = True Then
+            Dim g As Graphics = Label3.CreateGraphics()
+            Dim sz As SizeF = g.MeasureString(Label3.Text, Label3.Font, Label3.Width)
+            Dim i As Single = sz.Height + 15
+            Return i
+        Else
+            Dim g As Graphics = lbl.CreateGraphics()
+            Dim sz As SizeF = g.MeasureString(lbl.Text, lbl.Font, lbl.Width)
+            Dim i As Single = sz.Height + 15
+            Return i
+        End If
+    End Function
+
+    Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
+    End Sub
+
 End Class

@@ -24,6 +24,17 @@ Partial Public Class FrmRegistercheks
     Friend WithEvents txtCostCenter As System.Windows.Forms.TextBox
     Friend WithEvents lblCostCenter As System.Windows.Forms.Label
 
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Private BAdd As Boolean
+    Public bFromTaxDeclTables As Boolean
+    Private Xpos As Integer
+    Private ypos As Integer
+    Private activeControl2 As Control
+    Private DisplacementV_L As Integer
+    Private DisplacementH_L As Integer
+
     Dim sSql As String
     Dim dt As New DataTable
     ''' <summary>
@@ -32,7 +43,7 @@ Partial Public Class FrmRegistercheks
     Dim iCount As Integer = 0
     Dim iTotRecord As Integer = 0
     Public iID As Integer
-    Dim iNotebook As Integer = 1
+    Public iNotebook As Integer = 1
     Dim dtbankfield As New DataTable
     Dim iBankID As Integer
     Dim dt1 As New DataTable

@@ -1200,7 +1200,7 @@ Module Module1
             n1Length = Input.ToString.Length
             Dim i As Integer = 0
 
-            For Each Str In StrSplitNum
+            For Each Str As String In StrSplitNum
                 Dim CurrentNumber As Long = Str
                 i += 1
                 ' A non-zero last group below 100 is joined with " And ": 1005 reads "One Thousand
@@ -1255,7 +1255,7 @@ Module Module1
             n1Length = Input.ToString.Length
             Dim i As Integer = 0
 
-            For Each Str In StrSplitNum
+            For Each Str As String In StrSplitNum
                 Dim CurrentNumber As Long = Str
                 i += 1
                 If i = StrSplitNum.Length Then

@@ -32,7 +32,7 @@ Partial Public Class frmReceivableCheques
     ''' </summary>
     Dim iCount As Integer = 0
     Dim iTotRecord As Integer = 0
-    Dim iNotebook As Integer = 1
+    Public iNotebook As Integer = 1
     Dim dtbankfield As New DataTable
     Dim dt1 As New DataTable
     Dim bDateSeparated As Boolean = False

@@ -39,4 +39,24 @@ Partial Public Class frmReceivableCheques
         End If
     End Sub
 
+    Private Function CalculateHeight(Optional lbl As Label = Nothing) As Single
+        If IsNothing(lbl) = True Then
+            Dim g As Graphics = Label3.CreateGraphics()
+            Dim sz As SizeF = g.MeasureString(Label3.Text, Label3.Font, Label3.Width)
+            Dim i As Single = sz.Height + 15
+            Return i
+        Else
+            Dim g As Graphics = lbl.CreateGraphics()
+            Dim sz As SizeF = g.MeasureString(lbl.Text, lbl.Font, lbl.Width)
+            Dim i As Single = sz.Height + 15
+            Return i
+        End If
+    End Function
+
+    Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
+    End Sub
+
+    Private Sub saverecordTemplate()
+    End Sub
+
 End Class

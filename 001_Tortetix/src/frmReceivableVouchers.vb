@@ -532,14 +532,14 @@ Public Class frmReceivableVouchers
                 End If
                 If String.IsNullOrEmpty(sValue) Then Exit Sub
                 If language = "ar-JO" Then
-                    s = HAZEM(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
+                    s = ZALRETRA(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
 
                 ElseIf language = "en-GB" Then
-                    s = HAZEMEnglish(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
+                    s = ZALRETRAEnglish(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
                 Else
                     ' The French path parses with en-US, so "." is the decimal separator there
                     ' whatever the current culture.
-                    s = HAZEMFrance(Double.Parse(sValue, New CultureInfo("en-US")), CInt(cmbCurrency.SelectedValue), False, True)
+                    s = ZALRETRAFrance(Double.Parse(sValue, New CultureInfo("en-US")), CInt(cmbCurrency.SelectedValue), False, True)
                 End If
 
                 lblTafaqet.Text = s

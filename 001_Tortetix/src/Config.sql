@@ -1,0 +1,61 @@
+-- Config.db: the reference data that clsTools reads (countries, banks, collection banks,
+-- currencies, cheque images and their sizes in mm, default field layouts, system version).
+-- The build turns this script into the keyed Config.db beside the executable.
+CREATE TABLE country (id INTEGER PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
+CREATE TABLE bankrec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INTEGER);
+CREATE TABLE bankcatch (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT);
+CREATE TABLE currencyRec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
+CREATE TABLE chequeimages (id INTEGER PRIMARY KEY, image BLOB, width REAL, height REAL);
+CREATE TABLE bankrecfield (bankrecid INTEGER, Fieldname TEXT, fontsize REAL, Lineweight INTEGER, horizontaldimension REAL, Verticaldimension REAL, width INTEGER, Linespacing REAL, Alignment INTEGER, DateSeparated INTEGER);
+CREATE TABLE SystemVersion (Version TEXT);
+
+INSERT INTO SystemVersion VALUES ('2.0.0');
+
+INSERT INTO country VALUES
+  (1, 'الأردن', 'Jordan', 'Jordanie'),
+  (2, 'السعودية', 'Saudi Arabia', 'Arabie saoudite'),
+  (3, 'الإمارات', 'United Arab Emirates', 'Émirats arabes unis');
+
+INSERT INTO bankrec VALUES
+  (1, 1, 'البنك العربي', 'Arab Bank', 'Banque arabe', 1, 1),
+  (2, 1, 'بنك الإسكان', 'Housing Bank', 'Banque de l''habitat', 2, 2),
+  (3, 1, 'بنك الاتحاد', 'Bank al Etihad', 'Banque al Etihad', 3, 3),
+  (4, 2, 'البنك الأهلي السعودي', 'Saudi National Bank', 'Banque nationale saoudienne', 4, 4),
+  (5, 2, 'مصرف الراجحي', 'Al Rajhi Bank', 'Banque Al Rajhi', 5, 5),
+  (6, 3, 'بنك الإمارات دبي الوطني', 'Emirates NBD', 'Emirates NBD', 6, 6),
+  (7, 3, 'بنك أبوظبي الأول', 'First Abu Dhabi Bank', 'Première banque d''Abou Dabi', 7, 7);
+
+INSERT INTO bankcatch VALUES
+  (1, 1, 'البنك العربي', 'Arab Bank', 'Banque arabe'),
+  (2, 1, 'بنك الإسكان', 'Housing Bank', 'Banque de l''habitat'),
+  (3, 1, 'بنك الاتحاد', 'Bank al Etihad', 'Banque al Etihad'),
+  (4, 2, 'البنك الأهلي السعودي', 'Saudi National Bank', 'Banque nationale saoudienne'),
+  (5, 2, 'مصرف الراجحي', 'Al Rajhi Bank', 'Banque Al Rajhi'),
+  (6, 3, 'بنك الإمارات دبي الوطني', 'Emirates NBD', 'Emirates NBD'),
+  (7, 3, 'بنك أبوظبي الأول', 'First Abu Dhabi Bank', 'Première banque d''Abou Dabi');
+
+INSERT INTO currencyRec VALUES
+  (1, 1, 'دينار أردني', 'Jordanian Dinar', 'Dinar jordanien', 'Dinar', 'ديناراً أردنياً', 1000, 'فلس', 'Fils', 'Fil'),
+  (2, 1, 'دولار أمريكي', 'US Dollar', 'Dollar américain', 'Dollar', 'دولاراً أمريكياً', 100, 'سنت', 'Cents', 'Cent'),
+  (3, 2, 'ريال سعودي', 'Saudi Riyal', 'Riyal saoudien', 'Riyal', 'ريالاً سعودياً', 100, 'هللة', 'Halalas', 'Halala'),
+  (4, 3, 'درهم إماراتي', 'UAE Dirham', 'Dirham émirati', 'Dirham', 'درهماً إماراتياً', 100, 'فلس', 'Fils', 'Fil');
+
+-- A blank placeholder image for every bank, at a real cheque size (mm).
+INSERT INTO chequeimages (id, image, width, height) SELECT id, X'89504e470d0a1a0a0000000d494844520000000800000004080300000084138ec200000003504c5445eef3f888f108200000000b4944415408d76360200c00002400012e1e71a00000000049454e44ae426082', 175, 80 FROM bankrec;
+
+-- Default position (cm from the cheque's top-left), font and width of every field, for every bank.
+WITH f (Fieldname, fontsize, h, v, width, Alignment) AS (VALUES
+  ('txtUnderlinecheck', 9, 1.0, 0.4, 160, 0),
+  ('txtPlace', 10, 8.5, 1.0, 130, 0),
+  ('txtdate', 11, 13.0, 1.0, 130, 0),
+  ('txtduedate', 10, 13.0, 1.6, 130, 0),
+  ('txtSpotting', 9, 13.0, 2.2, 130, 0),
+  ('txtBeneficiaryName', 12, 2.5, 2.6, 400, 1),
+  ('txtFullamount', 11, 2.5, 3.5, 420, 1),
+  ('txtFractionalamount', 10, 2.5, 4.3, 300, 1),
+  ('txtCorrectamount', 12, 13.2, 3.5, 110, 2),
+  ('txtCurrency', 10, 15.8, 3.5, 50, 2),
+  ('txtCheckstatement', 10, 2.5, 5.2, 300, 1),
+  ('txtAccountNo', 10, 2.5, 6.3, 200, 0),
+  ('txtsignaturename', 10, 12.0, 6.6, 180, 2))
+INSERT INTO bankrecfield SELECT b.id, f.Fieldname, f.fontsize, 0, f.h, f.v, f.width, 0, f.Alignment, 0 FROM bankrec b, f;

@@ -1,0 +1,3 @@
+Public Class FrmChangePass
+    Inherits Form
+End Class

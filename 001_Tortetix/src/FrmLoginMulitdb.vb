@@ -1,0 +1,3 @@
+Public Class FrmLoginMulitdb
+    Inherits Form
+End Class

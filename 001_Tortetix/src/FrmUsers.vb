@@ -1,0 +1,3 @@
+Public Class FrmUsers
+    Inherits Form
+End Class

@@ -1,0 +1,4 @@
+Public Class frmAbout
+    Inherits Form
+    Public sValidDate As String
+End Class

@@ -1,0 +1,4 @@
+Public Class frmCode
+    Inherits Form
+    Public sCode As String
+End Class

@@ -1,0 +1,3 @@
+Public Class frmExecutionReceivableChq
+    Inherits Form
+End Class

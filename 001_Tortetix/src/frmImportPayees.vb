@@ -1,0 +1,6 @@
+Public Class frmImportPayees
+    Inherits Form
+    Public Function sStartForm() As DataGridView
+        Return Nothing
+    End Function
+End Class

@@ -1,0 +1,4 @@
+Public Class frmInfo
+    Inherits Form
+    Public iLevel As Integer
+End Class

@@ -1,0 +1,3 @@
+Public Class frmMSG
+    Inherits Form
+End Class

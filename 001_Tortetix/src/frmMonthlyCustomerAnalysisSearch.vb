@@ -1,0 +1,3 @@
+Public Class frmMonthlyCustomerAnalysisSearch
+    Inherits Form
+End Class

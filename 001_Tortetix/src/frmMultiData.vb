@@ -1,0 +1,3 @@
+Public Class frmMultiData
+    Inherits Form
+End Class

@@ -1,0 +1,4 @@
+Public Class frmPayCheqDeletedTable
+    Inherits Form
+    Public dt As DataTable
+End Class

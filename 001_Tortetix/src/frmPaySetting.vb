@@ -1,0 +1,3 @@
+Public Class frmPaySetting
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmPayableCheqTableSearch
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmPaymentPayableCheque
+    Inherits Form
+End Class

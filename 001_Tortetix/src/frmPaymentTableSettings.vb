@@ -1,0 +1,3 @@
+Public Class frmPaymentTableSettings
+    Inherits Form
+End Class

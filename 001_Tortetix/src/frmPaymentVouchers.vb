@@ -1,0 +1,3 @@
+Public Class frmPaymentVouchers
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmReceiptSetting
+    Inherits Form
+End Class

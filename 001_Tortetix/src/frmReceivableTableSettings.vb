@@ -1,0 +1,3 @@
+Public Class frmReceivableTableSettings
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmReportPayCheq
+    Inherits Form
+End Class

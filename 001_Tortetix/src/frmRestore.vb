@@ -1,0 +1,3 @@
+Public Class frmRestore
+    Inherits Form
+End Class

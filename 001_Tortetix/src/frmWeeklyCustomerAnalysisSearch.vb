@@ -1,0 +1,3 @@
+Public Class frmWeeklyCustomerAnalysisSearch
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmWelcome
+    Inherits Form
+End Class

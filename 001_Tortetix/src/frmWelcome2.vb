@@ -1,0 +1,3 @@
+Public Class frmWelcome2
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmWelcome3
+    Inherits Form
+End Class

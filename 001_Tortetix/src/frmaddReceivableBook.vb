@@ -1,0 +1,9 @@
+Public Class frmaddReceivableBook
+    Inherits Form
+    Public bnew As Boolean
+    Public id As Integer
+    Public bookname As String
+    Public Function startForm() As Boolean
+        Return False
+    End Function
+End Class

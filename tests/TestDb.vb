@@ -1,0 +1,14 @@
+''' <summary>
+''' Points the program's data objects at a fresh, empty main database in a folder of its own, and
+''' gives that folder to the licence check as the program folder.
+''' </summary>
+Public Module TestDb
+    Public Function FreshDatabase() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "tortetix-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Module1.FilePath = dir
+        objMain.ConnectionString = "Data Source=" & Path.Combine(dir, "TortetixMain.db") & ";"
+        objMain.CheckDBSchema()
+        Return dir
+    End Function
+End Module
