@@ -1,7 +1,9 @@
 -- Config.db: the reference data that clsTools reads (countries, banks, collection banks,
 -- currencies, cheque images and their sizes in mm, default field layouts, system version).
 -- The build turns this script into the keyed Config.db beside the executable.
-CREATE TABLE country (id INTEGER PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
+-- country.id is INT so that it reads as an Integer like CountryValue: FrmLogin selects the stored
+-- country with cmbCountry.SelectedValue, which Mono matches with Equals (Int64 never equals Integer).
+CREATE TABLE country (id INT PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE bankrec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INTEGER);
 CREATE TABLE bankcatch (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE currencyRec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
