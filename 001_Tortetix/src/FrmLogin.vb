@@ -144,7 +144,6 @@ Public Class FrmLogin
 
     Private Sub cmbLanguage_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLanguage.SelectedIndexChanged
         FillDll()
-        dtCountry = objTools.GetCountry()
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
