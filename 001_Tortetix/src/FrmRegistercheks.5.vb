@@ -599,7 +599,237 @@ Partial Public Class FrmRegistercheks
         End If
     End Function
 
+    ''' <summary>
+    ''' Paints the crossing text onto the cheque bitmap where SetFieldPrperties has just placed
+    ''' txtUnderlinecheck2, in its font and colour, so the crossing is part of the preview image.
+    ''' </summary>
     Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
+        If String.IsNullOrEmpty(sKey) Then Exit Sub
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        Dim rect As New RectangleF(txtUnderlinecheck2.Left - PBCheque.Left, txtUnderlinecheck2.Top - PBCheque.Top, txtUnderlinecheck2.Width, txtUnderlinecheck2.Height)
+        g.DrawString(sKey, txtUnderlinecheck2.Font, New SolidBrush(Color.FromName(sFontNameColor)), rect)
+        g.Dispose()
+    End Sub
+
+    Private Sub PBCheque_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PBCheque.Paint
+        If CkBUnderline.Checked Then
+            Dim g As Graphics = e.Graphics
+            Dim myBrush As SolidBrush = New SolidBrush(Color.FromName(CStr(sFontNameColor)))
+            Dim MyPen As Pen = New Pen(myBrush, 2)
+            Dim dH As Integer = 0
+            Dim dV As Integer = 0
+
+            ' Negative displacements are ignored, so the lines only ever shift right or down from
+            ' their base position.
+            If DisplacementH_L > 0 Then
+                dH = DisplacementH_L
+            End If
+
+            If DisplacementV_L > 0 Then
+                dV = DisplacementV_L
+            End If
+            g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 45 + dV, PBCheque.Location.X + 45 + dH, PBCheque.Location.Y + dV)
+            g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 70 + dV, PBCheque.Location.X + 70 + dH, PBCheque.Location.Y + dV)
+        End If
+    End Sub
+
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        printAction = e.PrintAction
+    End Sub
+
+    ''' <summary>
+    ''' Prints the cheque as the preview shows it (ToolStripButton1_Click).
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim bmp As New Bitmap(Panel2.Width, Panel2.Height)
+        Panel2.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+        e.Graphics.DrawImage(bmp, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Prints the cheque on screen through frmPrinter in single mode, which marks it printed.
+    ''' </summary>
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        Try
+            Dim frm As New frmPrinter
+            frm.chqno = Val(txtChequeNo.Text)
+            frm.id = Val(lblid.Text)
+            frm.Bankid = cmbBank.ComboBox.SelectedValue
+            frm.dt1 = dt1
+            frm.dtbankfield = dtbankfield
+            frm.PBCheque = PBCheque
+            frm.x1 = DisplacementH_L
+            frm.y1 = DisplacementV_L
+            frm.CkBDate = CkBDate.Checked
+            frm.txtdate = txtdate
+            frm.txtduedate = txtduedate
+            frm.txtPlace = txtPlace.Text
+            frm.txtBeneficiaryName = txtBeneficiaryName.Text
+            frm.txtAmount = txtAmount
+            frm.cmbcurrency = cmbcurrency
+            frm.txtCheckstatement = txtCheckstatement.Text
+            frm.txtUnderlinecheck = txtUnderlinecheck
+            frm.CkBUnderline = CkBUnderline
+            frm.txtsignaturename = txtsignaturename.Text
+            frm.txtAccountNo = txtAccountNo.Text
+            frm.StartForm(False, 0)
+            If frm.id > 0 AndAlso objMain.GetChequesByID(frm.id).Rows(0).Item("Printed") = 1 Then
+                PanelPrinted.Visible = True
+                lblPrinted.Visible = True
+            End If
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
+    End Sub
+
+    Private Sub btnsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch.Click
+        Dim frmC As New frmChequeSearch
+        Dim id As Double = frmC.StartForm(iNotebook)
+        ' Zero means nothing was chosen; the view stays put when the id is not in dt.
+        If id <> 0 Then
+            For i = 0 To dt.Rows.Count - 1
+                If id = dt.Rows(i)("id") Then
+                    iCount = i
+                    FillData(iCount)
+                    Exit For
+                End If
+            Next
+        End If
+    End Sub
+
+    Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
+        Try
+            Dim frmC As New frmBook
+            Dim iBook As Integer = frmC.startForm
+            ' A cancelled picker returns -1 and leaves the current book.
+            If iBook >= 0 Then
+                iNotebook = iBook
+                FillRegisterCheque()
+            End If
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
+    End Sub
+
+    Private Sub btnNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotes.Click
+        Try
+            Dim frmN As New FrmRegNotes
+            ' The notes can be changed only while the cheque is being added or edited.
+            sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
+    End Sub
+
+    Private Sub txtAmount_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAmount.KeyPress
+        NumericTextWithDot(sender, e)
+    End Sub
+
+    Private Sub txtChequeNo_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtChequeNo.KeyPress
+        NumericText(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' While a cheque is added or edited, a double click on a field of the preview highlights it
+    ''' for the template (saverecordTemplate saves the highlighted fields) and selects it.
+    ''' </summary>
+    Private Sub txtField2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAccountNo2.DoubleClick, txtBeneficiaryName2.DoubleClick, txtCheckstatement2.DoubleClick, txtCorrectamount2.DoubleClick, txtCurrency2.DoubleClick, txtFractionalamount2.DoubleClick, txtFullamount2.DoubleClick, txtPlace2.DoubleClick, txtSpotting2.DoubleClick, txtUnderlinecheck2.DoubleClick, txtdate2.DoubleClick, txtduedate2.DoubleClick, txtsignaturename2.DoubleClick
+        If btnsave.Enabled = False Then Exit Sub
+        sender.BackColor = Color.FromArgb(70, 0, 255, 255)
+        selectTemplateField(sender)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a highlighted field makes it the one the font, position, width and alignment
+    ''' boxes act on.
+    ''' </summary>
+    Private Sub txtField2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtAccountNo2.MouseDown, txtBeneficiaryName2.MouseDown, txtCheckstatement2.MouseDown, txtCorrectamount2.MouseDown, txtCurrency2.MouseDown, txtFractionalamount2.MouseDown, txtFullamount2.MouseDown, txtPlace2.MouseDown, txtSpotting2.MouseDown, txtUnderlinecheck2.MouseDown, txtdate2.MouseDown, txtduedate2.MouseDown, txtsignaturename2.MouseDown
+        If sender.BackColor = Color.FromArgb(70, 0, 255, 255) Then
+            selectTemplateField(sender)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the controls disableTemplateControl hides, filled from the field: font size in
+    ''' pixels, weight, position in centimetres from the cheque's corner, width in pixels.
+    ''' </summary>
+    Private Sub selectTemplateField(ByVal lbl As Label)
+        activeControl2 = Nothing
+        txtfontsize.Text = lbl.Font.Size
+        cmbLineweight.SelectedIndex = If(lbl.Font.Bold, 1, 0)
+        txthorizontaldimension.Text = PixelToCentimeter(lbl.Location.X - PBCheque.Location.X)
+        txtVerticaldimension.Text = PixelToCentimeter(lbl.Location.Y - PBCheque.Location.Y)
+        txtwidth.Text = lbl.Width
+        ' The items are left, centre and right; stored alignments may be top or middle ones.
+        Select Case CInt(lbl.TextAlign)
+            Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter
+                cmbAlignment.SelectedIndex = 1
+            Case ContentAlignment.TopRight, ContentAlignment.MiddleRight
+                cmbAlignment.SelectedIndex = 2
+            Case Else
+                cmbAlignment.SelectedIndex = 0
+        End Select
+        activeControl2 = lbl
+        lblFont.Visible = True
+        txtfontsize.Visible = True
+        cmbLineweight.Visible = True
+        lblx.Visible = True
+        txthorizontaldimension.Visible = True
+        lblY.Visible = True
+        txtVerticaldimension.Visible = True
+        lblWidth.Visible = True
+        txtwidth.Visible = True
+        lblAlignment.Visible = True
+        cmbAlignment.Visible = True
+        tslNote.Visible = False
+        TSBSave.Visible = True
+        TSBCancel.Visible = True
+        TSBReset.Visible = True
+        ToolStripLabel15.Visible = False
+        ToolStripSeparator1.Visible = True
+        ToolStripSeparator2.Visible = True
+    End Sub
+
+    Private Sub txtfontsize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtfontsize.TextChanged
+        Try
+            If activeControl2 Is Nothing OrElse String.IsNullOrEmpty(txtfontsize.Text) Then Exit Sub
+            activeControl2.Font = New Font(activeControl2.Font.FontFamily, CSng(txtfontsize.Text), activeControl2.Font.Style, GraphicsUnit.Pixel)
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
+    End Sub
+
+    Private Sub cmbLineweight_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLineweight.SelectedIndexChanged
+        If activeControl2 Is Nothing Then Exit Sub
+        ' Item 0 is regular, item 1 bold.
+        activeControl2.Font = New Font(activeControl2.Font.FontFamily, activeControl2.Font.Size, If(cmbLineweight.SelectedIndex = 1, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel)
+    End Sub
+
+    Private Sub txthorizontaldimension_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txthorizontaldimension.TextChanged, txtVerticaldimension.TextChanged
+        Try
+            If activeControl2 Is Nothing OrElse String.IsNullOrEmpty(sender.Text) Then Exit Sub
+            ' Both boxes hold centimetres from the cheque's top-left corner.
+            If sender Is txthorizontaldimension Then
+                activeControl2.Left = PBCheque.Location.X + CentimeterToPixel(CDbl(txthorizontaldimension.Text))
+            Else
+                activeControl2.Top = PBCheque.Location.Y + CentimeterToPixel(CDbl(txtVerticaldimension.Text))
+            End If
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
+    End Sub
+
+    Private Sub cmbAlignment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAlignment.SelectedIndexChanged
+        If activeControl2 Is Nothing Then Exit Sub
+        ' Middle alignments (16, 32, 64) are the ones both the preview and the printers read.
+        Select Case cmbAlignment.SelectedIndex
+            Case 1
+                CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleCenter
+            Case 2
+                CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleRight
+            Case Else
+                CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleLeft
+        End Select
     End Sub
 
 End Class

@@ -209,6 +209,8 @@ Partial Public Class frmMain
         If dttbook.Rows.Count > 1 Then
             Dim frbook As New frmBook
             iNotbook = frbook.startForm
+            ' A picker closed without OK returns -1: no book, so nothing opens.
+            If iNotbook < 0 Then Exit Sub
         End If
 
         Dim frm As New FrmRegistercheks
