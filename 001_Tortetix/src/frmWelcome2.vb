@@ -1,3 +1,8 @@
+''' <summary>Start-up notice of an activated copy that is not paid yet (frmMain.RefreshLicMSG).</summary>
 Public Class frmWelcome2
-    Inherits Form
+    Public Sub New()
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(language)
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(language)
+        InitializeComponent()
+    End Sub
 End Class
