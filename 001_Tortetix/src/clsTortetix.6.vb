@@ -88,9 +88,7 @@ Partial Public Class clsTortetix
         Try
             Connect()
 
-            ' ChqKeeping is not among these columns, so a newly inserted row takes whatever the
-            ' table gives that column by default.
-            SqliteCmd = New SQLiteCommand("INSERT INTO ReceivableVouchers (VoucherNo,VoucherDate,ClientName,PayTo,PayName,PayDesc,Amount,currencyid,Payby,Desc,NotebookNo,idno,transferno,bankid,bankname)  VALUES (@VoucherNo,@VoucherDate,@ClientName,@PayTo,@PayName,@PayDesc,@Amount,@currencyid,@Payby,@Desc,@NotebookNo,@idno,@transferno,@bankid,@bankname)", con)
+            SqliteCmd = New SQLiteCommand("INSERT INTO ReceivableVouchers (VoucherNo,VoucherDate,ClientName,PayTo,PayName,PayDesc,Amount,currencyid,Payby,Desc,NotebookNo,idno,transferno,bankid,bankname,ChqKeeping)  VALUES (@VoucherNo,@VoucherDate,@ClientName,@PayTo,@PayName,@PayDesc,@Amount,@currencyid,@Payby,@Desc,@NotebookNo,@idno,@transferno,@bankid,@bankname,@ChqKeeping)", con)
             SqliteCmd.Parameters.AddWithValue("@VoucherNo", VoucherNo)
             SqliteCmd.Parameters.AddWithValue("@VoucherDate", VoucherDate)
             SqliteCmd.Parameters.AddWithValue("@PayTo", PayTo)
@@ -106,6 +104,7 @@ Partial Public Class clsTortetix
             SqliteCmd.Parameters.AddWithValue("@bankid", bankid)
             SqliteCmd.Parameters.AddWithValue("@bankname", bankname)
             SqliteCmd.Parameters.AddWithValue("@idno", idno)
+            SqliteCmd.Parameters.AddWithValue("@ChqKeeping", ChqKeeping)
             SqliteCmd.ExecuteNonQuery()
             ' The new id is found again by idno and NotebookNo, so that pair must identify one row
             ' in the table. If several rows match, the id of the first row returned is passed
@@ -257,11 +256,7 @@ Partial Public Class clsTortetix
         End Try
     End Function
 
-    ''' <summary>
-    ''' Unlike the insert, this also writes ClientName and ChqKeeping, so values set here persist
-    ''' for the row from then on.
-    ''' </summary>
-    Public Function updateReceivableVouchers(ByVal VoucherNo As Integer, ByVal VoucherDate As Integer, ByVal PayTo As Integer, ByVal PayName As String, ByVal PayDesc As Integer, ByVal Amount As Double, ByVal currencyid As String, ByVal Payby As Integer, ByVal Desc As String, ByVal NotebookNo As Integer, ByVal idno As Integer, ByVal id As Integer, ByVal transferno As String, ByVal bankid As String, ByVal bankname As String, ByVal ClientName As Integer, ByVal ChqKeeping As Integer) As Boolean
+    Public Function updateReceivableVouchers(ByVal VoucherNo As Integer, ByVal VoucherDate As Integer, ByVal PayTo As Integer, ByVal PayName As String, ByVal PayDesc As Integer, ByVal Amount As Double, ByVal currencyid As String, ByVal Payby As Integer, ByVal Desc As String, ByVal NotebookNo As Integer, ByVal idno As Integer, ByVal id As Integer, ByVal transferno As String, ByVal bankid As String, ByVal bankname As String, ByVal ClientName As String, ByVal ChqKeeping As Integer) As Boolean
         Try
             Connect()
 
