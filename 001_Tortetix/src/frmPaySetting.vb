@@ -18,7 +18,7 @@ Public Class frmPaySetting
                 txtVocherName.Text = dt.Rows(0)("VocherName")
                 CkBLine.Checked = dt.Rows(0)("CkBLine") = 1
                 txtCompanyInfo.Text = dt.Rows(0)("CompanyInfo")
-                txtCompanyInfo.Font = DirectCast(ConvertFont.ConvertFromString(dt.Rows(0)("CompanyInfoFont")), Font)
+                txtCompanyInfo.Font = DirectCast(ConvertFont.ConvertFromInvariantString(dt.Rows(0)("CompanyInfoFont")), Font)
                 nudHeaderMargin.Value = dt.Rows(0)("HeaderMargin")
                 nudFooterMargin.Value = dt.Rows(0)("FooterMargin")
                 CkBAddMr.Checked = dt.Rows(0)("AddMr") = 1
@@ -39,7 +39,7 @@ Public Class frmPaySetting
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
-            Dim sFont As String = ConvertFont.ConvertToString(txtCompanyInfo.Font)
+            Dim sFont As String = ConvertFont.ConvertToInvariantString(txtCompanyInfo.Font)
             ' The insert does not take AddMr and phrase, so the update follows it.
             If objMain.GetPaymentVoucherSettings.Rows.Count = 0 Then
                 objMain.AddPaymentVoucherSettings(txtVocherName.Text.Trim, IIf(CkBLine.Checked, 1, 0), txtCompanyInfo.Text.Trim, sFont, CInt(nudHeaderMargin.Value), CInt(nudFooterMargin.Value))

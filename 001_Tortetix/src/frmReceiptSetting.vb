@@ -18,7 +18,7 @@ Public Class frmReceiptSetting
                 txtVocherName.Text = dt.Rows(0)("VocherName")
                 CkBLine.Checked = dt.Rows(0)("CkBLine") = 1
                 txtCompanyInfo.Text = dt.Rows(0)("CompanyInfo")
-                txtCompanyInfo.Font = DirectCast(ConvertFont.ConvertFromString(dt.Rows(0)("CompanyInfoFont")), Font)
+                txtCompanyInfo.Font = DirectCast(ConvertFont.ConvertFromInvariantString(dt.Rows(0)("CompanyInfoFont")), Font)
                 nudHeaderMargin.Value = dt.Rows(0)("HeaderMargin")
                 nudFooterMargin.Value = dt.Rows(0)("FooterMargin")
             End If
@@ -37,7 +37,7 @@ Public Class frmReceiptSetting
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
-            Dim sFont As String = ConvertFont.ConvertToString(txtCompanyInfo.Font)
+            Dim sFont As String = ConvertFont.ConvertToInvariantString(txtCompanyInfo.Font)
             If objMain.GetReceiptVoucherSettings.Rows.Count = 0 Then
                 objMain.AddReceiptVoucherSettings(txtVocherName.Text.Trim, IIf(CkBLine.Checked, 1, 0), txtCompanyInfo.Text.Trim, sFont, CInt(nudHeaderMargin.Value), CInt(nudFooterMargin.Value))
             Else
