@@ -1,14 +1,15 @@
 -- Config.db: the reference data that clsTools reads (countries, banks, collection banks,
 -- currencies, cheque images and their sizes in mm, default field layouts, system version).
 -- The build turns this script into the keyed Config.db beside the executable.
--- country.id is INT so that it reads as an Integer like CountryValue: FrmLogin selects the stored
--- country with cmbCountry.SelectedValue, which Mono matches with Equals (Int64 never equals Integer).
+-- The ids are INT so that they read as Integers like CountryValue, iBankID and the currency ids:
+-- the forms select them with ComboBox.SelectedValue, which Mono matches with Equals (Int64 never
+-- equals Integer).
 CREATE TABLE country (id INT PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
-CREATE TABLE bankrec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INTEGER);
-CREATE TABLE bankcatch (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT);
-CREATE TABLE currencyRec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
-CREATE TABLE chequeimages (id INTEGER PRIMARY KEY, image BLOB, width REAL, height REAL);
-CREATE TABLE bankrecfield (bankrecid INTEGER, Fieldname TEXT, fontsize REAL, Lineweight INTEGER, horizontaldimension REAL, Verticaldimension REAL, width INTEGER, Linespacing REAL, Alignment INTEGER, DateSeparated INTEGER);
+CREATE TABLE bankrec (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INT);
+CREATE TABLE bankcatch (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT);
+CREATE TABLE currencyRec (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
+CREATE TABLE chequeimages (id INT PRIMARY KEY, image BLOB, width REAL, height REAL);
+CREATE TABLE bankrecfield (bankrecid INT, Fieldname TEXT, fontsize REAL, Lineweight INTEGER, horizontaldimension REAL, Verticaldimension REAL, width INTEGER, Linespacing REAL, Alignment INTEGER, DateSeparated INTEGER);
 CREATE TABLE SystemVersion (Version TEXT);
 
 INSERT INTO SystemVersion VALUES ('2.0.0');

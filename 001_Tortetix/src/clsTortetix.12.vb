@@ -32,7 +32,7 @@ CREATE TABLE IF NOT EXISTS RegisterCheques (
   id               INTEGER PRIMARY KEY AUTOINCREMENT,
   idno             INTEGER DEFAULT 0,
   NotebookNo       INTEGER DEFAULT 1,
-  bankid           INTEGER DEFAULT 0,
+  bankid           INT DEFAULT 0,
   BankName         TEXT DEFAULT '',
   ChequeNo         INTEGER,
   CheqDate         INTEGER DEFAULT 0,
@@ -42,7 +42,7 @@ CREATE TABLE IF NOT EXISTS RegisterCheques (
   Place            TEXT DEFAULT '',
   BeneficiaryName  TEXT DEFAULT '',
   Amount           REAL DEFAULT 0,
-  currencyid       INTEGER DEFAULT 0,
+  currencyid       INT DEFAULT 0,
   Checkstatement   TEXT DEFAULT '',
   Underlinecheck   TEXT DEFAULT '',
   CkBUnderline     INTEGER DEFAULT 0,
@@ -63,7 +63,7 @@ CREATE TABLE IF NOT EXISTS ReceivableCheques (
   id               INTEGER PRIMARY KEY AUTOINCREMENT,
   idno             INTEGER DEFAULT 0,
   NotebookNo       INTEGER DEFAULT 1,
-  bankid           INTEGER DEFAULT 0,
+  bankid           INT DEFAULT 0,
   BankName         TEXT DEFAULT '',
   ChequeNo         INTEGER,
   CheqDate         INTEGER DEFAULT 0,
@@ -74,7 +74,7 @@ CREATE TABLE IF NOT EXISTS ReceivableCheques (
   BeneficiaryName  TEXT DEFAULT '',
   ClientName       TEXT DEFAULT '',
   Amount           REAL DEFAULT 0,
-  currencyid       INTEGER DEFAULT 0,
+  currencyid       INT DEFAULT 0,
   Checkstatement   TEXT DEFAULT '',
   Underlinecheck   TEXT DEFAULT '',
   CkBUnderline     INTEGER DEFAULT 0,
@@ -97,7 +97,7 @@ CREATE TABLE IF NOT EXISTS PayableCheques (
   id               INTEGER PRIMARY KEY AUTOINCREMENT,
   idno             INTEGER DEFAULT 0,
   NotebookNo       INTEGER DEFAULT 1,
-  bankid           INTEGER DEFAULT 0,
+  bankid           INT DEFAULT 0,
   BankName         TEXT DEFAULT '',
   ChqNo            INTEGER,
   ChqStatus        INTEGER DEFAULT 0,
@@ -106,7 +106,7 @@ CREATE TABLE IF NOT EXISTS PayableCheques (
   DateIssued       INTEGER DEFAULT 0,
   ClientName       TEXT DEFAULT '',
   Amount           REAL DEFAULT 0,
-  currencyid       INTEGER DEFAULT 0,
+  currencyid       INT DEFAULT 0,
   ChqDesc          TEXT DEFAULT '',
   ChqCrossing      INTEGER DEFAULT 0,
   ChqCrossingDesc  TEXT DEFAULT '',
@@ -125,12 +125,12 @@ CREATE TABLE IF NOT EXISTS PaymentVouchers (
   PayName     TEXT DEFAULT '',
   PayDesc     INTEGER DEFAULT 0,
   Amount      REAL DEFAULT 0,
-  currencyid  INTEGER DEFAULT 0,
+  currencyid  INT DEFAULT 0,
   Payby       INTEGER DEFAULT 0,
   ""Desc""      TEXT DEFAULT '',
   LegalInfo   TEXT DEFAULT '',
   transferno  TEXT DEFAULT '',
-  bankid      INTEGER,
+  bankid      INT,
   bankname    TEXT DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS ReceivableVouchers (
@@ -144,11 +144,11 @@ CREATE TABLE IF NOT EXISTS ReceivableVouchers (
   PayName     TEXT DEFAULT '',
   PayDesc     INTEGER DEFAULT 0,
   Amount      REAL DEFAULT 0,
-  currencyid  INTEGER DEFAULT 0,
+  currencyid  INT DEFAULT 0,
   Payby       INTEGER DEFAULT 0,
   ""Desc""      TEXT DEFAULT '',
   transferno  TEXT DEFAULT '',
-  bankid      INTEGER,
+  bankid      INT,
   bankname    TEXT DEFAULT '',
   ChqKeeping  INTEGER DEFAULT 0
 );
@@ -162,11 +162,11 @@ CREATE TABLE IF NOT EXISTS ReceiptVouchers (
   ReceiptName TEXT DEFAULT '',
   ReceiptDesc INTEGER DEFAULT 0,
   Amount      REAL DEFAULT 0,
-  currencyid  INTEGER DEFAULT 0,
+  currencyid  INT DEFAULT 0,
   Receiptby   INTEGER DEFAULT 0,
   ""Desc""      TEXT DEFAULT '',
   transferno  TEXT DEFAULT '',
-  bankid      INTEGER,
+  bankid      INT,
   bankname    TEXT DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS Payees     (id INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT NOT NULL, PayeeID TEXT DEFAULT '');
@@ -181,7 +181,7 @@ CREATE TABLE IF NOT EXISTS VoucherReceivableBook (id INTEGER PRIMARY KEY AUTOINC
 CREATE TABLE IF NOT EXISTS ChqKeeping       (id INTEGER PRIMARY KEY AUTOINCREMENT, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE IF NOT EXISTS PayableChqStatus (id INTEGER PRIMARY KEY AUTOINCREMENT, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE IF NOT EXISTS currencyRec (
-  id INTEGER PRIMARY KEY, countryid INTEGER,
+  id INT PRIMARY KEY, countryid INT,
   ar_name TEXT, en_name TEXT, fr_name TEXT,
   abbreviation TEXT, Installed TEXT, parts INTEGER,
   ar_parts TEXT, en_parts TEXT, fr_parts TEXT
