@@ -600,15 +600,17 @@ Partial Public Class FrmRegistercheks
     End Function
 
     ''' <summary>
-    ''' Paints the crossing text onto the cheque bitmap where SetFieldPrperties has just placed
-    ''' txtUnderlinecheck2, in its font and colour, so the crossing is part of the preview image.
+    ''' Paints the crossing strokes onto the cheque bitmap when CkBUnderline is checked, along
+    ''' line1 and line2 as SetFieldPrperties has just placed them for the field; the crossing text
+    ''' sKey is shown by txtUnderlinecheck2.
     ''' </summary>
     Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
-        If String.IsNullOrEmpty(sKey) Then Exit Sub
-        Dim g As Graphics = Graphics.FromImage(bmp)
-        Dim rect As New RectangleF(txtUnderlinecheck2.Left - PBCheque.Left, txtUnderlinecheck2.Top - PBCheque.Top, txtUnderlinecheck2.Width, txtUnderlinecheck2.Height)
-        g.DrawString(sKey, txtUnderlinecheck2.Font, New SolidBrush(Color.FromName(sFontNameColor)), rect)
-        g.Dispose()
+        If CkBUnderline.Checked = False Then Exit Sub
+        Using g As Graphics = Graphics.FromImage(bmp)
+            Dim MyPen As New Pen(Color.FromName(sFontNameColor), 2)
+            g.DrawLine(MyPen, line1Start, line1End)
+            g.DrawLine(MyPen, line2Start, line2End)
+        End Using
     End Sub
 
     Private Sub PBCheque_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PBCheque.Paint
@@ -730,23 +732,38 @@ Partial Public Class FrmRegistercheks
     End Sub
 
     ''' <summary>
-    ''' While a cheque is added or edited, a double click on a field of the preview highlights it
-    ''' for the template (saverecordTemplate saves the highlighted fields) and selects it.
+    ''' A double click on a field of the preview highlights it for the template
+    ''' (saverecordTemplate saves the highlighted fields) and selects it.
     ''' </summary>
     Private Sub txtField2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAccountNo2.DoubleClick, txtBeneficiaryName2.DoubleClick, txtCheckstatement2.DoubleClick, txtCorrectamount2.DoubleClick, txtCurrency2.DoubleClick, txtFractionalamount2.DoubleClick, txtFullamount2.DoubleClick, txtPlace2.DoubleClick, txtSpotting2.DoubleClick, txtUnderlinecheck2.DoubleClick, txtdate2.DoubleClick, txtduedate2.DoubleClick, txtsignaturename2.DoubleClick
-        If btnsave.Enabled = False Then Exit Sub
         sender.BackColor = Color.FromArgb(70, 0, 255, 255)
         selectTemplateField(sender)
     End Sub
 
+    Private previousLocation As Point
+
     ''' <summary>
-    ''' A click on a highlighted field makes it the one the font, position, width and alignment
-    ''' boxes act on.
+    ''' A highlighted field is selected and can be dragged; MouseMove and MouseUp are joined only
+    ''' for the drag.
     ''' </summary>
     Private Sub txtField2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtAccountNo2.MouseDown, txtBeneficiaryName2.MouseDown, txtCheckstatement2.MouseDown, txtCorrectamount2.MouseDown, txtCurrency2.MouseDown, txtFractionalamount2.MouseDown, txtFullamount2.MouseDown, txtPlace2.MouseDown, txtSpotting2.MouseDown, txtUnderlinecheck2.MouseDown, txtdate2.MouseDown, txtduedate2.MouseDown, txtsignaturename2.MouseDown
-        If sender.BackColor = Color.FromArgb(70, 0, 255, 255) Then
-            selectTemplateField(sender)
-        End If
+        If sender.BackColor <> Color.FromArgb(70, 0, 255, 255) Then Exit Sub
+        selectTemplateField(sender)
+        previousLocation = e.Location
+        AddHandler activeControl2.MouseMove, AddressOf txtField2_MouseMove
+        AddHandler activeControl2.MouseUp, AddressOf txtField2_MouseUp
+    End Sub
+
+    Private Sub txtField2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Dim p As Point = activeControl2.Location
+        p.Offset(e.X - previousLocation.X, e.Y - previousLocation.Y)
+        activeControl2.Location = p
+    End Sub
+
+    Private Sub txtField2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        RemoveHandler activeControl2.MouseMove, AddressOf txtField2_MouseMove
+        RemoveHandler activeControl2.MouseUp, AddressOf txtField2_MouseUp
+        selectTemplateField(activeControl2)
     End Sub
 
     ''' <summary>
@@ -760,11 +777,11 @@ Partial Public Class FrmRegistercheks
         txthorizontaldimension.Text = PixelToCentimeter(lbl.Location.X - PBCheque.Location.X)
         txtVerticaldimension.Text = PixelToCentimeter(lbl.Location.Y - PBCheque.Location.Y)
         txtwidth.Text = lbl.Width
-        ' The items are left, centre and right; stored alignments may be top or middle ones.
-        Select Case CInt(lbl.TextAlign)
-            Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter
-                cmbAlignment.SelectedIndex = 1
+        ' The items are left, right and centre; stored alignments may be top or middle ones.
+        Select Case lbl.TextAlign
             Case ContentAlignment.TopRight, ContentAlignment.MiddleRight
+                cmbAlignment.SelectedIndex = 1
+            Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter
                 cmbAlignment.SelectedIndex = 2
             Case Else
                 cmbAlignment.SelectedIndex = 0
@@ -821,12 +838,13 @@ Partial Public Class FrmRegistercheks
 
     Private Sub cmbAlignment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAlignment.SelectedIndexChanged
         If activeControl2 Is Nothing Then Exit Sub
-        ' Middle alignments (16, 32, 64) are the ones both the preview and the printers read.
+        ' Left, right, centre as the middle-row values (16, 64, 32) that the preview and the
+        ' printers both read.
         Select Case cmbAlignment.SelectedIndex
             Case 1
-                CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleCenter
-            Case 2
                 CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleRight
+            Case 2
+                CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleCenter
             Case Else
                 CType(activeControl2, Label).TextAlign = ContentAlignment.MiddleLeft
         End Select
