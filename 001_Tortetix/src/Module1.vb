@@ -1613,23 +1613,23 @@ Err_ConvertirEnText:
 
             If Not needbackup Then
                 If bMultiDb Then
-                    Dim dirInfo = New DirectoryInfo(My.Application.Info.DirectoryPath)
+                    Dim dirInfo = New DirectoryInfo(GetDataBasePath())
                     Dim zip As New ZipFile(My.Application.Info.DirectoryPath)
-                    ' Multi-database mode archives every .db in the application folder except
+                    ' Multi-database mode archives every .db in the database folder except
                     ' Config.db, at the archive root, into a zip named yyyyMMdd.zip.
                     For Each fInfo As FileInfo In dirInfo.GetFiles("*.db")
                         If fInfo.Name = "Config.db" Then
                             Continue For
                         End If
-                        zip.AddFile(fInfo.Name, "")
+                        zip.AddFile(fInfo.FullName, "")
                     Next
                     zip.Save(sBackupPath + "\" + Now.ToString("yyyyMMdd") + ".zip")
                 Else
                     Dim zip As New ZipFile(My.Application.Info.DirectoryPath)
                     ' Single mode names the zip after sCurrentDBName without ".db" plus the date,
-                    ' but the file archived is always sClientDB.
+                    ' but the file archived is always sClientDB, from the database folder.
                     Dim db = sCurrentDBName
-                    zip.AddFile(sClientDB)
+                    zip.AddFile(GetDataBasePath() & "\" & sClientDB, "")
                     zip.Save(sBackupPath + "\" + db.Replace(".db", "") + "_" + Now.ToString("yyyyMMdd") + ".zip")
                 End If
             End If

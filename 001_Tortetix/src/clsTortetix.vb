@@ -77,7 +77,7 @@ Partial Public Class clsTortetix
             Connect()
             SqliteCmd = New SQLiteCommand("Update Users set username=@username,password=@password,level=@level where Id=@id", con)
             SqliteCmd.Parameters.AddWithValue("@username", UserId)
-            SqliteCmd.Parameters.AddWithValue("@Password", Password)
+            SqliteCmd.Parameters.AddWithValue("@password", Password)
             SqliteCmd.Parameters.AddWithValue("@level", level)
             SqliteCmd.Parameters.AddWithValue("@id", id)
             SqliteCmd.ExecuteNonQuery()
@@ -110,7 +110,7 @@ Partial Public Class clsTortetix
             Connect()
             SqliteCmd = New SQLiteCommand("Update Users set password=@password where username=@username", con)
             SqliteCmd.Parameters.AddWithValue("@username", UserId)
-            SqliteCmd.Parameters.AddWithValue("@Password", Password)
+            SqliteCmd.Parameters.AddWithValue("@password", Password)
             SqliteCmd.ExecuteNonQuery()
             Return True
         Catch ex As Exception

@@ -39,8 +39,10 @@ Public Class frmBackup
                     ' is B(3).zip.
                     filename = "\" & Path.GetFileNameWithoutExtension(filename) & "(" & CStr(Files.Length + 1) & ")" & ".zip"
                 End If
+                ' The databases live in GetDataBasePath(), which is the program folder unless
+                ' frmDBPath or maindbpath.txt chose another.
                 If bMultiDb Then
-                    Dim di As New IO.DirectoryInfo(My.Application.Info.DirectoryPath)
+                    Dim di As New IO.DirectoryInfo(GetDataBasePath())
                     Dim zip As New ZipFile(My.Application.Info.DirectoryPath)
                     For Each item As FileInfo In di.GetFiles("*.db")
                         ' Config.db is left out of the multi-database backup.
@@ -48,12 +50,12 @@ Public Class frmBackup
                             Continue For
                         End If
                         ' The empty directory name puts each file at the root of the archive.
-                        zip.AddFile(My.Application.Info.DirectoryPath & "\" & item.Name, "")
+                        zip.AddFile(GetDataBasePath() & "\" & item.Name, "")
                     Next
                     zip.Save(filedir & filename)
                 Else
                     Dim zip As New ZipFile
-                    zip.AddFile(My.Application.Info.DirectoryPath & "\TortetixMain.db", "")
+                    zip.AddFile(GetDataBasePath() & "\TortetixMain.db", "")
                     zip.Save(filedir & filename)
                 End If
                 Dim frmMsgBox1 As New frmMessage

@@ -20,11 +20,13 @@ Public Class frmDBPath
             If (String.IsNullOrEmpty(txtManualPath.Text.Trim())) Then
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroVia\Tortetix", "ServerDir", "")
                 objMain = New clsTortetix()
+                objMultiDB = New clsMultiDB()
                 Me.Close()
             Else
                 If (File.Exists(txtManualPath.Text.Trim() & "\TortetixMain.db")) Then
                     My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroVia\Tortetix", "ServerDir", txtManualPath.Text.Trim())
                     objMain = New clsTortetix()
+                    objMultiDB = New clsMultiDB()
                     Me.Close()
                 Else
                     MsgBox("يجب التحقق من المسار")

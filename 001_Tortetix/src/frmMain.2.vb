@@ -47,10 +47,10 @@ Partial Public Class frmMain
         If bApplicationUpdate Then
             Process.Start(My.Application.Info.DirectoryPath & "\Update\tortetix_web1\torteTix_web.exe")
         ElseIf bRestore Then
-            ' The argument is the quoted restore path, a comma, the quoted user ID, a comma, then
-            ' sClientDB without quotes. The restore program receives these three values in that
-            ' order.
-            Process.Start(My.Application.Info.DirectoryPath & "\torteTix_Restore.exe", Chr(34) & sRestorePath & Chr(34) + "," + Chr(34) + sUserID + Chr(34) + "," + sClientDB)
+            ' The argument is the quoted restore path, a comma, the quoted user ID, a comma,
+            ' sClientDB without quotes, a comma, then the quoted database folder. The restore
+            ' program receives these four values in that order.
+            Process.Start(My.Application.Info.DirectoryPath & "\torteTix_Restore.exe", Chr(34) & sRestorePath & Chr(34) + "," + Chr(34) + sUserID + Chr(34) + "," + sClientDB + "," + Chr(34) + GetDataBasePath() + Chr(34))
         End If
     End Sub
     ''' <summary>
@@ -90,9 +90,9 @@ Partial Public Class frmMain
                 If objMain.CheckUsersEmpty = False Then
                     Dim frm As New FrmLoginMulitdb
                     If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                        ' Close does not end this method, so the steps below still run after a
-                        ' cancelled login.
+                        ' A cancelled login closes the program; nothing below runs.
                         Me.Close()
+                        Return
                     End If
                 End If
                 lblDBSelect.Visible = True
@@ -105,6 +105,7 @@ Partial Public Class frmMain
                     Dim frm As New FrmLoginMulitdb
                     If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Return
                     End If
                 End If
             End If

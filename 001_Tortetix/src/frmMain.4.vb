@@ -542,50 +542,14 @@ Partial Public Class frmMain
             If objMain.CheckUsersEmpty = False Then
                 Dim newfrm1 As New FrmLoginMulitdb
                 If newfrm1.ShowDialog <> DialogResult.OK Then
-                    ' Close does not leave this method. The refresh steps below still run before
-                    ' the form closes.
+                    ' A cancelled login closes the program; nothing below runs.
                     Me.Close()
+                    Return
                 End If
             End If
             fillChequeWaitNo()
             ' The status label is rebuilt because the remaining days may differ after the switch.
-            If iDateValidUntil <= 0 Then
-                lblActivateDate.Text = "النسخة لم تعد فعالة"
-            ElseIf iDateValidUntil = 1 Then
-                If bActiveDemo Then
-                    lblActivateDate.Text = "نسخة تجريبية لمدة يوم واحد"
-                Else
-                    lblActivateDate.Text = "النسخة فعالة لغاية يوم واحد"
-                End If
-
-
-            Else
-                Dim st As String = ""
-                Dim s1 = "النسخة فعالة لغاية"
-                If bActiveDemo Then
-                    s1 = "نسخة تجريبية لمدة"
-                End If
-                ' Arabic counting rules decide the wording: 2 takes the dual form, 3 to 10 take
-                ' the plural, and 11 or more take the singular. For example, 5 gives "s1 5 ايام"
-                ' and 15 gives "s1 15 يوم".
-                If (iDateValidUntil = 2) Then
-                    st = "يومين"
-                    lblActivateDate.Text = s1 & Space(1) & "يومين"
-                ElseIf (iDateValidUntil >= 3) AndAlso (iDateValidUntil <= 10) Then
-                    st = "ايام"
-                    lblActivateDate.Text = s1 & Space(1) & iDateValidUntil & Space(1) & st
-                Else
-                    st = "يوم"
-                    lblActivateDate.Text = s1 & Space(1) & iDateValidUntil & Space(1) & st
-                End If
-            End If
-            ' The activation button is hidden only for a non-demo copy with bDateValidUntil set. A
-            ' demo keeps the button visible.
-            If bDateValidUntil Then
-                If Not bActiveDemo Then
-                    TSBActivateCode.Visible = False
-                End If
-            End If
+            RefreshLic()
             ' The backup check and both settings loads are run again after the switch, after the
             ' login step.
             CheckBackup()

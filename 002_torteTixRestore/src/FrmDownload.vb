@@ -7,6 +7,8 @@ Imports System.IO
 Public Class FrmDownload
     Public Downuri As String
     Dim userid, sClientDB, str, sUserId, sPass As String
+    ' The folder of the database; Tortetix passes it as the fourth field.
+    Dim sDBPath As String = My.Application.Info.DirectoryPath
 
     Dim arguments() As String
     Public Sub New()
@@ -16,7 +18,7 @@ Public Class FrmDownload
     Private Sub FrmDownload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim args() As String = Environment.GetCommandLineArgs()
 
-        ' The last argument must be "archivePath,userId,dbName"; any earlier arguments are
+        ' The last argument must be "archivePath,userId,dbName[,dbFolder]"; any earlier arguments are
         ' appended to the path first. Fewer than three comma fields throws here.
         If args.Length > 1 Then
             For i As Integer = 1 To Environment.GetCommandLineArgs.Length - 1
@@ -25,6 +27,7 @@ Public Class FrmDownload
                     Downuri += args(i).Split(","c)(0)
                     userid = args(i).Split(","c)(1)
                     sClientDB = args(i).Split(","c)(2)
+                    If args(i).Split(","c).Length > 3 Then sDBPath = args(i).Split(","c)(3)
                 Else
                     Downuri += args(i)
                 End If
@@ -58,14 +61,14 @@ Public Class FrmDownload
         Try
             Try
                 ' A missing or locked temp file is ignored.
-                IO.File.Delete(My.Application.Info.DirectoryPath & "\" & sClientDB & ".tmp")
+                IO.File.Delete(sDBPath & "\" & sClientDB & ".tmp")
             Catch ex As Exception
             End Try
             Dim Zip1 As ZipFile = ZipFile.Read(Downuri)
 
             ' Only an entry named exactly sClientDB is extracted, overwriting the current database
-            ' in the program folder.
-            Zip1.ExtractSelectedEntries(sClientDB, "", My.Application.Info.DirectoryPath, ExtractExistingFileAction.OverwriteSilently)
+            ' in its folder.
+            Zip1.ExtractSelectedEntries(sClientDB, "", sDBPath, ExtractExistingFileAction.OverwriteSilently)
 
             If Zip1.ContainsEntry(sClientDB) = False Then
                 MsgBox("الملف المختار لا يحتوي قاعدة البيانات الفعالة يرجى التحقق")
