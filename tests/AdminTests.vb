@@ -250,4 +250,18 @@ Public Class AdminTests
         Assert.Equal(1, objMain.GetUserByName("moved").Rows.Count)
         Assert.Equal(1, objMultiDB.GetDataTable("select count(*) from users").Rows(0)(0))
     End Sub
+
+    <Fact>
+    Public Sub FrmLoginStartsInTheLanguageAndCountryLastChosen()
+        Registry.SetValue(KeyName, "Language", 1)
+        Registry.SetValue(KeyName, "CountryID", 2)
+        Using frm As New FrmLogin
+            frm.Show()
+            Assert.Equal(1, iLangIndex)
+            Assert.Equal("en-GB", language)
+            Assert.Equal(2, CountryValue)
+        End Using
+        Registry.SetValue(KeyName, "Language", 0)
+        language = "ar-JO" : iLangIndex = 0
+    End Sub
 End Class

@@ -49,8 +49,9 @@ Partial Public Class frmMain
         ElseIf bRestore Then
             ' The argument is the quoted restore path, a comma, the quoted user ID, a comma,
             ' sClientDB without quotes, a comma, then the quoted database folder. The restore
-            ' program receives these four values in that order.
-            Process.Start(My.Application.Info.DirectoryPath & "\torteTix_Restore.exe", Chr(34) & sRestorePath & Chr(34) + "," + Chr(34) + sUserID + Chr(34) + "," + sClientDB + "," + Chr(34) + GetDataBasePath() + Chr(34))
+            ' program receives these four values in that order. Path.Combine gives a path that
+            ' Mono also starts from the right folder.
+            Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "torteTix_Restore.exe"), Chr(34) & sRestorePath & Chr(34) + "," + Chr(34) + sUserID + Chr(34) + "," + sClientDB + "," + Chr(34) + GetDataBasePath() + Chr(34))
         End If
     End Sub
     ''' <summary>
@@ -90,8 +91,9 @@ Partial Public Class frmMain
                 If objMain.CheckUsersEmpty = False Then
                     Dim frm As New FrmLoginMulitdb
                     If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                        ' A cancelled login closes the program; nothing below runs.
-                        Me.Close()
+                        ' A cancelled login closes the program; nothing below runs. The close waits
+                        ' until Load is over, as a form closed inside its own Load fails under Mono.
+                        BeginInvoke(New MethodInvoker(AddressOf Close))
                         Return
                     End If
                 End If
@@ -104,7 +106,7 @@ Partial Public Class frmMain
                 If objMain.CheckUsersEmpty = False Then
                     Dim frm As New FrmLoginMulitdb
                     If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                        Me.Close()
+                        BeginInvoke(New MethodInvoker(AddressOf Close))
                         Return
                     End If
                 End If

@@ -98,7 +98,7 @@ Public Class FrmDownload
     Private Sub FrmDownload_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If bUpdateStatus = True Then
             ' The user id is passed on as the main program's only argument.
-            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Tortetix.exe", userid)
+            System.Diagnostics.Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "Tortetix.exe"), userid)
         End If
     End Sub
 
