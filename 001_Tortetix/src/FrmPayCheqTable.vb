@@ -259,8 +259,7 @@ Public Class frmPayCheqTable
 
 
             ' Cells wrap text, so row heights must be recalculated after every rebind.
-            DGVPayCheq.AutoResizeRows()
-
+            FitRowHeights(DGVPayCheq)
         Catch ex As Exception
             Throw ex
         End Try
@@ -333,7 +332,7 @@ Public Class frmPayCheqTable
             If bShowIssuancedate Then DGVPayCheq.Columns(11).Visible = True
             If bShowExecutiondate Then DGVPayCheq.Columns(12).Visible = True
             If Not bShowCurrency Then DGVPayCheq.Columns("currency").Visible = False
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
         Catch ex As Exception

@@ -159,6 +159,19 @@ Module Module1
     Public startDate As Integer
 
     ''' <summary>
+    ''' Sizes the grid's rows as AutoResizeRows does, and never lower than one line of each row's font
+    ''' and padding: Mono's AutoResizeRows leaves the padding out, and draws no text in a row too
+    ''' low for it.
+    ''' </summary>
+    Public Sub FitRowHeights(ByVal dgv As DataGridView)
+        dgv.AutoResizeRows()
+        For Each row As DataGridViewRow In dgv.Rows
+            Dim h As Integer = TextRenderer.MeasureText("Ag عب", row.InheritedStyle.Font).Height + row.InheritedStyle.Padding.Vertical + 4
+            If row.Height < h Then row.Height = h
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The message box comes first, so the log is written only after the user closes it. Err is
     ''' appended as given, with no separator added.
     ''' </summary>

@@ -109,7 +109,7 @@ Public Class frmBook
             ' designer's column order.
             DGVBook.DataSource = dt
             DGVBook.ClearSelection()
-            DGVBook.AutoResizeRows()
+            FitRowHeights(DGVBook)
             DGVBook.Refresh()
         Catch ex As Exception
             Throw ex

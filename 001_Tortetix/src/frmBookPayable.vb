@@ -103,7 +103,7 @@ Public Class frmBookPayable
             DGVBook.DataSource = btable
             ' Clears the selection binding may leave; Load then selects the first row itself.
             DGVBook.ClearSelection()
-            DGVBook.AutoResizeRows()
+            FitRowHeights(DGVBook)
             DGVBook.Refresh()
         Catch ex As Exception
             Throw ex

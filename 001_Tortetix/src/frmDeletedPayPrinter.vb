@@ -97,7 +97,7 @@ Public Class frmDeletedPayPrinter
 
             ' Rows are resized before printing, because each printed rectangle copies the cell's
             ' on-screen height.
-            Me.DGVPayCheq.AutoResizeRows()
+            FitRowHeights(Me.DGVPayCheq)
             Me.DGVPayCheq.Refresh()
 
             dgvWidth = 0
@@ -123,7 +123,7 @@ Public Class frmDeletedPayPrinter
 
             Me.DGVPayCheq.Font = tempFont
 
-            Me.DGVPayCheq.AutoResizeRows()
+            FitRowHeights(Me.DGVPayCheq)
             Me.DGVPayCheq.Refresh()
             Me.Close()
 

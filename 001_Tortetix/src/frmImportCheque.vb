@@ -205,7 +205,7 @@ Public Class frmImportCheque
                             End Try
 
                         Next
-                        DGVSales.AutoResizeRows()
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
                         ' Only the free-license row-limit error gets a message. Any other load
@@ -348,7 +348,7 @@ Public Class frmImportCheque
 
                         DGVSales.Rows(r).Cells(0).Value = (r + 1)
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

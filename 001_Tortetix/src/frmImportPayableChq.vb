@@ -190,7 +190,7 @@ Public Class frmImportPayableChq
                             End Try
 
                         Next
-                        Call DGVSales.AutoResizeRows()
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
                         ' The row limit is only detected by matching this exact message text,
@@ -271,7 +271,7 @@ Public Class frmImportPayableChq
                     For i = 0 To DGVSales.Rows.Count - 1
                         DGVSales.Rows(i).Cells(0).Value = i + 1
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

@@ -193,7 +193,7 @@ Public Class frmImportReceivableCheque
 
                         Next
 
-                        DGVSales.AutoResizeRows()
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
 
                     Catch ex As Exception
@@ -324,7 +324,7 @@ Public Class frmImportReceivableCheque
                     For i As Integer = 0 To DGVSales.Rows.Count - 1
                         DGVSales.Rows(i).Cells(0).Value = i + 1
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

@@ -211,8 +211,7 @@ Public Class frmImportReceivableCheque1
                                 DGVSales.Rows(rw).Cells(12).Value = Nothing
                             End Try
                         Next
-                        DGVSales.AutoResizeRows()
-
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
                         ' Only the free-licence row limit gets a message. Any other load error is
@@ -335,7 +334,7 @@ Public Class frmImportReceivableCheque1
                     For i As Integer = 0 To DGVSales.Rows.Count - 1
                         DGVSales.Rows(i).Cells(0).Value = i + 1
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

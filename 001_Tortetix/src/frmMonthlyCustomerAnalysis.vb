@@ -223,7 +223,7 @@ Public Class frmMonthlyCustomerAnalysis
             End If
             sDate = tmpDate
 
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
             If Me.DGVPayCheq.RowCount > 0 Then
                 DGVPayCheq.ClearSelection()
@@ -316,7 +316,7 @@ Public Class frmMonthlyCustomerAnalysis
     End Sub
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception
             Throw ex

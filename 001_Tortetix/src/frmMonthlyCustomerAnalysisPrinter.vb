@@ -162,7 +162,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 DGVPayCheq.Columns(8).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             End If
 
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
             ' Sums only visible cells of row 0, after the resizing above. An empty grid throws
             ' here and the error is logged; dgvWidth then stays 0.
@@ -230,7 +230,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 DGVPayCheq.Columns(8).Width = 100
             End If
 
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
             Me.Close()

@@ -206,7 +206,7 @@ Public Class frmMonthlyCustomerAnalysisReceivable
                 Next
             End If
             sDate = newStartDate
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
             If DGVPayCheq.RowCount > 0 Then
@@ -289,7 +289,7 @@ Public Class frmMonthlyCustomerAnalysisReceivable
     End Sub
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception
             Throw ex

@@ -128,7 +128,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             Else
                 DGVPayCheq.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -157,7 +157,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                 End If
             End If
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
 
@@ -199,7 +199,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             Else
                 ' Restores the screen widths for the table layout.
@@ -226,7 +226,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
             ' Closing here ends the dialog once the print job finishes.

@@ -192,7 +192,7 @@ Public Class frmPayableCheqTable
 
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
         Catch ex As Exception
@@ -247,7 +247,7 @@ Public Class frmPayableCheqTable
             DGVPayCheq.Columns(7).Visible = True
             ' Rows are resized again because their heights depend on the wrapped text of the
             ' restored description column.
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
         Catch ex As Exception

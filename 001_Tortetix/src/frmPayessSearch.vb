@@ -69,7 +69,7 @@ Public Class frmPayessSearch
             ' and only the visible rows change.
             TryCast(DGVSales.DataSource, Data.DataTable).DefaultView.RowFilter = String.Format("Name LIKE '%{0}%' or PayeeID LIKE '%{0}%' ", EscapeFilterValue(txtSearch.Text))
 
-            DGVSales.AutoResizeRows()
+            FitRowHeights(DGVSales)
             DGVSales.Refresh()
             Invalidate()
         Catch ex As Exception
@@ -133,7 +133,7 @@ Public Class frmPayessSearch
         Try
             dt = objMain.GetPayeeSearch(txtSearch.Text.Trim)
             DGVSales.DataSource = dt
-            DGVSales.AutoResizeRows()
+            FitRowHeights(DGVSales)
             DGVSales.Refresh()
             ' Reapplies the current filter to the newly bound table.
             Search()

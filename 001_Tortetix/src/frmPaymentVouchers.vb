@@ -1211,7 +1211,7 @@ Public Class frmPaymentVouchers
                     If Not DGVPayVoucher.Rows(i).IsNewRow Then
                         DGVPayVoucher.Rows.RemoveAt(i)
 
-                        DGVPayVoucher.AutoResizeRows()
+                        FitRowHeights(DGVPayVoucher)
                         DGVPayVoucher.Refresh()
                     End If
                     DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.CellSelect
@@ -1227,7 +1227,7 @@ Public Class frmPaymentVouchers
             If DGVPayVoucher.SelectedRows.Count > 0 Then
                 If MessageBox.Show("حذف البيانات  ", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
                     DGVPayVoucher.Rows.Clear()
-                    DGVPayVoucher.AutoResizeRows()
+                    FitRowHeights(DGVPayVoucher)
                     DGVPayVoucher.Refresh()
                 End If
             End If

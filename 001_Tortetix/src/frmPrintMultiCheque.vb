@@ -201,7 +201,7 @@ Public Class frmPrintMultiCheque
 
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch EX As Exception
             Throw EX

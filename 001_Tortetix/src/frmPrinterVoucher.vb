@@ -128,8 +128,7 @@ Public Class frmPrinterVoucher
 
                 ' Row heights are recomputed after the width change because printed rows use
                 ' cell.Size.Height.
-                DGVPayCheq.AutoResizeRows()
-
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
         End If
@@ -162,8 +161,7 @@ Public Class frmPrinterVoucher
                 DGVPayCheq.Columns(3).Width = 206
                 DGVPayCheq.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
 
-                DGVPayCheq.AutoResizeRows()
-
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
         End If

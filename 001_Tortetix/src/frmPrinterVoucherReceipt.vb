@@ -104,7 +104,7 @@ Public Class frmPrinterVoucherReceipt
                 DGVPayCheq.Columns(3).Width = 250
                 DGVPayCheq.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
         End If
@@ -141,7 +141,7 @@ Public Class frmPrinterVoucherReceipt
                 DGVPayCheq.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
 
 
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
         End If

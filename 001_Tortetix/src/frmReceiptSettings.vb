@@ -89,7 +89,7 @@ Public Class frmReceiptSettings
             DT = objMain.GetChqKeeping
             DGVBook.DataSource = DT
             DGVBook.ClearSelection()
-            DGVBook.AutoResizeRows()
+            FitRowHeights(DGVBook)
             DGVBook.Refresh()
 
             'fill chq status table
@@ -97,7 +97,7 @@ Public Class frmReceiptSettings
             DT = objMain.GetPayableChqStatus
             DGVChqStatus.DataSource = DT
             DGVChqStatus.ClearSelection()
-            DGVChqStatus.AutoResizeRows()
+            FitRowHeights(DGVChqStatus)
             DGVChqStatus.Refresh()
 
         Catch ex As Exception

@@ -1138,7 +1138,7 @@ Public Class frmReceiptVouchers
 
                     Else
                         DGVPayVoucher.Rows.RemoveAt(selectedRowIndex)
-                        DGVPayVoucher.AutoResizeRows()
+                        FitRowHeights(DGVPayVoucher)
                         DGVPayVoucher.Refresh()
                     End If
 

@@ -86,8 +86,7 @@ Public Class frmReceivableBook
             ' The grid is left with no selected row after every refill, while irow keeps its
             ' previous index.
             Me.DGVBook.ClearSelection()
-            Me.DGVBook.AutoResizeRows()
-
+            FitRowHeights(Me.DGVBook)
             Me.DGVBook.Refresh()
 
         Catch ex As Exception

@@ -151,7 +151,7 @@ Public Class frmReceivableCheqDeletedTable
 
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception
             Throw ex
@@ -188,7 +188,7 @@ Public Class frmReceivableCheqDeletedTable
             printer.ShowDialog()
             ' Row heights are recalculated after the print dialog closes, because that dialog is
             ' handed this same grid.
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

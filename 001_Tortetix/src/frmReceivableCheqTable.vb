@@ -245,7 +245,7 @@ Public Class frmReceivableCheqTable
         Try
             ' Row heights are recomputed because the cells wrap text and the cell style has
             ' vertical padding.
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
         Catch ex As Exception
             Throw ex
         End Try
@@ -346,7 +346,7 @@ Public Class frmReceivableCheqTable
                 DGVPayCheq.Columns("BeneficiaryName").Visible = False
             End If
 
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
         Catch ex As Exception

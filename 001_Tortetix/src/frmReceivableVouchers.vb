@@ -1235,7 +1235,7 @@ Public Class frmReceivableVouchers
                     If Not DGVPayVoucher.Rows(i).IsNewRow Then
                         DGVPayVoucher.Rows.RemoveAt(i)
 
-                        DGVPayVoucher.AutoResizeRows()
+                        FitRowHeights(DGVPayVoucher)
                         DGVPayVoucher.Refresh()
                     End If
                     DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.CellSelect
@@ -1251,7 +1251,7 @@ Public Class frmReceivableVouchers
             If DGVPayVoucher.SelectedRows.Count > 0 Then
                 If MessageBox.Show("حذف البيانات  ", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
                     DGVPayVoucher.Rows.Clear()
-                    DGVPayVoucher.AutoResizeRows()
+                    FitRowHeights(DGVPayVoucher)
                     DGVPayVoucher.Refresh()
                 End If
             End If

@@ -297,13 +297,13 @@ Public Class frmReportPayCheqTable
         Try
 
             ' Cells wrap text with padding, so row heights are recalculated after binding.
-            DGVCheqPending.AutoResizeRows()
+            FitRowHeights(DGVCheqPending)
             DGVCheqPending.Refresh()
-            DGVCheqPayed.AutoResizeRows()
+            FitRowHeights(DGVCheqPayed)
             DGVCheqPayed.Refresh()
-            DGVCheqMogir.AutoResizeRows()
+            FitRowHeights(DGVCheqMogir)
             DGVCheqMogir.Refresh()
-            DGVCheqCanceled.AutoResizeRows()
+            FitRowHeights(DGVCheqCanceled)
             DGVCheqCanceled.Refresh()
 
 

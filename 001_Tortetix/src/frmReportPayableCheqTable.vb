@@ -196,13 +196,13 @@ Public Class frmReportPayableCheqTable
 
             ' Cell wrap mode is on, so row heights depend on content and must be recomputed after
             ' each binding.
-            DGVCheqPending.AutoResizeRows()
+            FitRowHeights(DGVCheqPending)
             DGVCheqPending.Refresh()
-            DGVCheqPayed.AutoResizeRows()
+            FitRowHeights(DGVCheqPayed)
             DGVCheqPayed.Refresh()
-            DGVCheqMogir.AutoResizeRows()
+            FitRowHeights(DGVCheqMogir)
             DGVCheqMogir.Refresh()
-            DGVCheqCanceled.AutoResizeRows()
+            FitRowHeights(DGVCheqCanceled)
             DGVCheqCanceled.Refresh()
         Catch ex As Exception
             Throw ex

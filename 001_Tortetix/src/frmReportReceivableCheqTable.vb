@@ -295,13 +295,13 @@ Public Class frmReportReceivableCheqTable
 
     Private Sub ReadFontColorOptions()
         Try
-            DGVCheqPending.AutoResizeRows()
+            FitRowHeights(DGVCheqPending)
             DGVCheqPending.Refresh()
-            DGVCheqPayed.AutoResizeRows()
+            FitRowHeights(DGVCheqPayed)
             DGVCheqPayed.Refresh()
-            DGVCheqMogir.AutoResizeRows()
+            FitRowHeights(DGVCheqMogir)
             DGVCheqMogir.Refresh()
-            DGVCheqCanceled.AutoResizeRows()
+            FitRowHeights(DGVCheqCanceled)
             DGVCheqCanceled.Refresh()
 
         Catch ex As Exception

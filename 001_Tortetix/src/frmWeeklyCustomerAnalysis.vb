@@ -186,7 +186,7 @@ Public Class frmWeeklyCustomerAnalysis
                 Next
             End If
             sDate = TempeDate
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             Me.DGVPayCheq.Refresh()
 
             ' Selecting row 0 raises SelectionChanged, which re-enables Refresh.
@@ -270,7 +270,7 @@ Public Class frmWeeklyCustomerAnalysis
     End Sub
     Private Sub ReadFontColorOptions()
         Try
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             Me.DGVPayCheq.Refresh()
 
         Catch ex As Exception

@@ -204,7 +204,7 @@ Public Class frmWeeklyCustomerAnalysisReceivable
 
             End If
             sDate = sTempDate
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
             ' Select the first row only when one exists. Rows(0) would throw on an empty grid.
             If DGVPayCheq.RowCount > 0 Then
@@ -287,7 +287,7 @@ Public Class frmWeeklyCustomerAnalysisReceivable
     Private Sub ReadFontColorOptions()
         Try
 
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception
             Throw ex
