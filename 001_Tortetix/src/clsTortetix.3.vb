@@ -142,7 +142,7 @@ Partial Public Class clsTortetix
             dtCheq = GetDataTable(sSql)
             ' With the thousands-separator option off, the raw result is returned, and Amount
             ' keeps its database type instead of becoming text.
-            If Not bThousandcommaTable Then Return dtCheq
+            If Not bThousandcommaTableReceivable Then Return dtCheq
             Dim WithSeparateur As DataTable = New DataTable
             ' Any exception while building rows ends this block silently, and the rows copied so
             ' far are returned as a normal result.
@@ -150,7 +150,6 @@ Partial Public Class clsTortetix
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("id", GetType(Long)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("ChequeNo", GetType(Long)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("BankName", GetType(String)))
-                WithSeparateur.Columns.Add(New System.Data.DataColumn("BeneficiaryName", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("ClientName", GetType(String)))
                 ' Amount is text in this table so it can hold the value with separators.
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("Amount", GetType(String)))
@@ -158,11 +157,13 @@ Partial Public Class clsTortetix
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("Checkstatement", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("ChequeStatus", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("issuedate", GetType(String)))
+                WithSeparateur.Columns.Add(New System.Data.DataColumn("implementeddate", GetType(String)))
 
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("signaturename", GetType(String)))
 
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("CostCenterID", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("name", GetType(String)))
+                WithSeparateur.Columns.Add(New System.Data.DataColumn("BeneficiaryName", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("currency", GetType(String)))
 
                 For Each Line As DataRow In dtCheq.Rows
@@ -200,6 +201,8 @@ Partial Public Class clsTortetix
                     oLine.Item("CheqDate") = Line("CheqDate")
                     oLine.Item("Checkstatement") = Line("Checkstatement")
                     oLine.Item("ChequeStatus") = Line("ChequeStatus")
+                    oLine.Item("issuedate") = Line("issuedate")
+                    oLine.Item("implementeddate") = Line("implementeddate")
 
                     oLine.Item("signaturename") = Line("signaturename")
                     oLine.Item("CostCenterID") = Line("CostCenterID")

@@ -344,7 +344,7 @@ Partial Public Class clsTortetix
             sConds = sConds + sCondOperator + " ClientName like'%" + Replace(sClient, "'", "''") + "%'"
             sCondOperator = " and "
 
-            sConds = " where ChequeStatus=" & chqStatus & " and " & sConds
+            sConds = " where deleted=0 and ChequeStatus=" & chqStatus & " and " & sConds
 
             Dim sql As String = "select  id,ChequeNo,BankName,Amount,substr(CheqDate,1,4) ||'/'|| substr(CheqDate,5,2)||'/'|| substr(CheqDate,7,2) as ChqDate,Checkstatement as ChqDesc" &
  " from ReceivableCheques " & sConds

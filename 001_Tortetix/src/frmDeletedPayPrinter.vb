@@ -33,8 +33,14 @@ Public Class frmDeletedPayPrinter
             End If
 
             ' BeginPrint reads row 0 of this table, so it must hold at least one row.
-            dtFontColorOptions = objMain.GetPayCheqTableFont()
-            sPayCheqTable = ResCheque.GetString("PayCheqTableDeleted")
+            ' bPayable marks the received-cheque deleted table, which keeps its own font and title.
+            If bPayable Then
+                dtFontColorOptions = objMain.GetReceivableCheqTableFont()
+                sPayCheqTable = ResCheque.GetString("ReceiptCheqTableDeleted")
+            Else
+                dtFontColorOptions = objMain.GetPayCheqTableFont()
+                sPayCheqTable = ResCheque.GetString("PayCheqTableDeleted")
+            End If
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

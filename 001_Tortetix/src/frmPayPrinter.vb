@@ -10,6 +10,10 @@ Public Class frmPayPrinter
     Public DGVPayCheq As New DataGridView
     Private dtFontColorOptions As New DataTable
     Public bPayable As Boolean
+    ''' <summary>
+    ''' Set by the received-cheque table and report, whose font button saves ReceivableCheqTableFont.
+    ''' </summary>
+    Public bReceivable As Boolean
     Public sHeader As String
     Public sSource As String
     Dim dgvWidth As Integer
@@ -35,6 +39,7 @@ Public Class frmPayPrinter
             'SET FONT  ON TABLE FROM XML FILE
 
             dtFontColorOptions = objMain.GetPayCheqTableFont
+            If bReceivable Then dtFontColorOptions = objMain.GetReceivableCheqTableFont
 
             ' An explicit header from the caller wins. Otherwise the resource title is chosen by
             ' bPayable.

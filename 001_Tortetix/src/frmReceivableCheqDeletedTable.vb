@@ -185,6 +185,7 @@ Public Class frmReceivableCheqDeletedTable
             Dim printer As New frmDeletedPayPrinter
             printer.DGVPayCheq = DGVPayCheq
             printer.sSource = "DeletedPay"
+            printer.bPayable = True
             printer.ShowDialog()
             ' Row heights are recalculated after the print dialog closes, because that dialog is
             ' handed this same grid.
@@ -317,6 +318,7 @@ Public Class frmReceivableCheqDeletedTable
                     ' Only the row of the first selected cell is restored. MultiSelect is off and
                     ' whole rows are selected, so that row is the only one selected.
                     objMain.RestoreReceivableCheque(DGVPayCheq.Rows(DGVPayCheq.SelectedCells(0).RowIndex).Cells("ID").Value)
+                    frmM.fillChequeWaitNo()
                     ' The deleted list is reloaded so that the restored cheque drops out of the
                     ' grid.
                     dt = objMain.GetReceivableChequesDeleted()

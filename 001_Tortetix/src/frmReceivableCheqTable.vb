@@ -67,10 +67,10 @@ Public Class frmReceivableCheqTable
                 DGVPayCheq.Columns(8).Visible = False 'signature name
             End If
             If bShowNameCostCenterReceivable = False Then
-                DGVPayCheq.Columns(9).Visible = False 'CostCenterName
+                DGVPayCheq.Columns(10).Visible = False 'CostCenterName
             End If
             If bShowCodeCostCenterReceivable = False Then
-                DGVPayCheq.Columns(10).Visible = False 'CostCenterCode
+                DGVPayCheq.Columns(9).Visible = False 'CostCenterCode
             End If
             If bShowIssuancedateReceivable = False Then
                 DGVPayCheq.Columns(11).Visible = False 'Issuancedate
@@ -293,15 +293,16 @@ Public Class frmReceivableCheqTable
             ' inserting a column shifts them.
             Dim PayPrinter As New frmPayPrinter
             PayPrinter.bPayable = True
+            PayPrinter.bReceivable = True
             DGVPayCheq.Columns(7).Visible = False ' checkstatement column 
             If bShowSignCheqTableReceivable = True Then
                 DGVPayCheq.Columns(8).Visible = False 'signature name
             End If
             If bShowNameCostCenterReceivable = True Then
-                DGVPayCheq.Columns(9).Visible = False 'CostCenterName
+                DGVPayCheq.Columns(10).Visible = False 'CostCenterName
             End If
             If bShowCodeCostCenterReceivable = True Then
-                DGVPayCheq.Columns(10).Visible = False 'CostCenterCode
+                DGVPayCheq.Columns(9).Visible = False 'CostCenterCode
             End If
             If bShowIssuancedateReceivable = True Then
                 DGVPayCheq.Columns(11).Visible = False 'Issuancedate
@@ -328,10 +329,10 @@ Public Class frmReceivableCheqTable
                 DGVPayCheq.Columns(8).Visible = True 'signature name
             End If
             If bShowNameCostCenterReceivable = True Then
-                DGVPayCheq.Columns(9).Visible = True 'CostCenterName
+                DGVPayCheq.Columns(10).Visible = True 'CostCenterName
             End If
             If bShowCodeCostCenterReceivable = True Then
-                DGVPayCheq.Columns(10).Visible = True 'CostCenterCode
+                DGVPayCheq.Columns(9).Visible = True 'CostCenterCode
             End If
             If bShowIssuancedateReceivable = True Then
                 DGVPayCheq.Columns(11).Visible = True 'Issuancedate

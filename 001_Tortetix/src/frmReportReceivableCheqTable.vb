@@ -372,6 +372,7 @@ Public Class frmReportReceivableCheqTable
             ' Keep this in step with the label text set in Load.
             x.sHeader = " شيكات عميل  " & sPayeeName
             x.sSource = "ReportPayable"
+            x.bReceivable = True
             x.ShowDialog()
 
         Catch ex As Exception
