@@ -1,3 +1,6 @@
+' The tests share the program's globals (objMain, sClientDB, the registry), so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Points the program's data objects at a fresh, empty main database in a folder of its own, and
 ''' gives that folder to the licence check as the program folder.
