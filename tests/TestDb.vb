@@ -1,4 +1,4 @@
-' The tests share the program's globals (objMain, sClientDB, the registry), so they run one at a time.
+' The tests share the program's one objMain and its database, so they run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
