@@ -46,18 +46,20 @@ INSERT INTO currencyRec VALUES
 INSERT INTO chequeimages (id, image, width, height) SELECT id, X'89504e470d0a1a0a0000000d494844520000000800000004080300000084138ec200000003504c5445eef3f888f108200000000b4944415408d76360200c00002400012e1e71a00000000049454e44ae426082', 175, 80 FROM bankrec;
 
 -- Default position (cm from the cheque's top-left), font and width of every field, for every bank.
+-- Alignment is 16, 64 or 32 (left, right, centre): the screen labels take it as a ContentAlignment
+-- and the printers as left, right, centre.
 WITH f (Fieldname, fontsize, h, v, width, Alignment) AS (VALUES
-  ('txtUnderlinecheck', 9, 1.0, 0.4, 160, 0),
-  ('txtPlace', 10, 8.5, 1.0, 130, 0),
-  ('txtdate', 11, 13.0, 1.0, 130, 0),
-  ('txtduedate', 10, 13.0, 1.6, 130, 0),
-  ('txtSpotting', 9, 13.0, 2.2, 130, 0),
-  ('txtBeneficiaryName', 12, 2.5, 2.6, 400, 1),
-  ('txtFullamount', 11, 2.5, 3.5, 420, 1),
-  ('txtFractionalamount', 10, 2.5, 4.3, 300, 1),
-  ('txtCorrectamount', 12, 13.2, 3.5, 110, 2),
-  ('txtCurrency', 10, 15.8, 3.5, 50, 2),
-  ('txtCheckstatement', 10, 2.5, 5.2, 300, 1),
-  ('txtAccountNo', 10, 2.5, 6.3, 200, 0),
-  ('txtsignaturename', 10, 12.0, 6.6, 180, 2))
+  ('txtUnderlinecheck', 9, 1.0, 0.4, 160, 16),
+  ('txtPlace', 10, 8.5, 1.0, 130, 16),
+  ('txtdate', 11, 13.0, 1.0, 130, 16),
+  ('txtduedate', 10, 13.0, 1.6, 130, 16),
+  ('txtFullamount', 11, 13.0, 2.2, 130, 16),
+  ('txtBeneficiaryName', 12, 2.5, 2.6, 400, 64),
+  ('txtSpotting', 9, 2.5, 3.5, 420, 64),
+  ('txtFractionalamount', 10, 2.5, 4.3, 300, 64),
+  ('txtCorrectamount', 12, 13.2, 3.5, 110, 32),
+  ('txtCurrency', 10, 15.8, 3.5, 50, 32),
+  ('txtCheckstatement', 10, 2.5, 5.2, 300, 64),
+  ('txtAccountNo', 10, 2.5, 6.3, 200, 16),
+  ('txtsignaturename', 10, 12.0, 6.6, 180, 32))
 INSERT INTO bankrecfield SELECT b.id, f.Fieldname, f.fontsize, 0, f.h, f.v, f.width, 0, f.Alignment, 0 FROM bankrec b, f;

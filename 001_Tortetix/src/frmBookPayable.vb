@@ -156,8 +156,8 @@ Public Class frmBookPayable
                 Exit Sub
 
             End If
-            ' Any cheque rows under this book block the delete.
-            If objMain.GetpayableCheques(DGVBook.Rows(irow).Cells(0).Value).Rows.Count > 0 Then
+            ' Any cheque rows under this book (received cheques when bReceivable) block the delete.
+            If If(bReceivable, objMain.GetReceivableCheques(DGVBook.Rows(irow).Cells(0).Value), objMain.GetpayableCheques(DGVBook.Rows(irow).Cells(0).Value)).Rows.Count > 0 Then
                 MessageBox.Show("لا يمكن حذف دفتر مدخل عليه شيكات")
                 Exit Sub
             End If

@@ -239,7 +239,7 @@ Public Class frmPrintMultiCheque
                 PrintDocument1.DefaultPageSettings.Margins = margin
                 Dim objPrint As New frmPrinter
                 objPrint.bReceivable = bReceivable
-                PrintDocument1.PrinterSettings.PrinterName = frmPrinter.StartForm(True, CInt(lblCount.Text))
+                PrintDocument1.PrinterSettings.PrinterName = objPrint.StartForm(True, CInt(lblCount.Text))
                 ' Picks the printer paper size whose RawKind is 9; FirstOrDefault gives Nothing
                 ' when the printer offers none.
                 PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes.Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = 9).FirstOrDefault

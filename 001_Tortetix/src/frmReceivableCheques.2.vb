@@ -80,6 +80,9 @@ Partial Public Class frmReceivableCheques
             txtCurrency2.Visible = False
 
             tslNote.Text = ResCheque.GetString("tslNote")
+            ' Under Mono a ToolStripTextBox is only as wide as its text; keep the cheque number box
+            ' at its designed width.
+            txtChequeNo.TextBox.MinimumSize = New Size(120, 0)
 
             cmbChequeStatus.ComboBox.Items.Clear()
             cmbChequeStatus.ComboBox.Items.Add(ResCheque.GetString("lblpending"))
