@@ -4,7 +4,8 @@
 -- country.id is INT so that it reads as an Integer like CountryValue: FrmLogin selects the stored
 -- country with cmbCountry.SelectedValue, which Mono matches with Equals (Int64 never equals Integer).
 CREATE TABLE country (id INT PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
-CREATE TABLE bankrec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INTEGER);
+-- bankrec has its Arabic name second: frmPrintMultiCheque adds its blank bank row by position.
+CREATE TABLE bankrec (id INTEGER PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT, countryid INTEGER, mainbank INTEGER, chequeimageid INTEGER);
 CREATE TABLE bankcatch (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE currencyRec (id INTEGER PRIMARY KEY, countryid INTEGER, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
 CREATE TABLE chequeimages (id INTEGER PRIMARY KEY, image BLOB, width REAL, height REAL);
@@ -18,7 +19,7 @@ INSERT INTO country VALUES
   (2, 'السعودية', 'Saudi Arabia', 'Arabie saoudite'),
   (3, 'الإمارات', 'United Arab Emirates', 'Émirats arabes unis');
 
-INSERT INTO bankrec VALUES
+INSERT INTO bankrec (id, countryid, ar_name, en_name, fr_name, mainbank, chequeimageid) VALUES
   (1, 1, 'البنك العربي', 'Arab Bank', 'Banque arabe', 1, 1),
   (2, 1, 'بنك الإسكان', 'Housing Bank', 'Banque de l''habitat', 2, 2),
   (3, 1, 'بنك الاتحاد', 'Bank al Etihad', 'Banque al Etihad', 3, 3),

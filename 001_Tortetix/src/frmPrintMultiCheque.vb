@@ -362,7 +362,10 @@ Public Class frmPrintMultiCheque
             Dim myPen = New System.Drawing.Pen(myBrush, (1 / 72) * 10)
             Dim graphicsX As System.Drawing.Graphics = e.Graphics
             ' From here every coordinate and font size drawn through graphicsX is in millimetres.
-            graphicsX.PageUnit = GraphicsUnit.Millimeter
+                        ' Millimetres as points scaled by 72/25.4, with fonts in these world units: the same as
+            ' PageUnit Millimeter, but Mono's printer graphics place and size text right only this way.
+            graphicsX.PageUnit = GraphicsUnit.Point
+            graphicsX.ScaleTransform(72 / 25.4F, 72 / 25.4F)
 
             ' default value of margin bounds
             Dim marginBounds As RectangleF = e.MarginBounds
@@ -500,12 +503,12 @@ Public Class frmPrintMultiCheque
                         ' A separated Hindi-numeral date goes through ReverseString and is drawn
                         ' only this way; Continue For skips the normal draw. Font size is fontsize
                         ' * 10/72 mm, so 12 gives about 1.67 mm.
-                        graphicsX.DrawString(ReverseString(str), New Drawing.Font(sFontNameLocal, (dr("fontsize") * (1 / 72) * 10), dr("Lineweight"), GraphicsUnit.Millimeter), myBrush, rect, sf)
+                        graphicsX.DrawString(ReverseString(str), New Drawing.Font(sFontNameLocal, (dr("fontsize") * (1 / 72) * 10), dr("Lineweight"), GraphicsUnit.World), myBrush, rect, sf)
                         Continue For
                     End If
 
                 End If
-                graphicsX.DrawString(str, New Drawing.Font(sFontNameLocal, (dr("fontsize") * (1 / 72) * 10), dr("Lineweight"), GraphicsUnit.Millimeter), myBrush, rect, sf)
+                graphicsX.DrawString(str, New Drawing.Font(sFontNameLocal, (dr("fontsize") * (1 / 72) * 10), dr("Lineweight"), GraphicsUnit.World), myBrush, rect, sf)
             Next
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() & ControlChars.NewLine & ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine & ControlChars.NewLine)

@@ -257,7 +257,10 @@ Partial Public Class frmPrinter
 
             ' From here on, every coordinate and size given to G is in millimetres. Pen width is
             ' also applied in page units, so 0.35277778 is one point (25.4 / 72 mm).
-            G.PageUnit = GraphicsUnit.Millimeter
+                        ' Millimetres as points scaled by 72/25.4, with fonts in these world units: the same as
+            ' PageUnit Millimeter, but Mono's printer graphics place and size text right only this way.
+            G.PageUnit = GraphicsUnit.Point
+            G.ScaleTransform(72 / 25.4F, 72 / 25.4F)
             ' Retrieve the Margin Bounds.
             Dim marginBounds As RectangleF = e.MarginBounds
             ' Get the Printable Area.
@@ -370,7 +373,7 @@ Partial Public Class frmPrinter
                 ' Positions are multiplied by 10, and control sizes go through PixelToCentimeter
                 ' and then times 10. This turns centimetres into the millimetre page unit.
                 If row("Fieldname") = "txtSpotting" Then
-                    rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), iSplitLength * 10, Math.Round((PixelToCentimeter((Label3.Height))) * 10))
+                    rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), Math.Round(PixelToCentimeter(Label3.Width) * 10), Math.Round((PixelToCentimeter((Label3.Height))) * 10))
                 ElseIf row("Fieldname") = "txtBeneficiaryName" Then
                     rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), Math.Round(PixelToCentimeter(row("width")) * 10), Math.Round((PixelToCentimeter(Labelb.Height)) * 10))
 
@@ -469,19 +472,19 @@ Partial Public Class frmPrinter
                         ' through ReverseString first. All other cases draw strString as built.
                         If Not IsDBNull(row("DateSeparated")) Then
                             If row("DateSeparated") = 1 Then
-                                G.DrawString(ReverseString(strString), New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.Millimeter), Brsh, rectCurrent, fieldFormat)
+                                G.DrawString(ReverseString(strString), New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.World), Brsh, rectCurrent, fieldFormat)
 
                             Else
-                                G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.Millimeter), Brsh, rectCurrent, fieldFormat)
+                                G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.World), Brsh, rectCurrent, fieldFormat)
                             End If
                         Else
-                            G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.Millimeter), Brsh, rectCurrent, fieldFormat)
+                            G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.World), Brsh, rectCurrent, fieldFormat)
                         End If
                     Else
-                        G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.Millimeter), Brsh, rectCurrent, fieldFormat)
+                        G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.World), Brsh, rectCurrent, fieldFormat)
                     End If
                 Else
-                    G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.Millimeter), Brsh, rectCurrent, fieldFormat)
+                    G.DrawString(strString, New System.Drawing.Font(sFontName, ((row("fontsize") * 0.26458333)), row("Lineweight"), GraphicsUnit.World), Brsh, rectCurrent, fieldFormat)
                 End If
             Next
 

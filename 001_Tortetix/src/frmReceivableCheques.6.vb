@@ -54,22 +54,22 @@ Partial Public Class frmReceivableCheques
     End Function
 
     ''' <summary>
-    ''' Paints the crossing onto the preview bitmap that setAllFields builds: the crossing text
-    ''' sKey where the field's overlay label sits, and, when CkBUnderline is checked, the two
-    ''' crossing strokes along line1 and line2 (set by SetFieldPrperties). b is False for the
-    ''' screen preview.
+    ''' Paints the crossing onto bmp, the preview bitmap that setAllFields builds: the two crossing
+    ''' strokes along line1 and line2 (set by SetFieldPrperties) when CkBUnderline is checked, and,
+    ''' when b is set, the crossing text sKey where the overlay label of fieldName sits. The
+    ''' preview passes False, as that label already shows the text.
     ''' </summary>
     Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
         Dim myBrush As SolidBrush = New SolidBrush(Color.FromName(CStr(sFontNameColorReceivable)))
         Using g As Graphics = Graphics.FromImage(bmp)
-            Dim lbl As Control = PBCheque.Controls(fieldName & "2")
-            If Not String.IsNullOrEmpty(sKey) AndAlso lbl IsNot Nothing Then
-                g.DrawString(sKey, lbl.Font, myBrush, New RectangleF(lbl.Location, lbl.Size))
-            End If
             If CkBUnderline.Checked Then
                 Dim MyPen As Pen = New Pen(myBrush, 2)
                 g.DrawLine(MyPen, line1Start, line1End)
                 g.DrawLine(MyPen, line2Start, line2End)
+            End If
+            Dim lbl As Control = PBCheque.Controls(fieldName & "2")
+            If b AndAlso Not String.IsNullOrEmpty(sKey) AndAlso lbl IsNot Nothing Then
+                g.DrawString(sKey, lbl.Font, myBrush, New RectangleF(lbl.Location, lbl.Size))
             End If
         End Using
     End Sub
