@@ -80,9 +80,11 @@ Partial Public Class frmReceivableCheques
             txtCurrency2.Visible = False
 
             tslNote.Text = ResCheque.GetString("tslNote")
-            ' Under Mono a ToolStripTextBox is only as wide as its text; keep the cheque number box
-            ' at its designed width.
-            txtChequeNo.TextBox.MinimumSize = New Size(120, 0)
+            ' Under Mono a ToolStripTextBox is only as wide as its text; keep the cheque number and
+            ' layout boxes at their designed widths.
+            For Each t As ToolStripTextBox In New ToolStripTextBox() {txtChequeNo, txtfontsize, txthorizontaldimension, txtVerticaldimension, txtwidth}
+                t.TextBox.MinimumSize = New Size(If(t Is txtChequeNo, 120, 45), 0)
+            Next
 
             cmbChequeStatus.ComboBox.Items.Clear()
             cmbChequeStatus.ComboBox.Items.Add(ResCheque.GetString("lblpending"))

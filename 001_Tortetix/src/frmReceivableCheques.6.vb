@@ -124,7 +124,8 @@ Partial Public Class frmReceivableCheques
         For Each item As ToolStripItem In New ToolStripItem() {lblFont, txtfontsize, lblAlignment, cmbAlignment, lblweight, cmbLineweight, ToolStripSeparator2, lblx, txthorizontaldimension, lblY, txtVerticaldimension, lblWidth, txtwidth, ToolStripSeparator1, TSBSave, TSBCancel, TSBReset}
             item.Visible = False
         Next
-        tslNote.Visible = True
+        ' The note shows only while a cheque is being entered, as EnableToolBar sets it.
+        tslNote.Visible = btnsave.Enabled
         ToolStripLabel15.Visible = True
         For Each lbl As Label In New Label() {txtBeneficiaryName2, txtUnderlinecheck2, txtAccountNo2, txtduedate2, txtsignaturename2, txtCheckstatement2, txtCurrency2, txtPlace2, txtdate2, txtFullamount2, txtCorrectamount2, txtFractionalamount2, txtSpotting2}
             lbl.BackColor = Color.Transparent

@@ -70,8 +70,11 @@ Public Class frmReceivableMultiAdd
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            ' This fires cmbDist_SelectedIndexChanged and FillGrid before addCol has run. FillGrid
-            ' returns early because the cheque number is still empty.
+            ' The columns are added before the first FillGrid binds the grid to dtChq: the grid takes
+            ' its columns from that first binding.
+            addCol()
+            ' This fires cmbDist_SelectedIndexChanged and FillGrid, which returns early because the
+            ' cheque number is still empty.
             cmbDist.SelectedIndex = 0
             cmbBankName.ValueMember = "id"
             Dim BankDisplayMember As String
@@ -92,10 +95,12 @@ Public Class frmReceivableMultiAdd
             Dim signaturename2 As String = sSign2Receivable
             Dim sPlace As String = sPlaceReceivable
             ' Binding fires cmbBankName_SelectedIndexChanged, which fills txtChequeNo. The next
-            ' statement then overwrites it with the receivable number.
+            ' statement then sets it again for the bank chosen from sBankvalue.
             cmbBankName.DataSource = dtBank
             If (cmbBankName.Items.Count > 0 And Not String.IsNullOrEmpty(sBankvalue)) Then
-                cmbBankName.SelectedValue = sBankvalue
+                ' The bound ids are Int64 and Mono matches SelectedValue with Equals, so the
+                ' values given here are converted to Long.
+                cmbBankName.SelectedValue = CLng(sBankvalue)
             End If
             txtChequeNo.Text = objMain.GetNextReceivableChequeNo(CInt(cmbBankName.SelectedValue), iNotebook)
 
@@ -153,9 +158,6 @@ Public Class frmReceivableMultiAdd
                 End If
 
             End If
-            ' addCol must run before any FillGrid call that can add rows, including the one fired
-            ' by the voucher total below.
-            addCol()
             FillGrid()
             FillCurrencyRec()
             If Not String.IsNullOrEmpty(signaturename1) Then
@@ -192,7 +194,7 @@ Public Class frmReceivableMultiAdd
                 If dtcashaccountconfig.Rows(0)("Value").ToString() <> "" Then
                     ' If this changes the bank, cmbBankName_SelectedIndexChanged replaces
                     ' txtChequeNo, including a number given through ChequeNo.
-                    cmbBankName.SelectedValue = dtcashaccountconfig.Rows(0)("Value").ToString()
+                    cmbBankName.SelectedValue = CLng(dtcashaccountconfig.Rows(0)("Value"))
                 End If
 
             End If
@@ -215,7 +217,7 @@ Public Class frmReceivableMultiAdd
             dtCurr = objTools.GetcurrencyRec()
             cmbcurrency1.DataSource = dtCurr
             ' FillGrid takes its rounding precision from the currency selected here.
-            cmbcurrency1.SelectedValue = cmbcurrency
+            cmbcurrency1.SelectedValue = CLng(cmbcurrency)
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)
@@ -764,7 +766,7 @@ Public Class frmReceivableMultiAdd
             End If
 
             ' The new number refreshes the grid through txtChequeNo.TextChanged.
-            txtChequeNo.Text = objMain.GetNextChequeNo(CInt(cmbBankName.SelectedValue), iNotebook)
+            txtChequeNo.Text = objMain.GetNextReceivableChequeNo(CInt(cmbBankName.SelectedValue), iNotebook)
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)
         End Try
