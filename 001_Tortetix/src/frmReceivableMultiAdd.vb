@@ -98,9 +98,9 @@ Public Class frmReceivableMultiAdd
             ' statement then sets it again for the bank chosen from sBankvalue.
             cmbBankName.DataSource = dtBank
             If (cmbBankName.Items.Count > 0 And Not String.IsNullOrEmpty(sBankvalue)) Then
-                ' The bound ids are Int64 and Mono matches SelectedValue with Equals, so the
-                ' values given here are converted to Long.
-                cmbBankName.SelectedValue = CLng(sBankvalue)
+                ' The bound ids are Integers and Mono matches SelectedValue with Equals, so the ids
+                ' kept as text are converted.
+                cmbBankName.SelectedValue = CInt(sBankvalue)
             End If
             txtChequeNo.Text = objMain.GetNextReceivableChequeNo(CInt(cmbBankName.SelectedValue), iNotebook)
 
@@ -194,7 +194,7 @@ Public Class frmReceivableMultiAdd
                 If dtcashaccountconfig.Rows(0)("Value").ToString() <> "" Then
                     ' If this changes the bank, cmbBankName_SelectedIndexChanged replaces
                     ' txtChequeNo, including a number given through ChequeNo.
-                    cmbBankName.SelectedValue = CLng(dtcashaccountconfig.Rows(0)("Value"))
+                    cmbBankName.SelectedValue = CInt(dtcashaccountconfig.Rows(0)("Value"))
                 End If
 
             End If
@@ -217,7 +217,7 @@ Public Class frmReceivableMultiAdd
             dtCurr = objTools.GetcurrencyRec()
             cmbcurrency1.DataSource = dtCurr
             ' FillGrid takes its rounding precision from the currency selected here.
-            cmbcurrency1.SelectedValue = CLng(cmbcurrency)
+            cmbcurrency1.SelectedValue = cmbcurrency
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)
