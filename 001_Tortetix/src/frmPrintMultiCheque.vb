@@ -362,7 +362,7 @@ Public Class frmPrintMultiCheque
             Dim myPen = New System.Drawing.Pen(myBrush, (1 / 72) * 10)
             Dim graphicsX As System.Drawing.Graphics = e.Graphics
             ' From here every coordinate and font size drawn through graphicsX is in millimetres.
-                        ' Millimetres as points scaled by 72/25.4, with fonts in these world units: the same as
+            ' Millimetres as points scaled by 72/25.4, with fonts in these world units: the same as
             ' PageUnit Millimeter, but Mono's printer graphics place and size text right only this way.
             graphicsX.PageUnit = GraphicsUnit.Point
             graphicsX.ScaleTransform(72 / 25.4F, 72 / 25.4F)

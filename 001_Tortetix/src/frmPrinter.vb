@@ -257,10 +257,16 @@ Partial Public Class frmPrinter
 
             ' From here on, every coordinate and size given to G is in millimetres. Pen width is
             ' also applied in page units, so 0.35277778 is one point (25.4 / 72 mm).
-                        ' Millimetres as points scaled by 72/25.4, with fonts in these world units: the same as
-            ' PageUnit Millimeter, but Mono's printer graphics place and size text right only this way.
-            G.PageUnit = GraphicsUnit.Point
-            G.ScaleTransform(72 / 25.4F, 72 / 25.4F)
+            ' Millimetres as world units, with fonts in world units: the same as PageUnit Millimeter,
+            ' but Mono places and sizes text right only on points scaled to mm for a printer, and on
+            ' pixels scaled to mm for a preview.
+            If TypeOf PrintDocument1.PrintController Is PreviewPrintController Then
+                G.PageUnit = GraphicsUnit.Pixel
+                G.ScaleTransform(G.DpiX / 25.4F, G.DpiY / 25.4F)
+            Else
+                G.PageUnit = GraphicsUnit.Point
+                G.ScaleTransform(72 / 25.4F, 72 / 25.4F)
+            End If
             ' Retrieve the Margin Bounds.
             Dim marginBounds As RectangleF = e.MarginBounds
             ' Get the Printable Area.
