@@ -379,7 +379,7 @@ Partial Public Class frmPrinter
                 ' Positions are multiplied by 10, and control sizes go through PixelToCentimeter
                 ' and then times 10. This turns centimetres into the millimetre page unit.
                 If row("Fieldname") = "txtSpotting" Then
-                    rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), Math.Round(PixelToCentimeter(Label3.Width) * 10), Math.Round((PixelToCentimeter((Label3.Height))) * 10))
+                    rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), Math.Round(PixelToCentimeter(row("width")) * 10), Math.Round((PixelToCentimeter((Label3.Height))) * 10))
                 ElseIf row("Fieldname") = "txtBeneficiaryName" Then
                     rectCurrent = New Rectangle(chequerect.X + (row("horizontaldimension") * 10), chequerect.Y + (row("Verticaldimension") * 10), Math.Round(PixelToCentimeter(row("width")) * 10), Math.Round((PixelToCentimeter(Labelb.Height)) * 10))
 
