@@ -309,6 +309,8 @@ Partial Public Class frmMain
                 Dim frm As New frmBookPayable
                 frm.bReceivable = True
                 iNotebook = frm.startForm()
+                ' A picker closed without OK returns -1: no book, so nothing opens.
+                If iNotebook < 0 Then Exit Sub
             End If
             Dim fexist As Boolean = False
             For i As Integer = 0 To frmM.TabControl1.TabPages.Count - 1
