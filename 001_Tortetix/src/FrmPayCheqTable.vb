@@ -72,8 +72,8 @@ Public Class frmPayCheqTable
             ' or moving a column in the designer changes which column each flag hides. User drag
             ' reordering only changes DisplayIndex and does not affect these indexes.
             If Not bShowSignCheqTable Then DGVPayCheq.Columns(8).Visible = False
-            If Not bShowNameCostCenter Then DGVPayCheq.Columns(9).Visible = False
-            If Not bShowCodeCostCenter Then DGVPayCheq.Columns(10).Visible = False
+            If Not bShowNameCostCenter Then DGVPayCheq.Columns(10).Visible = False
+            If Not bShowCodeCostCenter Then DGVPayCheq.Columns(9).Visible = False
             If Not bShowIssuancedate Then DGVPayCheq.Columns(11).Visible = False
             If Not bShowExecutiondate Then DGVPayCheq.Columns(12).Visible = False
             If Not bShowCurrency Then DGVPayCheq.Columns("currency").Visible = False
@@ -309,14 +309,16 @@ Public Class frmPayCheqTable
 
 
             Dim frmP As New frmPayPrinter
+            ' payReport is shared with the payee report, so it is set again for this table.
+            payReport = False
             ' Column 7 is always left out of the printout. Columns 8 to 12 are hidden when their
             ' flag is True, and Load has already hidden them when it is False, so none of them
             ' reach the printer.
             DGVPayCheq.Columns(7).Visible = False
 
             If bShowSignCheqTable Then DGVPayCheq.Columns(8).Visible = False
-            If bShowNameCostCenter Then DGVPayCheq.Columns(9).Visible = False
-            If bShowCodeCostCenter Then DGVPayCheq.Columns(10).Visible = False
+            If bShowNameCostCenter Then DGVPayCheq.Columns(10).Visible = False
+            If bShowCodeCostCenter Then DGVPayCheq.Columns(9).Visible = False
             If bShowIssuancedate Then DGVPayCheq.Columns(11).Visible = False
             If bShowExecutiondate Then DGVPayCheq.Columns(12).Visible = False
             If Not bShowCurrency Then DGVPayCheq.Columns("currency").Visible = False
@@ -328,8 +330,8 @@ Public Class frmPayCheqTable
             DGVPayCheq.Columns(7).Visible = True
 
             If bShowSignCheqTable Then DGVPayCheq.Columns(8).Visible = True
-            If bShowNameCostCenter Then DGVPayCheq.Columns(9).Visible = True
-            If bShowCodeCostCenter Then DGVPayCheq.Columns(10).Visible = True
+            If bShowNameCostCenter Then DGVPayCheq.Columns(10).Visible = True
+            If bShowCodeCostCenter Then DGVPayCheq.Columns(9).Visible = True
             If bShowIssuancedate Then DGVPayCheq.Columns(11).Visible = True
             If bShowExecutiondate Then DGVPayCheq.Columns(12).Visible = True
             If Not bShowCurrency Then DGVPayCheq.Columns("currency").Visible = False
@@ -682,6 +684,7 @@ done:
                 ' a tab page.
                 frmR.TopLevel = False
                 frmR.bFromTaxDeclTables = True
+                payReport = False
                 ' Column lookup by name ignores case, so "ID" finds the designer's id column. The
                 ' id is read from the row of the first selected cell.
                 frmR.iID = CInt(DGVPayCheq.Rows(DGVPayCheq.SelectedCells.Item(0).RowIndex).Cells("ID").Value)

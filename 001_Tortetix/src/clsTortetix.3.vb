@@ -341,6 +341,8 @@ Partial Public Class clsTortetix
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("CostCenterID", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("name", GetType(String)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("currency", GetType(String)))
+                WithSeparateur.Columns.Add(New System.Data.DataColumn("issuedate", GetType(String)))
+                WithSeparateur.Columns.Add(New System.Data.DataColumn("implementeddate", GetType(String)))
 
                 For Each Line As DataRow In dtCheq.Rows
                     Dim oLine As DataRow
@@ -375,6 +377,8 @@ Partial Public Class clsTortetix
                     oLine.Item("CostCenterID") = Line("CostCenterID")
                     oLine.Item("name") = Line("name")
                     oLine.Item("currency") = Line("currency")
+                    oLine.Item("issuedate") = Line("issuedate")
+                    oLine.Item("implementeddate") = Line("implementeddate")
 
                     WithSeparateur.Rows.Add(oLine)
 

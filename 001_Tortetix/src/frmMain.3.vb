@@ -92,6 +92,7 @@ Partial Public Class frmMain
                     bMaaaTafqeet = False
                 End If
                 sFontName = dt.Rows(0).Item("FontName")
+                If Not IsDBNull(dt.Rows(0).Item("Symboltafqeet")) Then Symboltafqeet = dt.Rows(0).Item("Symboltafqeet")
                 If CInt(dt.Rows(0).Item("FullCurrencyName")) = 1 Then
                     bFullCurrencyName = True
                 Else

@@ -368,6 +368,8 @@ Public Class frmReportPayCheqTable
     Private Sub PrintTable()
         Try
             Dim frm As New frmPayPrinter
+            ' payReport is shared with the cheque tables, so it is set again for this report.
+            payReport = True
             Dim DGVCheq As New DataGridView
             Select Case TabControl1.SelectedIndex
                 Case 0
@@ -725,6 +727,7 @@ SearchDone:
                 ' adding a top-level form throws.
                 frmC.TopLevel = False
                 frmC.bFromTaxDeclTables = True
+                payReport = True
                 ' With FullRowSelect on and MultiSelect off, the first selected cell gives the
                 ' single selected row.
                 frmC.iID = CInt(DGVCheq.Rows(DGVCheq.SelectedCells(0).RowIndex).Cells(cColheader).Value)
