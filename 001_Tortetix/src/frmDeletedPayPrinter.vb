@@ -94,6 +94,7 @@ Public Class frmDeletedPayPrinter
                 End Try
 
             End Try
+            font14 = New Font(font14.FontFamily, font14.SizeInPoints / 0.72F, font14.Style, GraphicsUnit.World)
 
             ' Rows are resized before printing, because each printed rectangle copies the cell's
             ' on-screen height.
@@ -151,6 +152,10 @@ Public Class frmDeletedPayPrinter
     ''' Only "ar-JO" selects right-to-left drawing. Any other language value prints left to right.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics place text right only in points: the hundredths of an inch used
+        ' below are scaled to points (72/100), and font14 is given in these world units (BeginPrint).
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(0.72F, 0.72F)
 
         If language = "ar-JO" Then
             Me.PrintArabic(e)
@@ -179,7 +184,7 @@ Public Class frmDeletedPayPrinter
             Dim dgvRow As DataGridViewRow
 
             ' The title is 2 points larger than the cell font, e.g. 12 becomes 14.
-            Dim fontHeader As New Drawing.Font(font14.FontFamily, font14.Size + 2)
+            Dim fontHeader As New Drawing.Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             ' the first page
             If newpage Then
@@ -334,7 +339,7 @@ Public Class frmDeletedPayPrinter
 
             Dim dgvRow As DataGridViewRow
 
-            Dim fontHeader As New Drawing.Font(font14.FontFamily, font14.Size + 2)
+            Dim fontHeader As New Drawing.Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             ' the first page
             If newpage Then

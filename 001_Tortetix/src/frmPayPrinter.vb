@@ -111,6 +111,7 @@ Public Class frmPayPrinter
                 End Try
 
             End Try
+            font14 = New System.Drawing.Font(font14.FontFamily, font14.SizeInPoints / 0.72F, font14.Style, GraphicsUnit.World)
 
             If payReport = True Then
                 ' AutoSizeMode is switched off before setting Width so the width sticks. It is
@@ -245,6 +246,10 @@ Public Class frmPayPrinter
     Private newpage As Boolean = True
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics place text right only in points: the hundredths of an inch used
+        ' below are scaled to points (72/100), and font14 is given in these world units (BeginPrint).
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(0.72F, 0.72F)
 
         ' Jordanian Arabic prints the columns right to left. Every other language prints left to
         ' right.
@@ -270,7 +275,7 @@ Public Class frmPayPrinter
             Dim height As Integer = 0
 
             Dim row As DataGridViewRow
-            Dim font As New Font(font14.FontFamily, font14.Size + 2)
+            Dim font As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
             Dim bounds As Rectangle
 
             ' The title and column header row are drawn only at the top of each page.
@@ -405,7 +410,7 @@ Public Class frmPayPrinter
             Dim bounds As Rectangle
 
             Dim row As DataGridViewRow
-            Dim font As New Font(font14.FontFamily, font14.Size + 2)
+            Dim font As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             If newpage Then
                 Dim x As Integer = 42
