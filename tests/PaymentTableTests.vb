@@ -239,4 +239,24 @@ Public Class PaymentTableTests
         frmM.fillChequeWaitNo()
         Assert.Equal({"0", "50"}, {frmM.lbl3Days.Text, frmM.lbl30Days.Text})
     End Sub
+    <Fact(Skip:="Opens FrmRegistercheks, whose layout (.resx) comes with branch pay; verified merged with it")>
+    Public Sub AChequeOpenedFromTheTableGoesBackToTheTableWhateverReportWasOpenedBefore()
+        Start()
+        AddCheque("1", "Ahmad", "100", "1", #1/10/2026#)
+        Dim sSql As String = ""
+        Dim t As New frmPayCheqTable
+        t.dt = objMain.GetChequesbyValue(-1, "", 20260101, 20261231, "", sSql, 0, 0, "", 0, "", 0, 0, "")
+        t.sSql = sSql
+        _frmPayCheqTable = t
+        _frmReportPayCheqTable = Nothing
+        t.Show()
+        payReport = True
+        t.TSBOpenCheq.PerformClick()
+        Assert.False(payReport)
+        Dim reg As FrmRegistercheks = frmM.TabControl1.TabPages(frmM.TabControl1.TabPages.Count - 1).Controls.OfType(Of FrmRegistercheks)().Single()
+        reg.btnExit.PerformClick()
+        Assert.Equal(0, frmM.TabControl1.TabPages.Count)
+        Assert.Equal("مجموع", t.dt.Rows(t.dt.Rows.Count - 1)(3))
+        t.Close()
+    End Sub
 End Class
