@@ -1,5 +1,9 @@
 ' Stand-in for Excel's interop assembly (Microsoft.Office.Interop.Excel): Excel is a host program
-' that this machine lacks. Only the members the program calls.
+' that this machine lacks. Only the members the program calls, with no COM: the sheet keeps the
+' cells the program writes, and SaveAs writes them through ClosedXML to a real .xlsx (values, the
+' sheet's font, right-to-left, thin borders round the used range, fitted columns).
+Imports ClosedXML.Excel
+
 Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlLineStyle
@@ -95,6 +99,24 @@ Namespace Microsoft.Office.Interop.Excel
                           Optional ByVal ConflictResolution As Object = Nothing, Optional ByVal AddToMru As Object = Nothing,
                           Optional ByVal TextCodepage As Object = Nothing, Optional ByVal TextVisualLayout As Object = Nothing,
                           Optional ByVal Local As Object = Nothing)
+            Using book As New XLWorkbook
+                Dim ws As IXLWorksheet = book.Worksheets.Add("Sheet1")
+                ws.RightToLeft = _sheet.DisplayRightToLeft
+                If _sheet.Cells.Font.Name IsNot Nothing Then ws.Style.Font.FontName = _sheet.Cells.Font.Name
+                If _sheet.Cells.Font.Size IsNot Nothing Then ws.Style.Font.FontSize = CDbl(_sheet.Cells.Font.Size)
+                For Each cell As KeyValuePair(Of Long, Object) In _sheet.Values
+                    If cell.Value IsNot Nothing AndAlso Not IsDBNull(cell.Value) Then
+                        ws.Cell(CInt(cell.Key \ 100000), CInt(cell.Key Mod 100000)).Value = XLCellValue.FromObject(cell.Value, Globalization.CultureInfo.CurrentCulture)
+                    End If
+                Next
+                Dim used As IXLRange = ws.RangeUsed()
+                If used IsNot Nothing AndAlso _sheet.UsedRange.Borders.LineStyle IsNot Nothing Then
+                    used.Style.Border.OutsideBorder = XLBorderStyleValues.Thin
+                    used.Style.Border.InsideBorder = XLBorderStyleValues.Thin
+                End If
+                If _sheet.Cells.AutoFitted Then ws.Columns().AdjustToContents()
+                book.SaveAs(CStr(Filename))
+            End Using
         End Sub
     End Class
 
@@ -177,7 +199,10 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        Friend AutoFitted As Boolean
+
         Public Sub AutoFit()
+            AutoFitted = True
         End Sub
     End Class
 
