@@ -326,6 +326,9 @@ Public Class frmImportCheque
             ToolTip1.SetToolTip(Me.lblInfo, st)
             ' This set format overrides the "d" format from the designer.
             DGVSales.Columns(4).DefaultCellStyle.Format = "dd/MM/yyyy"
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVSales.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 44)
 
             DGVPayCheq.DataSource = objTools.GetBankExport(CountryValue)
             FillCurrencyRec()

@@ -255,6 +255,9 @@ Public Class frmImportPayableChq
             ' This overrides the designer's "d" format for the cheque date and issue date columns.
             Me.DGVSales.Columns(4).DefaultCellStyle.Format = "dd/MM/yyyy"
             Me.DGVSales.Columns(10).DefaultCellStyle.Format = "dd/MM/yyyy"
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVSales.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 44)
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

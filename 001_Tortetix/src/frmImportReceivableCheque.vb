@@ -306,6 +306,9 @@ Public Class frmImportReceivableCheque
             ' This format applies only to cells that hold date values; text dates are shown as
             ' read.
             DGVSales.Columns(4).DefaultCellStyle.Format = "dd/MM/yyyy"
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVSales.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 44)
 
             ' The same bank list fills DGVPayCheq, which btnDownload exports to Excel.
             DGVPayCheq.DataSource = objTools.GetBankExport(CountryValue)
