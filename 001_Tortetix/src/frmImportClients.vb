@@ -1,6 +1,6 @@
+''' <summary>
+''' frmImportPayees for client names (column A). The number column stays hidden: FrmClient reads
+''' only "Name".
+''' </summary>
 Public Class frmImportClients
-    Inherits Form
-    Public Function sStartForm() As DataGridView
-        Return Nothing
-    End Function
 End Class

@@ -1,6 +1,6 @@
+''' <summary>
+''' frmImportPayees for cost centres: names (column A) and numbers (column B), the number column
+''' named "CostCenterID" as FrmCostCenter reads it.
+''' </summary>
 Public Class frmImportCostCenter
-    Inherits Form
-    Public Function sStartForm() As DataGridView
-        Return Nothing
-    End Function
 End Class
