@@ -77,6 +77,16 @@ Public Class ExcelTests
                End Function
     End Function
 
+    ''' <summary>Presses Browse on an import form shown by sStartForm, once its own modal loop runs.</summary>
+    Private Shared Function Browses() As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim frm = TryCast(f, frmImportPayees)
+                   If frm Is Nothing Then Return False
+                   frm.BeginInvoke(New MethodInvoker(AddressOf frm.btnBrowse.PerformClick))
+                   Return True
+               End Function
+    End Function
+
     Private Shared Function Imported() As Func(Of Form, Boolean)
         Return Function(f)
                    Dim frm = TryCast(f, frmImportPayees)
@@ -150,5 +160,112 @@ Public Class ExcelTests
         frm2.Close()
         Assert.Equal(3.0, Cell(codes, 6, 1))
         Assert.Equal("بنك الاتحاد", Cell(codes, 6, 2))
+    End Sub
+    <Fact>
+    Public Sub ReceivedChequesImportWithTheirClientName()
+        Dim dir As String = Start()
+        Dim file As String = Sheet(dir,
+            {500301, 2, 1200, New Date(2026, 9, 10), "شركتنا", "ثمن بضاعة", Nothing, Nothing, "عمان", "خالد", Nothing, "خالد سعيد"},
+            {500302, "بنك الاتحاد", 800.25, New Date(2026, 9, 25), "شركتنا", "دفعة"})
+        Dim frm As New frmImportReceivableCheque
+        frm.Show()
+        Using New Answers(FileIs(file), Validated(), Closes(Of frmMessage)())
+            frm.btnBrowse.PerformClick()
+            frm.btnValidate.PerformClick()
+            frm.btnOk.PerformClick()
+        End Using
+        Dim dt As DataTable = objMain.GetDataTable("select ChequeNo, bankid, Amount, ClientName from ReceivableCheques order by id")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal("خالد سعيد", dt.Rows(0)("ClientName"))
+        Assert.Equal(3, CInt(dt.Rows(1)("bankid")))
+        Assert.Equal(800.25, CDbl(dt.Rows(1)("Amount")))
+    End Sub
+
+    <Fact>
+    Public Sub OlderReceiptChequesImportWithKeepingAndIssueDate()
+        Dim dir As String = Start()
+        Dim file As String = Sheet(dir,
+            {700401, "البنك العربي", 450, New Date(2026, 10, 5), "عمر حسن", "ثمن بضاعة", Nothing, Nothing, 1, New Date(2026, 6, 1)},
+            {700402, 3, 620, New Date(2026, 10, 12), "ليلى أحمد", "دفعة", "x", "للمستفيد الأول", 2})
+        Dim frm As New frmImportPayableChq
+        frm.Show()
+        Using New Answers(FileIs(file), Validated(), Closes(Of frmMessage)())
+            frm.btnBrowse.PerformClick()
+            frm.btnValidate.PerformClick()
+            frm.btnOk.PerformClick()
+        End Using
+        Dim dt As DataTable = objMain.GetDataTable("select ChqNo, bankid, ClientName, ChqKeeping, DateIssued, ChqCrossing from PayableCheques order by id")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal(20260601, CInt(dt.Rows(0)("DateIssued")))
+        Assert.Equal(3, CInt(dt.Rows(1)("bankid")))
+        Assert.Equal(2, CInt(dt.Rows(1)("ChqKeeping")))
+        Assert.True(CBool(dt.Rows(1)("ChqCrossing")))
+    End Sub
+
+    <Fact>
+    Public Sub PayeesClientsAndCostCentresComeInAsTheirCallersReadThem()
+        Dim dir As String = Start()
+        Using New Answers(Browses(), FileIs(Sheet(dir, {"شركة الفجر", "P-11"}, {"مؤسسة الرواد", 12})), Imported())
+            frmM.TSMIImportPayeesName.PerformClick()
+        End Using
+        Dim dt As DataTable = objMain.GetPayees()
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal("12", dt.Rows(1)("PayeeID").ToString)
+
+        Dim grid As DataGridView
+        Using New Answers(Browses(), FileIs(Sheet(dir, {"الإدارة", "CC-1"})), Imported())
+            grid = New frmImportCostCenter().sStartForm()
+        End Using
+        Assert.Equal("CC-1", grid.Rows(0).Cells("CostCenterID").Value)
+        Using New Answers(Browses(), FileIs(Sheet(dir, {"عميل أول"})), Imported())
+            grid = New frmImportClients().sStartForm()
+        End Using
+        Assert.Equal("عميل أول", grid.Rows(0).Cells("Name").Value)
+    End Sub
+
+    <Fact>
+    Public Sub AClosedImportFormGivesNoGrid()
+        Start()
+        Using New Answers(Closes(Of frmImportClients)())
+            Assert.Null(New frmImportClients().sStartForm())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadingStopsAtTheFirstEmptyRowAndTheFreeLimitIs150Rows()
+        Dim dir As String = Start()
+        Dim rows As New List(Of Object())
+        For i As Integer = 1 To 151
+            rows.Add({"اسم " & i, i})
+        Next
+        Dim frm As New frmImportPayees
+        frm.Show()
+        Using a As New Answers(FileIs(Sheet(dir, {"أ", 1}, {"ب", 2}, {Nothing, 3}, {"د", 4})), FileIs(Sheet(dir, rows.ToArray())))
+            frm.btnBrowse.PerformClick()
+            Assert.Equal(2, frm.DGVSales.Rows.Count)
+            frm.btnBrowse.PerformClick()
+            Assert.Equal(0, frm.DGVSales.Rows.Count)
+            Assert.Equal(1, a.MessageBoxes)
+        End Using
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnExportWritesTheGridsVisibleColumnsFromB4()
+        Dim dir As String = Start()
+        Dim frm As New frmMonthlyCustomerAnalysis
+        frm.DGVPayCheq.Rows.Add(1, "خالد سعيد", 100, 200, 300, 0, 0, 50.5)
+        frm.DGVPayCheq.Rows.Add(2, "منى علي", 0, 10, 0, 0, 0, 0)
+        frm.DGVPayCheq.Columns(3).Visible = False
+        Dim file As String = Path.Combine(dir, "analysis.xlsx")
+        Using New Answers(FileIs(file))
+            frm.TSBToExcel.PerformClick()
+        End Using
+        Dim ws As ExcelWorksheet = ExcelFile.Load(file).Worksheets(0)
+        Assert.Equal(frm.DGVPayCheq.Columns(1).HeaderText, ws.Rows(3).Cells(1).Value)
+        Assert.Equal(frm.DGVPayCheq.Columns(4).HeaderText, ws.Rows(3).Cells(3).Value)
+        Assert.Equal("منى علي", ws.Rows(5).Cells(1).Value)
+        Assert.Equal(frm.DGVPayCheq.Rows(0).Cells(7).Value, ws.Rows(4).Cells(6).Value)
+        Assert.Null(ws.Rows(4).Cells(7).Value)
     End Sub
 End Class
