@@ -345,7 +345,7 @@ Partial Public Class frmMain
                 Dim client As New WebClient()
 
                 sDownloadZipPath = IO.Path.GetTempPath() & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".zip"
-                Dim sPath As String = "203.0.113.10/download/app_web1.zip"
+                Dim sPath As String = My.Settings.UpdateServer & "/download/app_web1.zip"
                 Try
 
                     Dim request As FtpWebRequest = WebRequest.Create("ftp://" & sPath)
@@ -384,6 +384,9 @@ Partial Public Class frmMain
                         fs.Close()
                         response.Close()
                     Catch
+                        ' Neither server gave the update: stop here, with the program still running.
+                        waitForm.Close()
+                        Throw
                     End Try
 
                 End Try
