@@ -66,21 +66,39 @@ Public Class WebTests
         Return objMain.GetDataTable("select * from schema").Rows(0)
     End Function
 
-    <Fact>
-    Public Sub LicenceLabelAsksTheLicenceServerWhichRefusesAndTheTrialDecides()
-        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\CyroVia\Tortetix").DeleteValue("DateID", False)
-        Assert.True(CheckValidLicence())
+    ' Clicks the licence label, as a user with an email stored; returns what it then reads.
+    Private Function ClickLicenceLabel() As String
         StoreCustomer()
         Using frm As New frmMain
             frmM = frm
             frm.lblActivateDate.PerformClick()
+            frmM = Nothing
             Assert.Equal(1, CInt(Schema()("FollowUp")))
-            Assert.True(bActiveDemo)
-            Assert.Equal(7, iDateValidUntil)
-            Assert.Contains("7", frm.lblActivateDate.Text)
+            ' A refusal is no error: an unreachable server would have been logged.
+            Assert.False(File.Exists(Path.Combine(dir, "ErrorLog.txt")))
+            Return frm.lblActivateDate.Text
         End Using
-        ' A refusal is no error: an unreachable server would have been logged.
-        Assert.False(File.Exists(Path.Combine(dir, "ErrorLog.txt")))
+    End Function
+
+    <Fact>
+    Public Sub LicenceLabelAsksTheLicenceServerWhichRefusesAndTheTrialDecides()
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\CyroVia\Tortetix").DeleteValue("DateID", False)
+        Assert.True(CheckValidLicence())
+        Assert.Equal(ResCheque.GetString("TrialVersionfor") & " 7 " & ResCheque.GetString("Days"), ClickLicenceLabel())
+        Assert.True(bActiveDemo)
+    End Sub
+
+    <Fact>
+    Public Sub ARefusedLicenceCheckLeavesAnEndedTrialEnded()
+        ' A trial begun ten days ago (Mono reads the file's creation date as its last write).
+        Dim began As Date = Today.AddDays(-10)
+        File.WriteAllText(Path.Combine(dir, "Read Me.txt"), "")
+        File.SetLastWriteTime(Path.Combine(dir, "Read Me.txt"), began)
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroVia\Tortetix", "DateID", CInt(began.ToString("yyyyMMdd")) - 19000000)
+        iDateValidUntil = 0   ' as the program starts
+        Assert.Equal(ResCheque.GetString("ExpiredVersion"), ClickLicenceLabel())
+        Assert.False(bActiveDemo)
+        Assert.Equal(0, iDateValidUntil)
     End Sub
 
     Private Function SendRequest(button As String) As FrmActivatePay
