@@ -5,7 +5,8 @@
 -- the forms select them with ComboBox.SelectedValue, which Mono matches with Equals (Int64 never
 -- equals Integer).
 CREATE TABLE country (id INT PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT);
-CREATE TABLE bankrec (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT, mainbank INTEGER, chequeimageid INT);
+-- bankrec has its Arabic name second: frmPrintMultiCheque adds its blank bank row by position.
+CREATE TABLE bankrec (id INT PRIMARY KEY, ar_name TEXT, en_name TEXT, fr_name TEXT, countryid INT, mainbank INTEGER, chequeimageid INT);
 CREATE TABLE bankcatch (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT);
 CREATE TABLE currencyRec (id INT PRIMARY KEY, countryid INT, ar_name TEXT, en_name TEXT, fr_name TEXT, abbreviation TEXT, Installed TEXT, parts INTEGER, ar_parts TEXT, en_parts TEXT, fr_parts TEXT);
 CREATE TABLE chequeimages (id INT PRIMARY KEY, image BLOB, width REAL, height REAL);
@@ -19,7 +20,7 @@ INSERT INTO country VALUES
   (2, 'السعودية', 'Saudi Arabia', 'Arabie saoudite'),
   (3, 'الإمارات', 'United Arab Emirates', 'Émirats arabes unis');
 
-INSERT INTO bankrec VALUES
+INSERT INTO bankrec (id, countryid, ar_name, en_name, fr_name, mainbank, chequeimageid) VALUES
   (1, 1, 'البنك العربي', 'Arab Bank', 'Banque arabe', 1, 1),
   (2, 1, 'بنك الإسكان', 'Housing Bank', 'Banque de l''habitat', 2, 2),
   (3, 1, 'بنك الاتحاد', 'Bank al Etihad', 'Banque al Etihad', 3, 3),

@@ -159,6 +159,19 @@ Module Module1
     Public startDate As Integer
 
     ''' <summary>
+    ''' Sizes the grid's rows as AutoResizeRows does, and never lower than one line of each row's font
+    ''' and padding: Mono's AutoResizeRows leaves the padding out, and draws no text in a row too
+    ''' low for it.
+    ''' </summary>
+    Public Sub FitRowHeights(ByVal dgv As DataGridView)
+        dgv.AutoResizeRows()
+        For Each row As DataGridViewRow In dgv.Rows
+            Dim h As Integer = TextRenderer.MeasureText("Ag عب", row.InheritedStyle.Font).Height + row.InheritedStyle.Padding.Vertical + 4
+            If row.Height < h Then row.Height = h
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The message box comes first, so the log is written only after the user closes it. Err is
     ''' appended as given, with no separator added.
     ''' </summary>
@@ -1613,23 +1626,23 @@ Err_ConvertirEnText:
 
             If Not needbackup Then
                 If bMultiDb Then
-                    Dim dirInfo = New DirectoryInfo(My.Application.Info.DirectoryPath)
+                    Dim dirInfo = New DirectoryInfo(GetDataBasePath())
                     Dim zip As New ZipFile(My.Application.Info.DirectoryPath)
-                    ' Multi-database mode archives every .db in the application folder except
+                    ' Multi-database mode archives every .db in the database folder except
                     ' Config.db, at the archive root, into a zip named yyyyMMdd.zip.
                     For Each fInfo As FileInfo In dirInfo.GetFiles("*.db")
                         If fInfo.Name = "Config.db" Then
                             Continue For
                         End If
-                        zip.AddFile(fInfo.Name, "")
+                        zip.AddFile(fInfo.FullName, "")
                     Next
                     zip.Save(sBackupPath + "\" + Now.ToString("yyyyMMdd") + ".zip")
                 Else
                     Dim zip As New ZipFile(My.Application.Info.DirectoryPath)
                     ' Single mode names the zip after sCurrentDBName without ".db" plus the date,
-                    ' but the file archived is always sClientDB.
+                    ' but the file archived is always sClientDB, from the database folder.
                     Dim db = sCurrentDBName
-                    zip.AddFile(sClientDB)
+                    zip.AddFile(GetDataBasePath() & "\" & sClientDB, "")
                     zip.Save(sBackupPath + "\" + db.Replace(".db", "") + "_" + Now.ToString("yyyyMMdd") + ".zip")
                 End If
             End If
