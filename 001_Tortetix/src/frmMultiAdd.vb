@@ -74,6 +74,9 @@ Public Class frmMultiAdd
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            ' The columns are added before the first FillGrid binds the grid to dtChq: the grid takes
+            ' its columns from that first binding.
+            addCol()
             cmbDist.SelectedIndex = 0
             cmbBankName.ValueMember = "id"
 
@@ -92,7 +95,9 @@ Public Class frmMultiAdd
             Dim sPlace As String = Module1.sPlace
             cmbBankName.DataSource = dt2
             If cmbBankName.Items.Count > 0 And Not String.IsNullOrEmpty(sBankvalue) Then
-                cmbBankName.SelectedValue = sBankvalue
+                ' The bound ids are Integers and Mono matches SelectedValue with Equals, so the ids
+                ' kept as text are converted.
+                cmbBankName.SelectedValue = CInt(sBankvalue)
             End If
 
 
@@ -144,8 +149,6 @@ Public Class frmMultiAdd
             End If
 
 
-            ' addCol must run before FillGrid adds rows by column name.
-            addCol()
             FillGrid()
             FillCurrencyRec()
 
@@ -187,7 +190,7 @@ Public Class frmMultiAdd
             dt = objMain.GetConfigDefualtByKey("MultiAddBank")
             If dt.Rows.Count > 0 Then
                 If Not dt.Rows(0).Item("Value").ToString = "" Then
-                    cmbBankName.SelectedValue = dt.Rows(0).Item("Value").ToString
+                    cmbBankName.SelectedValue = CInt(dt.Rows(0).Item("Value"))
 
                 End If
             End If
