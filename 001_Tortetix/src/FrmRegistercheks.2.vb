@@ -671,11 +671,10 @@ Partial Public Class FrmRegistercheks
                 tip.lblMessage.Text = "تمت العملية بنجاح "
                 tip.ShowDialog()
             End If
-            ' The table is reloaded so that browsing includes the saved cheque. The notes are then
-            ' read back from row iCount of the new table.
+            ' The table is reloaded so that browsing includes the saved cheque. sNotes already holds
+            ' the saved notes (after an Add, row iCount is the cheque viewed before).
             dt = objMain.GetCheques(iNotebook)
             If Not String.IsNullOrEmpty(sNotes) Then
-                sNotes = CStr(dt.Rows(iCount)("Notes"))
                 ' A red Notes button signals that this cheque has notes.
                 btnNotes.BackColor = Color.Red
             Else

@@ -600,16 +600,21 @@ Partial Public Class FrmRegistercheks
     End Function
 
     ''' <summary>
-    ''' Paints the crossing strokes onto the cheque bitmap when CkBUnderline is checked, along
-    ''' line1 and line2 as SetFieldPrperties has just placed them for the field; the crossing text
-    ''' sKey is shown by txtUnderlinecheck2.
+    ''' Paints the crossing text onto the cheque bitmap where SetFieldPrperties has just placed
+    ''' txtUnderlinecheck2, in its font, colour and alignment; the crossing strokes are drawn by
+    ''' PBCheque_Paint, as they follow the displacement chosen through changelocation.
     ''' </summary>
     Private Sub addValuetoChecque(ByVal bmp As Bitmap, ByVal sKey As String, ByVal b As Boolean, ByVal fieldName As String)
-        If CkBUnderline.Checked = False Then Exit Sub
+        If String.IsNullOrEmpty(sKey) Then Exit Sub
+        Dim sf As New StringFormat With {.LineAlignment = StringAlignment.Center}
+        Select Case txtUnderlinecheck2.TextAlign
+            Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter
+                sf.Alignment = StringAlignment.Center
+            Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight
+                sf.Alignment = StringAlignment.Far
+        End Select
         Using g As Graphics = Graphics.FromImage(bmp)
-            Dim MyPen As New Pen(Color.FromName(sFontNameColor), 2)
-            g.DrawLine(MyPen, line1Start, line1End)
-            g.DrawLine(MyPen, line2Start, line2End)
+            g.DrawString(sKey, txtUnderlinecheck2.Font, New SolidBrush(txtUnderlinecheck2.ForeColor), New RectangleF(txtUnderlinecheck2.Left - PBCheque.Left, txtUnderlinecheck2.Top - PBCheque.Top, txtUnderlinecheck2.Width, txtUnderlinecheck2.Height), sf)
         End Using
     End Sub
 

@@ -125,9 +125,11 @@ Partial Public Class FrmRegistercheks
 
             txtCurrency2.Visible = False
             tslNote.Text = ResCheque.GetString("tslNote")
-            ' Under Mono a ToolStripTextBox is only as wide as its text; keep the cheque number box
-            ' at its designed width.
-            txtChequeNo.TextBox.MinimumSize = New Size(110, 0)
+            ' Under Mono a ToolStripTextBox is only as wide as its text; keep the cheque number and
+            ' layout boxes at their designed widths.
+            For Each t As ToolStripTextBox In New ToolStripTextBox() {txtChequeNo, txtfontsize, txthorizontaldimension, txtVerticaldimension, txtwidth}
+                t.TextBox.MinimumSize = New Size(If(t Is txtChequeNo, 110, 45), 0)
+            Next
             ' Keep this order. FillData sets SelectedIndex straight from the stored ChequeStatus,
             ' so stored values 0 to 3 map to pending, paid, the third status and cancelled.
             cmbChequeStatus.ComboBox.Items.Clear()

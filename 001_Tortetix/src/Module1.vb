@@ -166,9 +166,9 @@ Module Module1
     Public Sub FitRowHeights(ByVal dgv As DataGridView)
         dgv.AutoResizeRows()
         For Each row As DataGridViewRow In dgv.Rows
-            ' Mono leaves the inherited font out when the grid's RowsDefaultCellStyle has none.
-            Dim style As DataGridViewCellStyle = If(row.InheritedStyle.Font Is Nothing, dgv.DefaultCellStyle, row.InheritedStyle)
-            Dim h As Integer = TextRenderer.MeasureText("Ag عب", If(style.Font, dgv.Font)).Height + style.Padding.Vertical + 4
+            ' A cell's style: Mono gives the row's own InheritedStyle no font and no padding.
+            Dim style As DataGridViewCellStyle = row.Cells(0).InheritedStyle
+            Dim h As Integer = TextRenderer.MeasureText("Ag عب", style.Font).Height + style.Padding.Vertical + 4
             If row.Height < h Then row.Height = h
         Next
     End Sub
