@@ -165,9 +165,10 @@ Module Module1
     ''' </summary>
     Public Sub FitRowHeights(ByVal dgv As DataGridView)
         dgv.AutoResizeRows()
-        For Each row As DataGridViewRow In dgv.Rows
-            Dim h As Integer = TextRenderer.MeasureText("Ag عب", row.InheritedStyle.Font).Height + row.InheritedStyle.Padding.Vertical + 4
-            If row.Height < h Then row.Height = h
+        For i As Integer = 0 To dgv.Rows.Count - 1
+            Dim style As DataGridViewCellStyle = dgv.Rows(i).InheritedStyle
+            Dim h As Integer = TextRenderer.MeasureText("Ag عب", If(style.Font, dgv.Font)).Height + style.Padding.Vertical + 4
+            If dgv.Rows(i).Height < h Then dgv.Rows(i).Height = h
         Next
     End Sub
 

@@ -33,9 +33,6 @@ Public Class frmBookPayable
 
     Private Sub frmBook_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
-            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
-            ' MinimumHeight, so rows are kept tall enough here.
-            AddHandler DGVBook.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 34)
             fillGrid()
             ' Rows(0) throws on an empty grid; the error is only logged, and the level check below
             ' is skipped, though btnadd_Click checks again.
