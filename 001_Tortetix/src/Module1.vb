@@ -166,7 +166,8 @@ Module Module1
     Public Sub FitRowHeights(ByVal dgv As DataGridView)
         dgv.AutoResizeRows()
         For i As Integer = 0 To dgv.Rows.Count - 1
-            Dim style As DataGridViewCellStyle = dgv.Rows(i).InheritedStyle
+            ' A cell's style: Mono leaves the row's own InheritedStyle without the rows' font and padding.
+            Dim style As DataGridViewCellStyle = dgv.Rows(i).Cells(0).InheritedStyle
             Dim h As Integer = TextRenderer.MeasureText("Ag عب", If(style.Font, dgv.Font)).Height + style.Padding.Vertical + 4
             If dgv.Rows(i).Height < h Then dgv.Rows(i).Height = h
         Next
