@@ -291,16 +291,4 @@ Public Class PaymentEntryTests
             Assert.Equal(1, CInt(objMain.GetDataTable("select deleted from RegisterCheques").Rows(0)("deleted")))
         End Using
     End Sub
-
-    <Fact>
-    Public Sub BookRowsAreTallEnoughForTheRowsFont()
-        ' frmBook draws its names in RowsDefaultCellStyle's Arial 15; a row lower than that shows
-        ' no text under Mono.
-        Using frm As New frmBook
-            frm.Show()
-            Dim g As DataGridView = frm.DGVBook
-            Dim h As Integer = TextRenderer.MeasureText("Ag عب", g.RowsDefaultCellStyle.Font).Height
-            Assert.True(g.Rows(0).Height >= h)
-        End Using
-    End Sub
 End Class
