@@ -239,7 +239,7 @@ Public Class PaymentTableTests
         frmM.fillChequeWaitNo()
         Assert.Equal({"0", "50"}, {frmM.lbl3Days.Text, frmM.lbl30Days.Text})
     End Sub
-    <Fact(Skip:="Opens FrmRegistercheks, whose layout (.resx) comes with branch pay; verified merged with it")>
+    <Fact>
     Public Sub AChequeOpenedFromTheTableGoesBackToTheTableWhateverReportWasOpenedBefore()
         Start()
         AddCheque("1", "Ahmad", "100", "1", #1/10/2026#)
