@@ -120,6 +120,7 @@ Partial Public Class frmMain
             If (oDtNb.Rows.Count > 1) Then
                 Dim FrmDfPayableBook As New frmBookPayable
                 oNB = FrmDfPayableBook.startForm()
+                If oNB < 0 Then Exit Sub
             End If
 
             Dim bFind As Boolean = False

@@ -307,7 +307,7 @@ Public Class frmpayablecheque
             If payReport Then
                 _frmReportPayableCheqTable.RefreshDGV()
             Else
-                _frmReportPayableCheqTable.RefreshDGV()
+                _frmPayableCheqTable.RefreshDGV()
             End If
 
         Else
@@ -523,8 +523,9 @@ Public Class frmpayablecheque
             End If
 
             ' The notebook is reloaded after every save, so dt reflects the stored rows before the
-            ' notes lookup below.
+            ' notes lookup below. A new cheque is the last row, so iCount moves to it.
             dt = objMain.GetpayableCheques(iNotebook)
+            If BAdd Then iCount = dt.Rows.Count - 1
             If Not String.IsNullOrEmpty(sNotes) Then
                 sNotes = dt.Rows.Item(iCount)("Notes")
                 btnNotes.BackColor = Color.Red
