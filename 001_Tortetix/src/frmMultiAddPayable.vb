@@ -78,10 +78,10 @@ Public Class frmMultiAddPayable
                 cmbkeeping.SelectedIndex = 0
             End If
 
-            ' Setting the text raises FillGrid before addCol has run; with no total or count
-            ' entered nothing is drawn, so the order holds.
-            txtChequeNo.Text = objMain.GetNextPayableChqNo(cmbBankName.SelectedValue)
+            ' The columns are added before setting the text raises FillGrid, which binds the
+            ' grid to dtChq; the grid then takes its columns from that first binding.
             addCol()
+            txtChequeNo.Text = objMain.GetNextPayableChqNo(cmbBankName.SelectedValue)
             FillGrid()
 
             ' These assignments raise the TextChanged handlers, which rebuild the preview.
