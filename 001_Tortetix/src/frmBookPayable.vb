@@ -33,6 +33,9 @@ Public Class frmBookPayable
 
     Private Sub frmBook_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVBook.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 34)
             fillGrid()
             ' Rows(0) throws on an empty grid; the error is only logged, and the level check below
             ' is skipped, though btnadd_Click checks again.
@@ -103,7 +106,7 @@ Public Class frmBookPayable
             DGVBook.DataSource = btable
             ' Clears the selection binding may leave; Load then selects the first row itself.
             DGVBook.ClearSelection()
-            DGVBook.AutoResizeRows()
+            FitRowHeights(DGVBook)
             DGVBook.Refresh()
         Catch ex As Exception
             Throw ex
@@ -156,8 +159,8 @@ Public Class frmBookPayable
                 Exit Sub
 
             End If
-            ' Any cheque rows under this book block the delete.
-            If objMain.GetpayableCheques(DGVBook.Rows(irow).Cells(0).Value).Rows.Count > 0 Then
+            ' Any cheque rows under this book (received cheques when bReceivable) block the delete.
+            If If(bReceivable, objMain.GetReceivableCheques(DGVBook.Rows(irow).Cells(0).Value), objMain.GetpayableCheques(DGVBook.Rows(irow).Cells(0).Value)).Rows.Count > 0 Then
                 MessageBox.Show("لا يمكن حذف دفتر مدخل عليه شيكات")
                 Exit Sub
             End If

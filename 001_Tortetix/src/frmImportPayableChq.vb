@@ -190,7 +190,7 @@ Public Class frmImportPayableChq
                             End Try
 
                         Next
-                        Call DGVSales.AutoResizeRows()
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
                         ' The row limit is only detected by matching this exact message text,
@@ -255,6 +255,9 @@ Public Class frmImportPayableChq
             ' This overrides the designer's "d" format for the cheque date and issue date columns.
             Me.DGVSales.Columns(4).DefaultCellStyle.Format = "dd/MM/yyyy"
             Me.DGVSales.Columns(10).DefaultCellStyle.Format = "dd/MM/yyyy"
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVSales.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 44)
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -271,7 +274,7 @@ Public Class frmImportPayableChq
                     For i = 0 To DGVSales.Rows.Count - 1
                         DGVSales.Rows(i).Cells(0).Value = i + 1
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

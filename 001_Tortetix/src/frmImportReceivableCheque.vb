@@ -193,7 +193,7 @@ Public Class frmImportReceivableCheque
 
                         Next
 
-                        DGVSales.AutoResizeRows()
+                        FitRowHeights(DGVSales)
                         DGVSales.Refresh()
 
                     Catch ex As Exception
@@ -306,6 +306,9 @@ Public Class frmImportReceivableCheque
             ' This format applies only to cells that hold date values; text dates are shown as
             ' read.
             DGVSales.Columns(4).DefaultCellStyle.Format = "dd/MM/yyyy"
+            ' Under Mono, AutoResizeRows makes rows too short to draw their (Arabic) text and ignores
+            ' MinimumHeight, so rows are kept tall enough here.
+            AddHandler DGVSales.RowHeightChanged, Sub(s As Object, ev As DataGridViewRowEventArgs) ev.Row.Height = Math.Max(ev.Row.Height, 44)
 
             ' The same bank list fills DGVPayCheq, which btnDownload exports to Excel.
             DGVPayCheq.DataSource = objTools.GetBankExport(CountryValue)
@@ -324,7 +327,7 @@ Public Class frmImportReceivableCheque
                     For i As Integer = 0 To DGVSales.Rows.Count - 1
                         DGVSales.Rows(i).Cells(0).Value = i + 1
                     Next
-                    DGVSales.AutoResizeRows()
+                    FitRowHeights(DGVSales)
                     DGVSales.Refresh()
                 End If
             End If

@@ -10,6 +10,10 @@ Public Class frmPayPrinter
     Public DGVPayCheq As New DataGridView
     Private dtFontColorOptions As New DataTable
     Public bPayable As Boolean
+    ''' <summary>
+    ''' Set by the received-cheque table and report, whose font button saves ReceivableCheqTableFont.
+    ''' </summary>
+    Public bReceivable As Boolean
     Public sHeader As String
     Public sSource As String
     Dim dgvWidth As Integer
@@ -35,6 +39,7 @@ Public Class frmPayPrinter
             'SET FONT  ON TABLE FROM XML FILE
 
             dtFontColorOptions = objMain.GetPayCheqTableFont
+            If bReceivable Then dtFontColorOptions = objMain.GetReceivableCheqTableFont
 
             ' An explicit header from the caller wins. Otherwise the resource title is chosen by
             ' bPayable.
@@ -111,6 +116,7 @@ Public Class frmPayPrinter
                 End Try
 
             End Try
+            font14 = New System.Drawing.Font(font14.FontFamily, font14.SizeInPoints / 0.72F, font14.Style, GraphicsUnit.World)
 
             If payReport = True Then
                 ' AutoSizeMode is switched off before setting Width so the width sticks. It is
@@ -128,7 +134,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             Else
                 DGVPayCheq.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -157,7 +163,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                 End If
             End If
-            DGVPayCheq.AutoResizeRows()
+            FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
 
 
@@ -199,7 +205,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             Else
                 ' Restores the screen widths for the table layout.
@@ -226,7 +232,7 @@ Public Class frmPayPrinter
                 If payReport = False Then
                     DGVPayCheq.Columns(6).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
-                DGVPayCheq.AutoResizeRows()
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
             ' Closing here ends the dialog once the print job finishes.
@@ -245,6 +251,10 @@ Public Class frmPayPrinter
     Private newpage As Boolean = True
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics place text right only in points: the hundredths of an inch used
+        ' below are scaled to points (72/100), and font14 is given in these world units (BeginPrint).
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(0.72F, 0.72F)
 
         ' Jordanian Arabic prints the columns right to left. Every other language prints left to
         ' right.
@@ -270,7 +280,7 @@ Public Class frmPayPrinter
             Dim height As Integer = 0
 
             Dim row As DataGridViewRow
-            Dim font As New Font(font14.FontFamily, font14.Size + 2)
+            Dim font As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
             Dim bounds As Rectangle
 
             ' The title and column header row are drawn only at the top of each page.
@@ -405,7 +415,7 @@ Public Class frmPayPrinter
             Dim bounds As Rectangle
 
             Dim row As DataGridViewRow
-            Dim font As New Font(font14.FontFamily, font14.Size + 2)
+            Dim font As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             If newpage Then
                 Dim x As Integer = 42

@@ -295,13 +295,13 @@ Public Class frmReportReceivableCheqTable
 
     Private Sub ReadFontColorOptions()
         Try
-            DGVCheqPending.AutoResizeRows()
+            FitRowHeights(DGVCheqPending)
             DGVCheqPending.Refresh()
-            DGVCheqPayed.AutoResizeRows()
+            FitRowHeights(DGVCheqPayed)
             DGVCheqPayed.Refresh()
-            DGVCheqMogir.AutoResizeRows()
+            FitRowHeights(DGVCheqMogir)
             DGVCheqMogir.Refresh()
-            DGVCheqCanceled.AutoResizeRows()
+            FitRowHeights(DGVCheqCanceled)
             DGVCheqCanceled.Refresh()
 
         Catch ex As Exception
@@ -372,6 +372,7 @@ Public Class frmReportReceivableCheqTable
             ' Keep this in step with the label text set in Load.
             x.sHeader = " شيكات عميل  " & sPayeeName
             x.sSource = "ReportPayable"
+            x.bReceivable = True
             x.ShowDialog()
 
         Catch ex As Exception
