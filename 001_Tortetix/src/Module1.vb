@@ -166,7 +166,10 @@ Module Module1
     Public Sub FitRowHeights(ByVal dgv As DataGridView)
         dgv.AutoResizeRows()
         For Each row As DataGridViewRow In dgv.Rows
-            Dim h As Integer = TextRenderer.MeasureText("Ag عب", row.InheritedStyle.Font).Height + row.InheritedStyle.Padding.Vertical + 4
+            ' Under Mono a row's own inherited style may lack the grid's cell font and padding; its
+            ' first cell's style has them.
+            Dim st As DataGridViewCellStyle = If(row.Cells.Count > 0, row.Cells(0).InheritedStyle, row.InheritedStyle)
+            Dim h As Integer = TextRenderer.MeasureText("Ag عب", st.Font).Height + st.Padding.Vertical + 4
             If row.Height < h Then row.Height = h
         Next
     End Sub
