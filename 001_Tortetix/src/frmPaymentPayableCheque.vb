@@ -149,7 +149,7 @@ Public Class frmPaymentPayableCheque
     Private Sub ReadFontColorOptions()
         Try
             If Not bLoad Then
-                DGVPayCheq.AutoResizeRows(DataGridViewAutoSizeRowsMode.AllCells)
+                FitRowHeights(DGVPayCheq)
                 DGVPayCheq.Refresh()
             End If
         Catch ex As Exception
