@@ -1237,6 +1237,15 @@ Public Class frmReceiptVouchers
         End Try
     End Sub
 
+    Private Sub DGVPayVoucher_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DGVPayVoucher.CellFormatting
+        ' Mono's combo cell formats its value (the bank id), not the bank name that the grid shows
+        ' and saverecord saves as FormattedValue: the name is looked up in the column's banks here.
+        Dim col = TryCast(DGVPayVoucher.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If col Is Nothing OrElse Not IsNumeric(e.Value) Then Return
+        Dim rows() As DataRow = CType(col.DataSource, DataTable).Select(col.ValueMember & "=" & e.Value.ToString)
+        If rows.Length > 0 Then e.Value = rows(0)(col.DisplayMember) : e.FormattingApplied = True
+    End Sub
+
     Private Sub txtAmount_Leave(sender As Object, e As EventArgs) Handles txtAmount.Leave
         addcommatonumber()
     End Sub
