@@ -142,6 +142,19 @@ Public Class OldReceiptTests
     End Sub
 
     <Fact>
+    Public Sub AVoucherChequeRowShowsTheBankNameThatTheVoucherSaves()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        Dim f As New frmReceiptVouchers
+        f.Show()
+        ' Multi-add hands the bank over as its id (bankid Long); saverecord stores FormattedValue.
+        Dim k = f.DGVPayVoucher.Rows.Add
+        f.DGVPayVoucher.Rows(k).Cells("BankName").Value = 1L
+        Assert.Equal("البنك العربي", f.DGVPayVoucher.Rows(k).Cells("BankName").FormattedValue)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub MultiAddSplitsTheVoucherAmountIntoChequeRows()
         FreshDatabase()
         language = "ar-JO"
