@@ -83,7 +83,12 @@ Public Class OldReceiptTests
         ' Only the cheque due by today is offered until "all" is chosen.
         Assert.Equal(1, f.DGVPayCheq.Rows.Count)
         f.Button1.PerformClick()
+        ' Once frmM exists the deposit ends with a modal notice; it is closed so the test goes on.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.OfType(Of frmMessage)().ToList().ForEach(Sub(m) m.Close())
+        t.Start()
         f.btnOk.PerformClick()
+        t.Stop()
         Assert.Equal(1, CInt(objMain.GetPayableChequesByID(id).Rows(0)("ChqStatus")))
         Assert.Equal(1, objMain.GetChequesPayableCheque(True, "").Rows.Count)
         f.Close()
