@@ -232,6 +232,8 @@ Partial Class frmMain
         resources.ApplyResources(Me.TabControl1, "TabControl1")
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
+        ' Mono: a tab strip that can take the focus gets it when its last page is removed, and then throws.
+        Me.TabControl1.TabStop = False
         'MenuStrip2
         resources.ApplyResources(Me.MenuStrip2, "MenuStrip2")
         Me.MenuStrip2.BackColor = System.Drawing.Color.Transparent
