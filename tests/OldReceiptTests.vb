@@ -83,7 +83,9 @@ Public Class OldReceiptTests
         ' Only the cheque due by today is offered until "all" is chosen.
         Assert.Equal(1, f.DGVPayCheq.Rows.Count)
         f.Button1.PerformClick()
+        Dim t = CloseMessagesSoon()
         f.btnOk.PerformClick()
+        t.Stop()
         Assert.Equal(1, CInt(objMain.GetPayableChequesByID(id).Rows(0)("ChqStatus")))
         Assert.Equal(1, objMain.GetChequesPayableCheque(True, "").Rows.Count)
         f.Close()

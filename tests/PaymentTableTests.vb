@@ -22,14 +22,6 @@ Public Class PaymentTableTests
         frmM = New frmMain
     End Sub
 
-    ''' <summary>Closes the frmMessage notices that a form shows modally while a test clicks it.</summary>
-    Private Function CloseMessagesSoon() As Timer
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub() Application.OpenForms.OfType(Of frmMessage)().ToList().ForEach(Sub(f) f.Close())
-        t.Start()
-        Return t
-    End Function
-
     Private Function TotalRows(ByVal dt As DataTable, ByVal col As Integer) As List(Of String)
         Return dt.Rows.Cast(Of DataRow)().Where(Function(r) Convert.ToString(r(col)).StartsWith("المجموع")).Select(Function(r) CStr(r(col)) & "=" & CDbl(r(col + 1))).ToList()
     End Function

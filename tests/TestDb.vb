@@ -14,4 +14,12 @@ Public Module TestDb
         objMain.CheckDBSchema()
         Return dir
     End Function
+
+    ''' <summary>Closes the frmMessage notices that a form shows modally while a test clicks it.</summary>
+    Public Function CloseMessagesSoon() As Timer
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.OfType(Of frmMessage)().ToList().ForEach(Sub(f) f.Close())
+        t.Start()
+        Return t
+    End Function
 End Module
