@@ -72,6 +72,21 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub TheVoucherFormShowsAChequesBankByName()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        Dim iVoucherID As Integer
+        objMain.insertPaymentVouchers(1, 20260110, 1, "Ahmad Saleh", 1, 150, "1", 1, "Office", 1, 1, iVoucherID, "", "", "-1", "")
+        Dim id As Long
+        objMain.insertCheque("1", 20260201, "", "Ahmad Saleh", "150", "1", "Office", "", "", 20260110, "", 0, False, "5001", "", "البنك العربي", 1, 1, 20260110, 0, id, iVoucherID)
+        Dim f As New frmPaymentVouchers
+        f.Show()
+        ' saverecord stores the cell's EditedFormattedValue as the cheque's BankName.
+        Assert.Equal("البنك العربي", f.DGVPayVoucher.Rows(0).Cells("BankName").EditedFormattedValue)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheAmountIsWrittenInWordsInTheVoucherCurrency()
         Assert.Contains("ثلاثمائة", ZALRETRA(300, 1, False, True))
         Assert.Contains("Three Hundred", ZALRETRAEnglish(300, 1, False, True), StringComparison.OrdinalIgnoreCase)

@@ -174,6 +174,21 @@ Module Module1
     End Sub
 
     ''' <summary>
+    ''' Mono shows a combo-box cell's value (a bank id) as its text, not the DisplayMember of the
+    ''' DataSource row it names, as .NET does: a grid's CellFormatting hands its cells here for that.
+    ''' </summary>
+    Public Sub FormatComboCell(ByVal dgv As DataGridView, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex < 0 OrElse Not IsNumeric(e.Value) Then Exit Sub
+        Dim col As DataGridViewComboBoxColumn = TryCast(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If col Is Nothing OrElse Not TypeOf col.DataSource Is DataTable Then Exit Sub
+        Dim rows() As DataRow = CType(col.DataSource, DataTable).Select(col.ValueMember & " = " & CLng(e.Value))
+        If rows.Length > 0 Then
+            e.Value = rows(0)(col.DisplayMember)
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The message box comes first, so the log is written only after the user closes it. Err is
     ''' appended as given, with no separator added.
     ''' </summary>

@@ -216,6 +216,12 @@ Public Class frmPrinterVoucher
     ''' 50-unit preview margins it gives left 50, right 777, top 50, bottom 1119 and width 727.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics (not its preview) draw text in rectangles right only in points,
+        ' so the hundredths of an inch used below are scaled to points (72/100) there.
+        If Not PrintDocument1.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
         leftMargin = Convert.ToInt32(e.MarginBounds.Left)
         rightMargin = Convert.ToInt32(e.MarginBounds.Right)
         topMargin = Convert.ToInt32(e.MarginBounds.Top)
