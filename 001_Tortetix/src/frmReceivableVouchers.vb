@@ -1360,6 +1360,9 @@ Public Class frmReceivableVouchers
             e.ThrowException = False
         End If
     End Sub
+    Private Sub DGVPayVoucher_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DGVPayVoucher.CellFormatting
+        FormatComboCell(DGVPayVoucher, e)
+    End Sub
     ''' <summary>
     ''' Only the exact combination Formatting or PreferredSize is suppressed. Other error contexts
     ''' still throw.
