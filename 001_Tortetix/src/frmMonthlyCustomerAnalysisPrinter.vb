@@ -104,6 +104,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
 
                 End Try
             End Try
+            font14 = New System.Drawing.Font(font14.FontFamily, font14.SizeInPoints / 0.72F, font14.Style, GraphicsUnit.World)
             ' Each width is set with autosize off, and then autosize is turned back on.
             ' MinimumWidth stays as the floor for AllCells: 150 for the name column and 80 for the
             ' others. Column 8 exists only in the weekly layout.
@@ -240,6 +241,13 @@ Public Class frmMonthlyCustomerAnalysisPrinter
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics (not its preview) place text right only in points: the hundredths
+        ' of an inch used below are scaled to points (72/100) there. font14 is given in world units
+        ' (BeginPrint), so it keeps its size either way.
+        If Not PrintDocument1.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
         ' Only the exact culture name "ar-JO" selects the right-to-left layout.
         If language = "ar-JO" Then
             PrintArabic(e)
@@ -264,7 +272,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
             Dim row As DataGridViewRow
             Dim mX As Integer
 
-            Dim headerFont As New Font(font14.FontFamily, font14.Size + 2)
+            Dim headerFont As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             If newpage Then
                 cellRect = New Rectangle(0, 30, e.MarginBounds.Width, 50)
@@ -384,7 +392,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
             Dim mHeigh As Integer = 0
             Dim row As DataGridViewRow
 
-            Dim headerFont As New Font(font14.FontFamily, font14.Size + 2)
+            Dim headerFont As New Font(font14.FontFamily, font14.Size + 2 / 0.72F, font14.Style, GraphicsUnit.World)
 
             If newpage Then
 
