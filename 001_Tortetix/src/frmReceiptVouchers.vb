@@ -1237,13 +1237,8 @@ Public Class frmReceiptVouchers
         End Try
     End Sub
 
-    Private Sub DGVPayVoucher_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DGVPayVoucher.CellFormatting
-        ' Mono's combo cell formats its value (the bank id), not the bank name that the grid shows
-        ' and saverecord saves as FormattedValue: the name is looked up in the column's banks here.
-        Dim col = TryCast(DGVPayVoucher.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-        If col Is Nothing OrElse Not IsNumeric(e.Value) Then Return
-        Dim rows() As DataRow = CType(col.DataSource, DataTable).Select(col.ValueMember & "=" & e.Value.ToString)
-        If rows.Length > 0 Then e.Value = rows(0)(col.DisplayMember) : e.FormattingApplied = True
+    Private Sub DGVPayVoucher_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DGVPayVoucher.CellFormatting
+        FormatComboCell(DGVPayVoucher, e)
     End Sub
 
     Private Sub txtAmount_Leave(sender As Object, e As EventArgs) Handles txtAmount.Leave
