@@ -35,30 +35,37 @@ Public Class frmaddBook
                 txtName.Select()
                 Exit Sub
             End If
-            If VoucherPayment Then
-                If bnew Then
-                    objMain.AddVoucherPaymentBook(txtName.Text.Trim)
-                Else
-                    objMain.UpdateVoucherPaymentBook(txtName.Text.Trim, id)
-                End If
-            ElseIf ReceiptPayment Then
-                If bnew Then
-                    objMain.AddVoucherReceiptBook(txtName.Text.Trim)
-                Else
-                    objMain.UpdateVoucherReceiptBook(txtName.Text.Trim, id)
-                End If
-            Else
-                If bnew Then
-                    objMain.AddBook(txtName.Text.Trim)
-                Else
-                    objMain.UpdateBook(txtName.Text.Trim, id)
-                End If
-            End If
+            SaveBook(txtName.Text.Trim)
             bOk = True
             Me.Close()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Stores the name as a new book (bnew) or as book id's new name, in the table the form is for.
+    ''' </summary>
+    Protected Overridable Sub SaveBook(ByVal name As String)
+        If VoucherPayment Then
+            If bnew Then
+                objMain.AddVoucherPaymentBook(name)
+            Else
+                objMain.UpdateVoucherPaymentBook(name, id)
+            End If
+        ElseIf ReceiptPayment Then
+            If bnew Then
+                objMain.AddVoucherReceiptBook(name)
+            Else
+                objMain.UpdateVoucherReceiptBook(name, id)
+            End If
+        Else
+            If bnew Then
+                objMain.AddBook(name)
+            Else
+                objMain.UpdateBook(name, id)
+            End If
+        End If
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
