@@ -157,6 +157,35 @@ Public Class OldReceiptTests
     End Sub
 
     <Fact>
+    Public Sub AVoucherChequeRowsDateButtonTakesTheDatePickedInTheCalendar()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        Dim f As New frmReceiptVouchers
+        f.Show()
+        Dim k = f.DGVPayVoucher.Rows.Add
+        f.DGVPayVoucher.CurrentCell = f.DGVPayVoucher.Rows(k).Cells("IssueDate")
+        f.DGVPayVoucher.CurrentCell.Value = "01/01/2026"
+        Dim answer As DialogResult
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each c In Application.OpenForms.OfType(Of frmCalender)().ToList()
+                                   c.MonthCalendar1.SetDate(New Date(2026, 3, 15))
+                                   c.DialogResult = answer
+                               Next
+                           End Sub
+        t.Start()
+        Dim click = Sub() GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DGVPayVoucher, {New DataGridViewCellEventArgs(f.DGVPayVoucher.Columns("IssueDate").Index, k)})
+        answer = DialogResult.Cancel
+        click()
+        Assert.Equal("01/01/2026", f.DGVPayVoucher.Rows(k).Cells("IssueDate").Value)
+        answer = DialogResult.OK
+        click()
+        t.Stop()
+        Assert.Equal("15/03/2026", f.DGVPayVoucher.Rows(k).Cells("IssueDate").Value)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub MultiAddSplitsTheVoucherAmountIntoChequeRows()
         FreshDatabase()
         language = "ar-JO"

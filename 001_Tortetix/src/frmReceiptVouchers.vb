@@ -1044,7 +1044,7 @@ Public Class frmReceiptVouchers
 
     End Sub
 
-    Private Sub DGVPayVoucher_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVPayVoucher_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVPayVoucher.CellContentClick
         Try
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Dim cc = TryCast(dgv.Columns(e.ColumnIndex), DataGridViewButtonColumn)
@@ -1075,7 +1075,7 @@ Public Class frmReceiptVouchers
     ''' The numeric key filter is attached to the chqno and Amount editors only; the other columns
     ''' are not TextBox editors.
     ''' </summary>
-    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DGVPayVoucher.EditingControlShowing
         Try
             If DGVPayVoucher.CurrentCell.ColumnIndex = 0 Or DGVPayVoucher.CurrentCell.ColumnIndex = 1 Then
                 Dim tb As TextBox = CType(e.Control, TextBox)
@@ -1102,7 +1102,7 @@ Public Class frmReceiptVouchers
     ''' A new row copies the bank from the row above and takes the next cheque number. For example,
     ''' a previous number of 1005 gives 1006; a numeric string is converted by VB's + operator.
     ''' </summary>
-    Private Sub DGVPayVoucher_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs)
+    Private Sub DGVPayVoucher_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DGVPayVoucher.DefaultValuesNeeded
         If e.Row.Index > 0 Then
             e.Row.Cells("BankName").Value = DGVPayVoucher.Rows(e.Row.Index - 1).Cells("BankName").Value
             e.Row.Cells("chqno").Value = DGVPayVoucher.Rows(e.Row.Index - 1).Cells("chqno").Value + 1
