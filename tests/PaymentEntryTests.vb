@@ -157,6 +157,25 @@ Public Class PaymentEntryTests
     End Sub
 
     <Fact>
+    Public Sub ANewChequeTakesTheSignatoryPickedForTheLastOne()
+        sSign = "Sami Noor"
+        Try
+            Using frm As New FrmRegistercheks With {.iNotebook = 1}
+                frm.Show()
+                frm.btnadd.PerformClick()
+                frm.txtBeneficiaryName.Text = "Al Noor Trading"
+                frm.txtsignaturename.SelectedIndex = 0
+                frm.btnsave.PerformClick()
+                frm.btnadd.PerformClick()
+                frm.txtsignaturename.SelectedIndex = 0
+                Assert.Equal("Sami Noor", frm.txtsignaturename.Text)
+            End Using
+        Finally
+            sSign = ""
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AFieldPickedOnTheChequeIsMovedAndSavedInTheBankLayout()
         Using frm = EntryFormWithCheque("Al Noor Trading", "300")
             GetType(FrmRegistercheks).GetMethod("txtField2_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.txtPlace2, EventArgs.Empty})

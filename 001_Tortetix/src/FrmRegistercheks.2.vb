@@ -52,6 +52,9 @@ Partial Public Class FrmRegistercheks
             txtAmount.Text = ""
             txtCheckstatement.Text = ""
             txtsignaturename.Text = ""
+            ' Under Mono the box keeps its item selected when its text is emptied, and picking
+            ' that item again would then change nothing.
+            txtsignaturename.SelectedIndex = -1
 
             lblid.Text = ""
             lblCounter.Text = ""
