@@ -142,15 +142,18 @@ Public Class PaymentTableTests
         f.txtsymboltafqeet.Text = "#"
         f.CkBHideCurrency.Checked = True
         f.txtPlace.Text = "Amman"
+        f.txtMaxNodigits.Text = "6"
         f.btnOk.PerformClick()
         Dim row As DataRow = objMain.GetPaymentSettings().Rows(0)
         Assert.Equal("#", row("Symboltafqeet"))
         Assert.Equal(1, CInt(row("HideCurrency")))
         Assert.Equal("Amman", row("Place"))
         Assert.True(bHideCurrency)
-        Symboltafqeet = ""
+        Symboltafqeet = "" : sMaxNodigits = ""
         GetType(frmMain).GetMethod("fillPaymentSettings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmM, Nothing)
         Assert.Equal("#", Symboltafqeet)
+        Assert.Equal("6", sMaxNodigits)
+        sMaxNodigits = ""
     End Sub
 
     <Fact>

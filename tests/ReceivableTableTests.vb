@@ -122,13 +122,15 @@ Public Class ReceivableTableTests
         frm.Show()
         frm.ChkBOldFormReceipt.Checked = True
         frm.txtPlace.Text = "إربد"
+        frm.txtMaxNodigits.Text = "6"
         frm.btnOk.PerformClick()
         Assert.True(bOldFormReceipt)
         Assert.Equal("إربد", sPlaceReceivable)
         Dim row As DataRow = objMain.GetReceivableSettings().Rows(0)
         Assert.Equal(1, CInt(row("OldFormReceipt")))
         Assert.Equal("إربد", row("Place"))
-        bOldFormReceipt = False
+        Assert.Equal("6", row("MaxNodigits"))
+        bOldFormReceipt = False : sMaxNodigitsReceivable = ""
     End Sub
 
     <Fact>

@@ -4,19 +4,32 @@ Partial Public Class clsTortetix
     Public Function UpdatePaymentSettings(ByVal AutoComp As Integer, ByVal AlignDate As Integer, ByVal DescPrint As Integer, ByVal ThousandComma As Integer, ByVal PrintRight As Integer, ByVal HideCurrency As Integer, ByVal sSymbol As String, ByVal sSign As String, ByVal sPlace As String, ByVal HindiNumber As Integer, ByVal UpdateDateP As Integer, ByVal ShowDateIntermittently As Integer, ByVal MaaaTafqeet As Integer, ByVal sSymboltafqeet As String, ByVal FontName As String, ByVal FullCurrencyName As Integer, ByVal ifieldmandatory As Integer, ByVal iCurrencyParts As Integer, ByVal FontColorName As String, ByVal iPrintSpecial As Integer, ByVal DateSeparator As String, ByVal sMaxNodigits As String, ByVal iDontEmptyChqCross As Integer, ByVal iReverseBeginPrint As Integer, ByVal sSign2 As String, ByVal HideCountry As Integer, ByVal iHide_letter_s As Integer) As Boolean
         Try
             ' Has no WHERE clause, so every row of PaymentSettings gets these values. Integer
-            ' flags go in as bare numbers; text goes in quoted through SqlText.
-            Return ExecuteCommand("update PaymentSettings set AutoComp=" & AutoComp & ",AlignDate=" & AlignDate & ",DescPrint=" & DescPrint & ",ThousandComma=" & ThousandComma & ",PrintRight=" & PrintRight & ",HideCurrency=" & HideCurrency & ",Symbol='" & SqlText(sSymbol) & "',Sign='" & SqlText(sSign) & "',Place='" & SqlText(sPlace) & "',HindiNumber=" & HindiNumber & ",UpdateDateP=" & UpdateDateP & ",ShowDateIntermittently=" & ShowDateIntermittently & ",MaaaTafqeet=" & MaaaTafqeet & ",Symboltafqeet='" & SqlText(sSymboltafqeet) & "',FontName='" & SqlText(FontName) & "',FullCurrencyName=" & FullCurrencyName & ",fieldmandatory=" & ifieldmandatory & ",CurrencyParts=" & iCurrencyParts & ",FontColorName='" & SqlText(FontColorName) & "',PrintSpecial=" & iPrintSpecial & ",DateSeparator='" & SqlText(DateSeparator) & "',DontEmptyChqCross=" & iDontEmptyChqCross & ",ReverseBeginPrint=" & iReverseBeginPrint & ",Sign2='" & SqlText(sSign2) & "',HideCountry=" & HideCountry & ",Hide_letter_s=" & iHide_letter_s)
+            ' flags go in as bare numbers; text goes in quoted through SqlText, MaxNodigits as a
+            ' parameter.
+            Connect()
+            SqliteCmd = New SQLiteCommand("update PaymentSettings set AutoComp=" & AutoComp & ",AlignDate=" & AlignDate & ",DescPrint=" & DescPrint & ",ThousandComma=" & ThousandComma & ",PrintRight=" & PrintRight & ",HideCurrency=" & HideCurrency & ",Symbol='" & SqlText(sSymbol) & "',Sign='" & SqlText(sSign) & "',Place='" & SqlText(sPlace) & "',HindiNumber=" & HindiNumber & ",UpdateDateP=" & UpdateDateP & ",ShowDateIntermittently=" & ShowDateIntermittently & ",MaaaTafqeet=" & MaaaTafqeet & ",Symboltafqeet='" & SqlText(sSymboltafqeet) & "',FontName='" & SqlText(FontName) & "',FullCurrencyName=" & FullCurrencyName & ",fieldmandatory=" & ifieldmandatory & ",CurrencyParts=" & iCurrencyParts & ",FontColorName='" & SqlText(FontColorName) & "',PrintSpecial=" & iPrintSpecial & ",DateSeparator='" & SqlText(DateSeparator) & "',DontEmptyChqCross=" & iDontEmptyChqCross & ",ReverseBeginPrint=" & iReverseBeginPrint & ",Sign2='" & SqlText(sSign2) & "',HideCountry=" & HideCountry & ",Hide_letter_s=" & iHide_letter_s & ",MaxNodigits=@MaxNodigits", con)
+            SqliteCmd.Parameters.AddWithValue("@MaxNodigits", sMaxNodigits)
+            SqliteCmd.ExecuteNonQuery()
+            Return True
         Catch ex As Exception
             Throw ex
+        Finally
+            Disconnect()
         End Try
     End Function
     Public Function UpdateReceivableSettings(ByVal AutoComp As Integer, ByVal AlignDate As Integer, ByVal DescPrint As Integer, ByVal ThousandComma As Integer, ByVal PrintRight As Integer, ByVal HideCurrency As Integer, ByVal sSymbol As String, ByVal sSign As String, ByVal sPlace As String, ByVal HindiNumber As Integer, ByVal UpdateDateP As Integer, ByVal ShowDateIntermittently As Integer, ByVal MaaaTafqeet As Integer, ByVal sSymboltafqeet As String, ByVal FontName As String, ByVal FullCurrencyName As Integer, ByVal ifieldmandatory As Integer, ByVal iCurrencyParts As Integer, ByVal FontColorName As String, ByVal iPrintSpecial As Integer, ByVal DateSeparator As String, ByVal sMaxNodigits As String, ByVal iDontEmptyChqCross As Integer, ByVal iReverseBeginPrint As Integer, ByVal sSign2 As String, ByVal HideCountry As Integer, ByVal iOldFormReceipt As Integer) As Boolean
         Try
-            ' Same column list as UpdatePaymentSettings, except the last column is OldFormReceipt
-            ' instead of Hide_letter_s.
-            Return ExecuteCommand("update ReceivableSettings set AutoComp=" & AutoComp & ",AlignDate=" & AlignDate & ",DescPrint=" & DescPrint & ",ThousandComma=" & ThousandComma & ",PrintRight=" & PrintRight & ",HideCurrency=" & HideCurrency & ",Symbol='" & SqlText(sSymbol) & "',Sign='" & SqlText(sSign) & "',Place='" & SqlText(sPlace) & "',HindiNumber=" & HindiNumber & ",UpdateDateP=" & UpdateDateP & ",ShowDateIntermittently=" & ShowDateIntermittently & ",MaaaTafqeet=" & MaaaTafqeet & ",Symboltafqeet='" & SqlText(sSymboltafqeet) & "',FontName='" & SqlText(FontName) & "',FullCurrencyName=" & FullCurrencyName & ",fieldmandatory=" & ifieldmandatory & ",CurrencyParts=" & iCurrencyParts & ",FontColorName='" & SqlText(FontColorName) & "',PrintSpecial=" & iPrintSpecial & ",DateSeparator='" & SqlText(DateSeparator) & "',DontEmptyChqCross=" & iDontEmptyChqCross & ",ReverseBeginPrint=" & iReverseBeginPrint & ",Sign2='" & SqlText(sSign2) & "',HideCountry=" & HideCountry & ",OldFormReceipt=" & iOldFormReceipt)
+            ' Same column list as UpdatePaymentSettings, except OldFormReceipt instead of
+            ' Hide_letter_s.
+            Connect()
+            SqliteCmd = New SQLiteCommand("update ReceivableSettings set AutoComp=" & AutoComp & ",AlignDate=" & AlignDate & ",DescPrint=" & DescPrint & ",ThousandComma=" & ThousandComma & ",PrintRight=" & PrintRight & ",HideCurrency=" & HideCurrency & ",Symbol='" & SqlText(sSymbol) & "',Sign='" & SqlText(sSign) & "',Place='" & SqlText(sPlace) & "',HindiNumber=" & HindiNumber & ",UpdateDateP=" & UpdateDateP & ",ShowDateIntermittently=" & ShowDateIntermittently & ",MaaaTafqeet=" & MaaaTafqeet & ",Symboltafqeet='" & SqlText(sSymboltafqeet) & "',FontName='" & SqlText(FontName) & "',FullCurrencyName=" & FullCurrencyName & ",fieldmandatory=" & ifieldmandatory & ",CurrencyParts=" & iCurrencyParts & ",FontColorName='" & SqlText(FontColorName) & "',PrintSpecial=" & iPrintSpecial & ",DateSeparator='" & SqlText(DateSeparator) & "',DontEmptyChqCross=" & iDontEmptyChqCross & ",ReverseBeginPrint=" & iReverseBeginPrint & ",Sign2='" & SqlText(sSign2) & "',HideCountry=" & HideCountry & ",OldFormReceipt=" & iOldFormReceipt & ",MaxNodigits=@MaxNodigits", con)
+            SqliteCmd.Parameters.AddWithValue("@MaxNodigits", sMaxNodigits)
+            SqliteCmd.ExecuteNonQuery()
+            Return True
         Catch ex As Exception
             Throw ex
+        Finally
+            Disconnect()
         End Try
     End Function
     Public Function UpdatePaymentSettingsMargin(ByVal Left As Integer, ByVal Top As Integer, ByVal Bottom As Integer, ByVal Right As Integer, ByVal PaperSize As String, ByVal Landscape As Integer) As Boolean
