@@ -115,6 +115,17 @@ Public Class ReceivableEntryTests
     End Sub
 
     <Fact>
+    Public Sub ResettingTheLayoutKeepsTheChequeNumberOnScreen()
+        Using frm = EntryFormWithCheque("Mohammad Ahmad", "300")
+            GetType(frmReceivableCheques).GetMethod("txtField2_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.txtPlace2, EventArgs.Empty})
+            ' Delete the layout? Yes. Undo the delete? No.
+            answers.Enqueue(DialogResult.Yes) : answers.Enqueue(DialogResult.No)
+            frm.TSBReset.PerformClick()
+            Assert.Equal("1", frm.txtChequeNo.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintingAChequeDrawsItsFieldsAndMarksItPrinted()
         ' The cheque printed at the page's left edge (the receivable "reverse" setting), as Mono's
         ' preview pages are portrait; the place (8.5 cm in) and the words (2.5 cm in) are drawn there.

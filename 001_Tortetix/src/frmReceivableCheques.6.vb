@@ -152,8 +152,11 @@ Partial Public Class frmReceivableCheques
                     disableTemplateControl()
                     DisplacementV_L = 0
                     DisplacementH_L = 0
-                    ' The bank handler reloads the layout and redraws every field.
+                    ' The bank handler reloads the layout and redraws every field; after an Add it
+                    ' also writes the next cheque number, so the number on screen is put back.
+                    Dim sChequeNo As String = txtChequeNo.Text
                     cmbBank_SelectedIndexChanged(cmbBank, EventArgs.Empty)
+                    txtChequeNo.Text = sChequeNo
                 End If
             End If
         Catch ex As Exception
