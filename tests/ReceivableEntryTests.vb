@@ -126,6 +126,21 @@ Public Class ReceivableEntryTests
     End Sub
 
     <Fact>
+    Public Sub TheFormsPrintDocumentPrintsThePreviewPanel()
+        Using frm = EntryFormWithCheque("Mohammad Ahmad", "300")
+            ' The designer makes no PrintDocument1, as in the payment form; one set here is joined
+            ' to the form's handlers. Mono's DrawToBitmap draws the panel's background but not its
+            ' labels, so a dark background shows the panel on the page.
+            Dim ctl As New PreviewPrintController
+            frm.PrintDocument1 = New PrintDocument With {.PrintController = ctl}
+            frm.Panel2.BackColor = System.Drawing.Color.Black
+            frm.PrintDocument1.Print()
+            Dim page As System.Drawing.Bitmap = ctl.GetPreviewPageInfo()(0).Image
+            Assert.NotEmpty(From x In Enumerable.Range(0, page.Width \ 4), y In Enumerable.Range(0, page.Height \ 4) Where page.GetPixel(x * 4, y * 4).GetBrightness() < 0.5)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintingAChequeDrawsItsFieldsAndMarksItPrinted()
         ' The cheque printed at the page's left edge (the receivable "reverse" setting), as Mono's
         ' preview pages are portrait; the place (8.5 cm in) and the words (2.5 cm in) are drawn there.

@@ -39,6 +39,19 @@ Partial Public Class frmReceivableCheques
         End If
     End Sub
 
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        printAction = e.PrintAction
+    End Sub
+
+    ''' <summary>
+    ''' Prints the cheque as the preview shows it.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim bmp As New Bitmap(Panel2.Width, Panel2.Height)
+        Panel2.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+        e.Graphics.DrawImage(bmp, 0, 0)
+    End Sub
+
     Private Function CalculateHeight(Optional lbl As Label = Nothing) As Single
         If IsNothing(lbl) = True Then
             Dim g As Graphics = Label3.CreateGraphics()
