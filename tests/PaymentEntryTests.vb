@@ -234,6 +234,26 @@ Public Class PaymentEntryTests
     End Sub
 
     <Fact>
+    Public Sub ManyChequesArePrintedEachWithTheDecimalsOfItsCurrency()
+        Using frm = EntryFormWithCheque("Nour Est", "1250.5")
+            frm.btnrepeat.PerformClick()
+            frm.cmbcurrency.SelectedValue = 2
+            frm.txtAmount.Text = "10.25"
+            frm.btnsave.PerformClick()
+        End Using
+        Using multi As New frmPrintMultiCheque
+            multi.Show()
+            Dim fractions As New List(Of String)
+            Dim lbl As Label = GetType(frmPrintMultiCheque).GetField("txtFractionalamount2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(multi)
+            AddHandler multi.PrintDocument1.PrintPage, Sub() fractions.Add(lbl.Text)
+            multi.PrintDocument1.PrintController = New PreviewPrintController
+            multi.Button1.PerformClick()
+            multi.btnOk.PerformClick()
+            Assert.Equal({"500", "25"}, fractions)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheBookSearchShowsThePickedChequeAndNotesAreKeptWithIt()
         Using frm = EntryFormWithCheque("Al Noor Trading", "300")
             frm.btnrepeat.PerformClick()

@@ -37,6 +37,9 @@ Public Class frmPrintMultiCheque
         txtSpotting2 As New Label,
         CkBUnderline As New System.Windows.Forms.CheckBox
     Private icurrency As Integer
+    ' The decimals of the cheque being printed, which FillData sets from its currency; it hides
+    ' the shared sDigit, which follows the currency last shown on the entry form.
+    Private sDigit As String = "00"
     Private CkBDate As Boolean
     Private x1, y1 As Integer
 
@@ -293,6 +296,8 @@ Public Class frmPrintMultiCheque
                 txtAmount.Text = ""
             End If
             icurrency = dt.Rows(0).Item("currencyid")
+            ' A currency with more than 100 parts prints three decimals, as the entry form does.
+            sDigit = If(CInt(objTools.Getcurrencybyid(icurrency).Rows(0).Item("parts")) > 100, "000", "00")
             ' Only the value 1 ticks the underline.
             If dt.Rows(0).Item("CkBUnderline") = 1 Then
                 CkBUnderline.Checked = True
