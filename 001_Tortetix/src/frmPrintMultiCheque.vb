@@ -451,7 +451,9 @@ Public Class frmPrintMultiCheque
                 SetFieldPrperties(dr, str, sSpace, bAlignDateLocal, bHindiNumberLocal, sSymbolLocal, bShowDateIntermittentlyLocal, sFontNameLocal, DateSeparatorLocal)
 
                 Dim rect As System.Drawing.Rectangle
-                Dim sf As New StringFormat
+                ' Mono places the glyphs on whole millimetres, which can push a right-aligned
+                ' text's last letter out of its box; NoClip still draws it (e.g. "Nour Est").
+                Dim sf As New StringFormat(StringFormatFlags.NoClip)
                 If dr("Fieldname") = "txtSpotting" Then
                     ' horizontaldimension and Verticaldimension are centimetres, multiplied by 10
                     ' because PageUnit is millimetres. Widths and heights go from pixels through
