@@ -157,6 +157,25 @@ Public Class PaymentEntryTests
     End Sub
 
     <Fact>
+    Public Sub ANewChequeTakesTheSignatoryPickedForTheLastOne()
+        sSign = "Sami Noor"
+        Try
+            Using frm As New FrmRegistercheks With {.iNotebook = 1}
+                frm.Show()
+                frm.btnadd.PerformClick()
+                frm.txtBeneficiaryName.Text = "Al Noor Trading"
+                frm.txtsignaturename.SelectedIndex = 0
+                frm.btnsave.PerformClick()
+                frm.btnadd.PerformClick()
+                frm.txtsignaturename.SelectedIndex = 0
+                Assert.Equal("Sami Noor", frm.txtsignaturename.Text)
+            End Using
+        Finally
+            sSign = ""
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AFieldPickedOnTheChequeIsMovedAndSavedInTheBankLayout()
         Using frm = EntryFormWithCheque("Al Noor Trading", "300")
             GetType(FrmRegistercheks).GetMethod("txtField2_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.txtPlace2, EventArgs.Empty})
@@ -211,6 +230,26 @@ Public Class PaymentEntryTests
             multi.Button1.PerformClick()
             multi.btnOk.PerformClick()
             Assert.All(objMain.GetCheques(1).Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal(1, CInt(r("Printed"))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManyChequesArePrintedEachWithTheDecimalsOfItsCurrency()
+        Using frm = EntryFormWithCheque("Nour Est", "1250.5")
+            frm.btnrepeat.PerformClick()
+            frm.cmbcurrency.SelectedValue = 2
+            frm.txtAmount.Text = "10.25"
+            frm.btnsave.PerformClick()
+        End Using
+        Using multi As New frmPrintMultiCheque
+            multi.Show()
+            Dim fractions As New List(Of String)
+            Dim lbl As Label = GetType(frmPrintMultiCheque).GetField("txtFractionalamount2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(multi)
+            AddHandler multi.PrintDocument1.PrintPage, Sub() fractions.Add(lbl.Text)
+            multi.PrintDocument1.PrintController = New PreviewPrintController
+            multi.Button1.PerformClick()
+            multi.btnOk.PerformClick()
+            Assert.Equal({"500", "25"}, fractions)
         End Using
     End Sub
 
