@@ -92,6 +92,18 @@ Public Class PaymentTableTests
     End Sub
 
     <Fact>
+    Public Sub TheExecutionListShowsItsDueChequesTextWhenItFirstOpens()
+        Start()
+        AddCheque("1", "Ahmad", "100", "1", Now.Date.AddDays(-1))
+        Dim f As New frmPaymentCheque
+        f.Show()
+        ' Mono draws no text in a row lower than a line of its font and padding.
+        Dim style As DataGridViewCellStyle = f.DGVPayCheq.Rows(0).Cells(0).InheritedStyle
+        Assert.InRange(f.DGVPayCheq.Rows(0).Height, TextRenderer.MeasureText("Ag", style.Font).Height + style.Padding.Vertical, 1000)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ADeletedChequeIsListedApartAndComesBackWhenRestored()
         Start()
         Dim id As Long = AddCheque("1", "Ahmad", "100", "1", Now.Date.AddDays(1))

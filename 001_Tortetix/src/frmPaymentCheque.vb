@@ -23,6 +23,8 @@ Public Class frmPaymentCheque
             ' From here on, DataBindingComplete resizes the rows. During the first binding it does
             ' not.
             bLoad = False
+            ' Mono raises no later DataBindingComplete, so the first rows are sized here.
+            ReadFontColorOptions()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
