@@ -3,9 +3,9 @@ Imports System.Data.OleDb
 Imports System.IO.StringReader
 
 Public Class frmPaymentCheque
-    Private bIsForLoad As Boolean = True
+    Protected bIsForLoad As Boolean = True
     Public dt As New DataTable
-    Private arrlist As New ArrayList
+    Protected arrlist As New ArrayList
     Private bLoad As Boolean = True
     Private bClose As Boolean = False
     Sub New()
@@ -29,7 +29,7 @@ Public Class frmPaymentCheque
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
-    Private Sub FillDG(Optional ByVal b As Boolean = False)
+    Protected Overridable Sub FillDG(Optional ByVal b As Boolean = False)
         Try
             dt = objMain.GetChequesPaymentCheque(RBAll.Checked, txtSearchValue.Text.Trim)
             DGVPayCheq.AutoGenerateColumns = False
@@ -181,7 +181,7 @@ Public Class frmPaymentCheque
         FillDG()
     End Sub
 
-    Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
+    Protected Overridable Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
         Try
             For Each row As DataGridViewRow In DGVPayCheq.Rows
                 Dim cell As DataGridViewCheckBoxCell = TryCast(row.Cells("checkBoxColumn"), DataGridViewCheckBoxCell)
