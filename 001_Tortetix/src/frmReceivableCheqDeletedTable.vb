@@ -12,7 +12,7 @@ Public Class frmReceivableCheqDeletedTable
     Public sSql As String
     Dim sColName As String
     Dim bIsForLoad As Boolean = True
-    Dim FontDialogScreen As New FontDialog
+    Protected FontDialogScreen As New FontDialog
     Dim lastWord As String = String.Empty
     Private _iCurrent As Integer = 0
     Private _iTot As Integer = 0
@@ -97,7 +97,7 @@ Public Class frmReceivableCheqDeletedTable
         End Try
     End Sub
 
-    Private Sub FillDG()
+    Protected Sub FillDG()
         Try
             DGVPayCheq.DataSource = dt
             If DGVPayCheq.RowCount > 0 Then
@@ -116,7 +116,7 @@ Public Class frmReceivableCheqDeletedTable
         Me.Close()
     End Sub
 
-    Private Sub TSBFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBFont.Click
+    Protected Overridable Sub TSBFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBFont.Click
         Try
             Dim dt As New DataTable
             dt = objMain.GetReceivableCheqTableFont()
@@ -180,7 +180,7 @@ Public Class frmReceivableCheqDeletedTable
         PrintTable()
     End Sub
 
-    Private Sub PrintTable()
+    Protected Overridable Sub PrintTable()
         Try
             Dim printer As New frmDeletedPayPrinter
             printer.DGVPayCheq = DGVPayCheq
@@ -310,7 +310,7 @@ Public Class frmReceivableCheqDeletedTable
         Me.Close()
     End Sub
 
-    Private Sub RestoreCheque()
+    Protected Overridable Sub RestoreCheque()
         Try
             If DGVPayCheq.SelectedCells.Count > 0 Then
                 If MessageBox.Show("هل انت متأكد من الغاء حذف الشيك رقم " & DGVPayCheq.Rows(DGVPayCheq.SelectedCells(0).RowIndex).Cells("ChequeNo").Value, "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
