@@ -1,177 +1,49 @@
 Imports System.Globalization
-Imports System.Threading
 
+''' <summary>
+''' frmReceivableVouchers for the payment vouchers (PaymentVouchers, their cheques in
+''' RegisterCheques), under its own title: the payee takes the client's place and a legal document
+''' line the payee's; a payment has no client and no keeping place.
+''' </summary>
 Public Class frmPaymentVouchers
+    Inherits frmReceivableVouchers
 
-
-    ''' <summary>
-    ''' The book whose vouchers are listed. It is changed by btnCheckExchange and is used for the
-    ''' next voucher and cheque numbers.
-    ''' </summary>
-    Public iNotebook As Integer = 1
-    Dim dt As DataTable = New DataTable
-    ''' <summary>
-    ''' Index into dt of the shown voucher.
-    ''' </summary>
-    Dim iCount As Integer = 0
-    ''' <summary>
-    ''' Set by Add and repeat, cleared by Edit. It chooses insert or update in saverecord and the
-    ''' duplicate cheque check in Valid.
-    ''' </summary>
-    Dim BAdd As Boolean
-
-    Dim iTotRecord As Integer = 0
-    Dim iDefaultBank As String
-    Dim dTotal As Decimal
+    Friend txtLegalInfo As New TextBox With {.Name = "txtLegalInfo"}
 
     Public Sub New()
-
-        ' The cultures are set before InitializeComponent because ApplyResources reads the
-        ' resources for CurrentUICulture. Setting them afterwards would leave the form in the
-        ' default language.
-        Thread.CurrentThread.CurrentCulture = New CultureInfo(language)
-        Thread.CurrentThread.CurrentUICulture = New CultureInfo(language)
-        InitializeComponent()
-
-
+        Dim resources As New System.ComponentModel.ComponentResourceManager(GetType(frmPaymentVouchers))
+        GroupBox2.Controls.Add(txtPayName)
+        GroupBox2.Controls.Add(btnPayto)
+        GroupBox5.Controls.Add(txtLegalInfo)
+        For Each c As Control In New Control() {txtClientName, btnClient, cmbkeeping, Label11}
+            c.Visible = False
+        Next
+        For Each c As Control In New Control() {GroupBox2, Label3, Label6, txtPayName, btnPayto, txtLegalInfo}
+            resources.ApplyResources(c, c.Name)
+        Next
+        resources.ApplyResources(Me, "$this")
     End Sub
 
-
-    ''' <summary>
-    ''' WS_EX_COMPOSITED makes Windows paint the form and its children bottom to top with double
-    ''' buffering, which cuts flicker when many controls repaint.
-    ''' </summary>
-    Protected Overrides ReadOnly Property CreateParams() As CreateParams
-        Get
-            'Active WS_EX_COMPOSITED 
-            Const WS_EX_COMPOSITED As Integer = &H2000000
-            Dim cp As CreateParams = MyBase.CreateParams
-            cp.ExStyle = cp.ExStyle Or WS_EX_COMPOSITED
-            Return cp
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' The selected tab is taken to be the one holding this form. The last remaining tab is
-    ''' selected afterwards, and the tab control is hidden when none remain.
-    ''' </summary>
-    Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        frmM.TabControl1.TabPages.RemoveAt(frmM.TabControl1.SelectedIndex)
-        frmM.TabControl1.Refresh()
-        If frmM.TabControl1.TabPages.Count > 0 Then
-            frmM.TabControl1.SelectedIndex = frmM.TabControl1.TabPages.Count - 1
-
-        Else
-            frmM.TabControl1.Hide()
-        End If
-        Me.Close()
-
-
-    End Sub
-    Private Sub frmPaymentVouchers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
-        Try
-            Panel1.Location = New Point((Me.Width - Panel1.Width) \ 2, Panel1.Location.Y)
-
-            Dim cmbcolumn As New DataGridViewComboBoxColumn
-            cmbcolumn.DisplayStyle = DataGridViewComboBoxDisplayStyle.DropDownButton
-            cmbcolumn.HeaderText = ResCheque.GetString("BankName")
-            cmbcolumn.Name = "BankName"
-            cmbcolumn.Resizable = DataGridViewTriState.[True]
-            cmbcolumn.SortMode = DataGridViewColumnSortMode.Automatic
-
-            ' This local dt hides the field dt.
-            Dim dt As New DataTable
-            dt = objTools.GetBank(CountryValue, "")
-
-            cmbcolumn.ValueMember = "id"
-            cmbcolumn.DataPropertyName = "id"
-            If language = "ar-JO" Then
-                cmbcolumn.DisplayMember = "ar_name"
-                cmbPayDesc.Visible = True
-            Else
-                cmbcolumn.DisplayMember = "en_name"
-                cmbPayDesc.Visible = False
-            End If
-
-            cmbcolumn.DataSource = dt
-            cmbcolumn.AutoComplete = True
-
-            cmbBank.ValueMember = "id"
-            If language = "ar-JO" Then
-                cmbBank.DisplayMember = "ar_name"
-
-            ElseIf language = "en-GB" Then
-                cmbBank.DisplayMember = "en_name"
-            Else
-                cmbBank.DisplayMember = "fr_name"
-
-            End If
-            Dim dt1 As New DataTable
-            dt1 = objTools.Getbankcatch(CountryValue, "")
-            ' A blank row with id -1 is placed at index 0 so no bank is chosen by default. Clear
-            ' relies on index 0 being this row.
-            Dim drbank As DataRow = dt1.NewRow()
-            drbank("id") = "-1"
-            drbank("ar_name") = ""
-            drbank("en_name") = ""
-            dt1.Rows.InsertAt(drbank, 0)
-            cmbBank.DataSource = dt1
-            If cmbBank.Items.Count > 0 Then
-                cmbBank.SelectedIndex = 0
-            End If
-
-            ' If GetBank returns no rows, this throws. The Catch only logs it, and the rest of
-            ' Load is skipped: currencies and vouchers.
-            If language = "ar-JO" Then
-                iDefaultBank = dt.Rows(0)("ar_name")
-            Else
-                cmbcolumn.DefaultCellStyle.NullValue = dt.Rows(0)("ar_name")
-                iDefaultBank = dt.Rows(0)("ar_name")
-
-            End If
-
-
-            ' Setting cmbPayTo also sets cmbPayDesc to the same index through its handler.
-            If language = "ar-JO" Then
-                cmbPayTo.SelectedIndex = 1
-                cmbPayDesc.SelectedIndex = 1
-            Else
-                cmbPayTo.SelectedIndex = 0
-                cmbPayDesc.SelectedIndex = 0
-            End If
-
-            ' Columns.Add appends after chqno, Amount and IssueDate, so the bank column is always
-            ' index 3. checkValidRow, saverecord and btnAddAll read Cells(3) as the bank and
-            ' depend on this order.
-            DGVPayVoucher.Columns.Add(cmbcolumn)
-
-            txtVoucherNo.Text = "1"
-            ' Currencies must be bound before FillPaymentVouchers, because FillData and Clear
-            ' set cmbCurrency.SelectedValue.
-            FillCurrencyRec()
-            FillPaymentVouchers()
-
-
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
+    Protected Overrides Sub EnableDisableControl(ByVal bEnable As Boolean)
+        MyBase.EnableDisableControl(bEnable)
+        txtLegalInfo.ReadOnly = bEnable
+        btnPayto.Enabled = Not bEnable
     End Sub
 
+    Protected Overrides Sub Clear()
+        MyBase.Clear()
+        txtLegalInfo.Text = ""
+    End Sub
 
-#Region "Button"
     ''' <summary>
-    ''' Reloads dt for iNotebook and shows its last row. An empty book clears the form and leaves
-    ''' only add and book change enabled.
+    ''' The twin's list of the book's vouchers, here the payment vouchers.
     ''' </summary>
-    Private Sub FillPaymentVouchers()
+    Protected Overrides Sub FillReceivableVouchers()
         Try
             dt = New DataTable
             dt = objMain.GetPaymentVouchers(iNotebook)
 
             If dt.Rows.Count > 0 Then
-
-
                 iCount = dt.Rows.Count - 1
                 iTotRecord = dt.Rows.Count
                 btnsave.Enabled = False
@@ -185,64 +57,17 @@ Public Class frmPaymentVouchers
                 Clear()
 
                 EnableDisableControl(True)
-
             End If
-
         Catch ex As Exception
             Throw
         End Try
-
-
     End Sub
 
-    ''' <summary>
-    ''' The argument order differs from the toolbar order. Update, add, repeat and delete also need
-    ''' bDateValidUntil and an iLevel other than 2; without both they stay disabled whatever is
-    ''' passed. btnAddAll and btnDeleteRow are the inverse of _bAdd, so grid rows can be edited only
-    ''' while Add is off, that is during entry.
-    ''' </summary>
-    Private Sub EnableToolBar(ByVal bSave As Boolean, ByVal bNext As Boolean, ByVal bPreivous As Boolean, ByVal bUpdate As Boolean, ByVal bSearch As Boolean, ByVal bDelete As Boolean, ByVal _bAdd As Boolean, ByVal _last As Boolean, ByVal _first As Boolean, ByVal bCheckExchange As Boolean, ByVal bPrint As Boolean, ByVal bRepeat As Boolean)
-
-        btnsave.Enabled = bSave
-        btnnextrec.Enabled = bNext
-        btnprevious.Enabled = bPreivous
-
-        If bDateValidUntil And Not iLevel = 2 Then
-            btnupdate.Enabled = bUpdate
-            btnadd.Enabled = _bAdd
-            btnrepeat.Enabled = bRepeat
-            btndelete.Enabled = bDelete
-
-        Else
-            btnupdate.Enabled = False
-            btnadd.Enabled = False
-            btnrepeat.Enabled = False
-            btndelete.Enabled = False
-        End If
-        btnCheckExchange.Enabled = bCheckExchange
-        btnsearch.Enabled = bSearch
-
-        btnfirst.Enabled = _first
-        btnlast.Enabled = _last
-        btnPrint.Enabled = bPrint
-        btnAddAll.Enabled = Not _bAdd
-
-        btnDeleteRow.Enabled = Not _bAdd
-    End Sub
-
-
-    ''' <summary>
-    ''' Shows row iIndex of dt; iIndex must lie within dt.Rows. Clear runs first, so fields that are
-    ''' DBNull in the row (transferno, bankid) keep the cleared defaults instead of the previous
-    ''' voucher's values.
-    ''' </summary>
-    Private Sub FillData(ByVal iIndex As Integer)
+    Protected Overrides Sub FillData(ByVal iIndex As Integer)
         Try
-
             If dt.Rows.Count = 0 Then
                 lblid.Text = ""
                 lblCounter.Text = ""
-
             Else
                 Clear()
                 lblid.Text = dt.Rows(iIndex)("id")
@@ -259,16 +84,10 @@ Public Class frmPaymentVouchers
                     cmbPayDesc.SelectedIndex = dt.Rows(iIndex)("PayDesc")
                 End If
 
-
                 txtAmount.Text = dt.Rows(iIndex)("Amount")
-                ' Writing txtAmount raises TextChanged, which fills lblTafaqet. Setting
-                ' cmbCurrency afterwards raises the same handler again, so the words end up in
-                ' this voucher's currency.
                 addcommatonumber()
 
                 cmbCurrency.SelectedValue = dt.Rows(iIndex)("currencyid")
-                ' Payby codes match iChequeType in saverecord: 1 cheque, 2 cash, 3 visa, 4
-                ' transfer. Any other value leaves rbChq checked by Clear.
                 Select Case CInt(dt.Rows(iIndex)("Payby"))
                     Case 1
                         rbChq.Checked = True
@@ -302,242 +121,17 @@ Public Class frmPaymentVouchers
                             .Cells("Amount").Value = item("Amount")
                             .Cells("IssueDate").Value = item("CheqDate")
                             .Cells("BankName").Value = item("bankid")
-
                         End With
 
                     Next
-
                 End If
             End If
-
-
         Catch ex As Exception
             Throw ex
-
-        End Try
-
-
-
-    End Sub
-    ''' <summary>
-    ''' Adds group separators to txtAmount. Any exception is ignored and the text stays as typed.
-    ''' </summary>
-    Private Sub addcommatonumber()
-        Try
-
-            Dim sValue As String
-
-            ' ".5" becomes "0.5" so the split and CDbl see a whole-number part.
-            If txtAmount.Text.StartsWith(".") Then
-                sValue = "0" & txtAmount.Text
-            Else
-                sValue = txtAmount.Text
-            End If
-
-            If CheckValInt(sValue) Then
-                Dim stempnumber() As String = sValue.Split(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator)
-                If stempnumber.Length > 1 Then
-                    If Not IsNothing(stempnumber(1)) AndAlso stempnumber(1) <> "" Then
-
-                        If CInt(stempnumber(1)) = 0 Then
-
-                            sValue = String.Format("{0:#,##0}", CDbl(sValue)) & NumberFormatInfo.CurrentInfo.NumberDecimalSeparator & stempnumber(1)
-                        Else
-                            sValue = String.Format("{0:#,##0}", CDbl(sValue))
-                        End If
-
-                    Else
-                        sValue = String.Format("{0:#,##0}", CDbl(sValue))
-                    End If
-                Else
-                    sValue = String.Format("{0:#,##0}", CDbl(sValue))
-                End If
-
-
-            Else
-
-                sValue = String.Format("{0:#,##0." & sDigit & "}", CDbl(sValue))
-            End If
-
-            txtAmount.Text = sValue
-
-        Catch ex As Exception
-
         End Try
     End Sub
 
-    ''' <summary>
-    ''' True locks the fields (read-only or disabled) and False unlocks them. The grid's ReadOnly is
-    ''' set only when locking.
-    ''' </summary>
-    Private Sub EnableDisableControl(ByVal bEnable As Boolean)
-
-
-
-        txtAmount.ReadOnly = bEnable
-        txtVoucherNo.ReadOnly = bEnable
-        dtpVoucherDate.Enabled = Not bEnable
-        cmbPayTo.Enabled = Not bEnable
-
-        cmbCurrency.Enabled = Not bEnable
-
-        cmbPayDesc.Enabled = Not bEnable
-        txtLegalInfo.ReadOnly = bEnable
-        txtDesc.ReadOnly = bEnable
-        txtPayName.ReadOnly = bEnable
-        GBTransfer.Enabled = Not bEnable
-
-        GroupBox4.Enabled = Not bEnable
-        btnPayto.Enabled = Not bEnable
-
-
-        If bEnable Then
-            DGVPayVoucher.ReadOnly = True
-
-
-        Else
-
-        End If
-
-    End Sub
-    ''' <summary>
-    ''' The default currency is the first one for the country. The date text is parsed by the picker
-    ''' under the current culture. Checking rbChq shows the grid through its handler.
-    ''' </summary>
-    Private Sub Clear()
-        Try
-
-            Dim dt As New DataTable
-            dt = objTools.GetcurrencybyCountry(CountryValue)
-            If dt.Rows.Count > 0 Then
-                cmbCurrency.SelectedValue = dt.Rows(0)("id")
-
-            End If
-
-            DGVPayVoucher.Rows.Clear()
-            txtVoucherNo.Text = ""
-
-            txtLegalInfo.Text = ""
-
-            rbChq.Checked = True
-            txtDesc.Text = ""
-            txtAmount.Text = ""
-            txtPayName.Text = ""
-
-            lblid.Text = ""
-            lblCounter.Text = ""
-            dtpVoucherDate.Text = Now.Date.ToString("dd/MM/yyyy")
-            lblTafaqet.Text = ""
-            txtTransferNo.Text = ""
-            cmbBank.SelectedIndex = 0
-        Catch ex As Exception
-            Throw
-        End Try
-    End Sub
-    ''' <summary>
-    ''' Errors are only logged, so Load continues without currencies.
-    ''' </summary>
-    Private Sub FillCurrencyRec()
-
-        Try
-
-
-            cmbCurrency.ValueMember = "id"
-            If language = "ar-JO" Then
-                cmbCurrency.DisplayMember = "ar_name"
-            ElseIf language = "en-GB" Then
-                cmbCurrency.DisplayMember = "en_name"
-            Else
-                cmbCurrency.DisplayMember = "fr_name"
-            End If
-            Dim dt As New DataTable
-            dt = objTools.GetcurrencyRec()
-            cmbCurrency.DataSource = dt
-
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-    End Sub
-
-#End Region
-
-#Region "MenuBar Buttons"
-    Private Sub cmbPayTo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPayTo.SelectedIndexChanged
-        cmbPayDesc.SelectedIndex = cmbPayTo.SelectedIndex
-    End Sub
-    ''' <summary>
-    ''' One handler serves rbChq and rbTransfer and runs on both check and uncheck. Moving between
-    ''' cash and visa changes neither button, and the layout is already right for both.
-    ''' </summary>
-    Private Sub rbChq_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbChq.CheckedChanged, rbTransfer.CheckedChanged
-        GBTransfer.Visible = False
-        If rbChq.Checked Then
-            DGVPayVoucher.Visible = True
-            btnAddAll.Visible = True
-            btnDeleteRow.Visible = True
-        Else
-            DGVPayVoucher.Visible = False
-            btnAddAll.Visible = False
-            btnDeleteRow.Visible = False
-            If rbTransfer.Checked Then
-                GBTransfer.Visible = True
-            Else
-
-            End If
-        End If
-
-    End Sub
-    Private Sub txtAmount_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.Leave
-        addcommatonumber()
-    End Sub
-
-    ''' <summary>
-    ''' Writes the amount in words and also runs on currency change. A trailing separator is
-    ''' stripped first, so "12." is read as 12. A lone "." becomes empty and exits.
-    ''' </summary>
-    Private Sub txtAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAmount.TextChanged, cmbCurrency.SelectedIndexChanged
-
-        Try
-            If Not String.IsNullOrEmpty(txtAmount.Text) Then
-                Dim s As String = ""
-                Dim sValue As String
-
-                If txtAmount.Text.EndsWith(".") Then
-                    sValue = txtAmount.Text.Replace(".", "")
-                Else
-                    sValue = txtAmount.Text
-                End If
-                If String.IsNullOrEmpty(sValue) Then Exit Sub
-                If language = "ar-JO" Then
-                    s = ZALRETRA(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
-
-                ElseIf language = "en-GB" Then
-                    s = ZALRETRAEnglish(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
-                Else
-                    ' The French path parses with en-US, so "." is the decimal separator there
-                    ' whatever the current culture.
-                    s = ZALRETRAFrance(Double.Parse(sValue, New CultureInfo("en-US")), CInt(cmbCurrency.SelectedValue), False, True)
-                End If
-
-                lblTafaqet.Text = s
-            Else
-                lblTafaqet.Text = ""
-            End If
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-    End Sub
-    Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
-        Add()
-
-    End Sub
-    ''' <summary>
-    ''' Licence gate. A demo needs iDateValidUntil &gt; 0. A licensed copy also needs iLicType of 3
-    ''' or more. Afterwards the form is cleared and unlocked, the next numbers are taken from the
-    ''' current book, and only Save stays enabled.
-    ''' </summary>
-    Private Sub Add()
-
+    Protected Overrides Sub Add()
         If bActiveDemo Then
             If iDateValidUntil <= 0 Then
                 MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
@@ -555,7 +149,6 @@ Public Class frmPaymentVouchers
             End If
         End If
 
-
         BAdd = True
         Clear()
         EnableDisableControl(False)
@@ -565,16 +158,8 @@ Public Class frmPaymentVouchers
         EnableToolBar(True, False, False, False, False, False, False, False, False, False, False, False)
     End Sub
 
-    Private Sub btnrepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrepeat.Click
-        repeat()
-    End Sub
-    ''' <summary>
-    ''' Like Add but without Clear, so the shown voucher's fields serve as a template. Only the
-    ''' cheque rows and the numbers are replaced.
-    ''' </summary>
-    Private Sub repeat()
+    Protected Overrides Sub repeat()
         Try
-
             If bActiveDemo Then
                 If iDateValidUntil <= 0 Then
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
@@ -594,7 +179,6 @@ Public Class frmPaymentVouchers
 
             BAdd = True
 
-
             DGVPayVoucher.Rows.Clear()
 
             lblCounter.Text = objMain.GetNextVoucherNoIDbyNootBook(iNotebook)
@@ -604,71 +188,19 @@ Public Class frmPaymentVouchers
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
-
-    End Sub
-    Private Sub btnupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnupdate.Click
-        Edit()
-
     End Sub
 
-    ''' <summary>
-    ''' Same licence gate as Add. BAdd False makes saverecord update the voucher in lblid.
-    ''' </summary>
-    Private Sub Edit()
-        Try
-
-            If bActiveDemo Then
-                If iDateValidUntil <= 0 Then
-                    MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
-                    Exit Sub
-                End If
-            Else
-                If iLicType < 3 Then
-                    MsgBox("هذا الإجراء غير ممكن ضمن هذا الإصدار ")
-                    Exit Sub
-                Else
-                    If iDateValidUntil <= 0 Then
-                        MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
-                        Exit Sub
-                    End If
-                End If
-            End If
-            BAdd = False
-
-            EnableDisableControl(False)
-
-            EnableToolBar(True, False, False, False, False, False, False, False, False, False, False, False)
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-
-
-    End Sub
-    Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
-        saverecord()
-
-    End Sub
-    ''' <summary>
-    ''' Validates before saving. For cheque vouchers it first drops rows with no amount or a zero
-    ''' amount. It then sums the rest into dTotal, which must equal txtAmount. On add, every cheque
-    ''' number must be new. Every remaining row must have all four cells filled.
-    ''' </summary>
-    Private Function Valid() As Boolean
+    Protected Overrides Function Valid() As Boolean
         Try
             If (txtVoucherNo.Text.Trim = String.Empty) Then
                 MsgBox("يجب ادخال رقم سند الصرف")
                 txtVoucherNo.Select()
                 Return False
-
             End If
             If rbChq.Checked Then
-
                 dTotal = 0
                 DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-                ' DataGridView Amount Null And Not End Row
                 For Each Row As DataGridViewRow In DGVPayVoucher.Rows
-                    ' CInt rounds to even, so an amount of 0.5 or less counts as zero and its row
-                    ' is removed, just like an empty one.
                     If IsNothing(Row.Cells("Amount").Value) OrElse CInt(Row.Cells("Amount").Value) = 0 Then
                         If Not Row.IsNewRow Then DGVPayVoucher.Rows.Remove(Row)
                     End If
@@ -681,15 +213,12 @@ Public Class frmPaymentVouchers
                     End If
                 Next
                 If (String.IsNullOrEmpty(txtAmount.Text.Trim)) AndAlso dTotal = 0 Then
-
                 ElseIf Not Convert.ToDouble(dTotal) = Convert.ToDouble(txtAmount.Text.Trim) Then
                     MsgBox(" مجموع الشيكات لا يساوي مبلغ السند")
                     txtAmount.Select()
                     Return False
                 End If
 
-                ' BAdd picks the duplicate check. A new voucher rejects any cheque number already
-                ' stored. An edited voucher uses the query that also takes this voucher's id.
                 If BAdd Then
                     For Each item As DataGridViewRow In DGVPayVoucher.Rows
                         If checkValidRow(item) Then
@@ -700,7 +229,6 @@ Public Class frmPaymentVouchers
                         Else
                             MsgBox(" يجب تعبئة جميع حقول الشيك ")
                             Return False
-
                         End If
                     Next
                 Else
@@ -713,35 +241,25 @@ Public Class frmPaymentVouchers
                         Else
                             MsgBox(" يجب تعبئة جميع حقول الشيك ")
                             Return False
-
                         End If
                     Next
-
                 End If
-
             Else
-
             End If
 
             Return True
         Catch ex As Exception
             Throw ex
-
         End Try
     End Function
-    ''' <summary>
-    ''' Saves the shown voucher: insert when BAdd is set, update otherwise, then the cheque rows.
-    ''' Any exception is logged, and the form stays in entry mode.
-    ''' </summary>
-    Private Sub saverecord()
+
+    Protected Overrides Sub saverecord()
         Dim iChequeType As Integer
         Dim iNotebookID As Integer
         Dim iChequeID As Integer
         Try
-
             If Not Valid() Then
                 Exit Sub
-
             End If
 
             If rbChq.Checked Then
@@ -752,14 +270,9 @@ Public Class frmPaymentVouchers
                 iChequeType = 3
             Else
                 iChequeType = 4
-
             End If
             iNotebookID = 1
-            ' If the current book has no book record, the user must pick one. A result of -1
-            ' cancels the save.
             If objMain.GetVoucherPaymentBook(iNotebook).Rows.Count = 0 Then
-
-
                 Dim s As New frmBook
                 s.VoucherPayment = True
                 iNotebookID = s.startForm
@@ -777,34 +290,23 @@ Public Class frmPaymentVouchers
                 objMain.insertPaymentVouchers(txtVoucherNo.Text.Trim, dtpVoucherDate.Value.ToString("yyyyMMdd"), cmbPayTo.SelectedIndex, txtPayName.Text.Trim, cmbPayDesc.SelectedIndex,
                                          txtAmount.Text.Trim, cmbCurrency.SelectedValue, iChequeType, txtDesc.Text.Trim, iNotebookID, lblCounter.Text, iVoucherID, txtLegalInfo.Text.Trim, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text)
 
-                ' iVoucherID is read back after the call as the new voucher's id. Cheque rows link
-                ' to it through that id.
                 lblid.Text = iVoucherID
 
                 If rbChq.Checked Then
                     For Each item As DataGridViewRow In DGVPayVoucher.Rows
 
-                        ' Only rows with all four cells non-empty are written. Cells are in grid
-                        ' order: chqno, Amount, IssueDate, BankName.
                         If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).Value) Then
-
-                            ' Each cheque takes the next cheque sequence number of the chosen
-                            ' book.
                             objMain.insertCheque(item.Cells("BankName").Value, CDate(item.Cells("IssueDate").Value).ToString("yyyyMMdd"), "", txtPayName.Text.Trim, item.Cells("Amount").Value, cmbCurrency.SelectedValue, txtDesc.Text.Trim, "", "", Now.Date.ToString("yyyyMMdd"), "", 0, False, item.Cells("chqno").Value, "", item.Cells("BankName").EditedFormattedValue, iNotebookID, objMain.GetNextRegisterChequesNo(iNotebookID), Now.Date.ToString("yyyyMMdd"), 0, iChequeID, iVoucherID)
                         End If
 
                     Next
-
                 Else
-
-
                 End If
 
                 Dim frmmsg As New frmMessage
                 frmmsg.cBackColor = Color.Transparent
                 frmmsg.lblMessage.Text = "تمت العملية بنجاح "
                 frmmsg.ShowDialog()
-
             Else
                 objMain.updatePaymentVouchers(txtVoucherNo.Text.Trim, dtpVoucherDate.Value.ToString("yyyyMMdd"), cmbPayTo.SelectedIndex, txtPayName.Text.Trim, cmbPayDesc.SelectedIndex,
                                         txtAmount.Text.Trim, cmbCurrency.SelectedValue, iChequeType, txtDesc.Text.Trim, iNotebookID, lblCounter.Text, lblid.Text, txtLegalInfo.Text.Trim, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text)
@@ -813,18 +315,14 @@ Public Class frmPaymentVouchers
                     For Each item As DataGridViewRow In DGVPayVoucher.Rows
                         Dim dtCheque As New DataTable()
                         If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).Value) Then
-                            ' On update each cheque is looked up by number. An existing one is
-                            ' updated and an unknown one is inserted.
                             dtCheque = objMain.GetChequesBychqno(item.Cells("chqno").Value)
                             If dtCheque.Rows.Count <> 0 Then
-
                                 objMain.updateCheque(item.Cells("BankName").Value, CDate(item.Cells("IssueDate").Value).ToString("yyyyMMdd"), "", txtPayName.Text.Trim, item.Cells("Amount").Value, cmbCurrency.SelectedValue, txtDesc.Text.Trim, "", "", Now.Date.ToString("yyyyMMdd"), "", 0, False, item.Cells("chqno").Value, "", item.Cells("BankName").FormattedValue, iNotebookID, 0, dtCheque.Rows(0)("id"), lblid.Text)
                             Else
                                 objMain.insertCheque(item.Cells("BankName").Value, CDate(item.Cells("IssueDate").Value).ToString("yyyyMMdd"), "", txtPayName.Text.Trim, item.Cells("Amount").Value, cmbCurrency.SelectedValue, txtDesc.Text.Trim, "", "", Now.Date.ToString("yyyyMMdd"), "", 0, False, item.Cells("chqno").Value, "", item.Cells("BankName").EditedFormattedValue, iNotebookID, objMain.GetNextRegisterChequesNo(iNotebookID), Now.Date.ToString("yyyyMMdd"), 0, iChequeID, lblid.Text)
                             End If
                         End If
                     Next
-
                 End If
                 Dim frmmsg As New frmMessage
                 frmmsg.cBackColor = Color.Transparent
@@ -832,131 +330,18 @@ Public Class frmPaymentVouchers
                 frmmsg.ShowDialog()
             End If
 
-            ' The list is reloaded so navigation sees the saved voucher. The main form's
-            ' waiting-cheque count is refreshed last.
             dt = objMain.GetPaymentVouchers(iNotebook)
             addcommatonumber()
             EnableDisableControl(True)
             EnableToolBar(False, True, True, True, True, True, True, True, True, True, True, True)
             frmM.fillChequeWaitNo()
-
-
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
-    ''' <summary>
-    ''' The bank cell is checked by its EditedFormattedValue, the shown bank name, not by its id
-    ''' value.
-    ''' </summary>
-    Private Function checkValidRow(ByVal item As DataGridViewRow) As Boolean
+
+    Protected Overrides Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).EditedFormattedValue) Then
-                Return True
-            Else
-                Return False
-            End If
-        Catch ex As Exception
-            Throw ex
-        End Try
-    End Function
-    Private Sub btnfirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfirst.Click
-        first1()
-
-    End Sub
-    Private Sub first1()
-
-        Try
-
-
-            iCount = 0
-            FillData(0)
-            EnableDisableControl(True)
-        Catch ex As Exception
-            Throw ex
-        End Try
-    End Sub
-    Private Sub btnprevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnprevious.Click
-        Try
-            Preivous()
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-
-    End Sub
-
-    ''' <summary>
-    ''' The step is undone when it would pass the first row, so iCount stays in range.
-    ''' </summary>
-    Private Sub Preivous()
-        Try
-
-
-            iCount -= 1
-            If iCount >= 0 Then
-                iTotRecord = dt.Rows.Count
-                FillData(iCount)
-                EnableDisableControl(True)
-            Else
-                iCount += 1
-            End If
-        Catch ex As Exception
-            Throw ex
-        End Try
-
-    End Sub
-
-    Private Sub btnnextrec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnextrec.Click
-        Try
-            TabNext()
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-    End Sub
-    ''' <summary>
-    ''' The step is undone when it would pass the last row, so iCount stays in range.
-    ''' </summary>
-    Private Sub TabNext()
-        Try
-
-            iCount += 1
-            If iCount < dt.Rows.Count Then
-                iTotRecord = dt.Rows.Count
-                FillData(iCount)
-
-                EnableDisableControl(True)
-            Else
-                iCount -= 1
-            End If
-        Catch ex As Exception
-            Throw
-        End Try
-    End Sub
-
-    Private Sub btnlast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnlast.Click
-        last1()
-
-    End Sub
-    ''' <summary>
-    ''' With an empty list iCount becomes -1, and FillData only clears the labels.
-    ''' </summary>
-    Private Sub last1()
-        Try
-
-            iCount = dt.Rows.Count - 1
-            FillData(iCount)
-            EnableDisableControl(True)
-        Catch ex As Exception
-            Throw ex
-        End Try
-    End Sub
-    ''' <summary>
-    ''' Only iLevel 0 may delete. The second prompt asks whether to undo, so only No deletes. When
-    ''' the button text differs, this acts as cancel and restores the shown voucher.
-    ''' </summary>
-    Private Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndelete.Click
-        Try
-
             If btndelete.Text = "حذف" Then
                 If iLevel <> 0 Then
                     MsgBox("هذه العملية خاصة بمدير النظام")
@@ -965,10 +350,8 @@ Public Class frmPaymentVouchers
                 If MessageBox.Show("حذف السند ", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
                     If MessageBox.Show("التراجع عن الحذف", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.No Then
                         objMain.deletePaymentVouchers(CLng(lblid.Text))
-                        FillPaymentVouchers()
-
+                        FillReceivableVouchers()
                     End If
-
                 End If
             Else
                 btndelete.Text = "حذف"
@@ -976,22 +359,12 @@ Public Class frmPaymentVouchers
                 FillData(iCount)
                 EnableDisableControl(True)
             End If
-
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 
-    Private Sub btnsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch.Click
-        Search1()
-
-    End Sub
-    ''' <summary>
-    ''' An id of 0 means nothing was chosen. An id not in dt leaves the shown voucher unchanged.
-    ''' </summary>
-    Private Sub Search1()
-
-
+    Protected Overrides Sub Search1()
         Dim s As New frmPayVouchersSearch
         Dim id As Double = s.StartForm(iNotebook)
         If id <> 0 Then
@@ -1000,15 +373,12 @@ Public Class frmPaymentVouchers
                     Me.iCount = i
                     Me.FillData(iCount)
                     Exit For
-
                 End If
             Next
-
         End If
-
     End Sub
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
 
+    Protected Overrides Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             Dim frmP As New frmPrinterVoucher
             frmP.bReceivable = False
@@ -1022,23 +392,18 @@ Public Class frmPaymentVouchers
                     Dim stempnumber() As String = stext.Split(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator)
                     If stempnumber.Length > 1 Then
                         If Not IsNothing(stempnumber(1)) AndAlso stempnumber(1) <> "" Then
-
                             If CInt(stempnumber(1)) = 0 Then
-
                                 stext = String.Format("{0:#,##0}", CDbl(stext)) & NumberFormatInfo.CurrentInfo.NumberDecimalSeparator & stempnumber(1)
                             Else
                                 stext = String.Format("{0:#,##0}", CDbl(stext))
                             End If
-
                         Else
                             stext = String.Format("{0:#,##0}", CDbl(stext))
                         End If
                     Else
                         stext = String.Format("{0:#,##0}", CDbl(stext))
                     End If
-
                 Else
-
                     stext = String.Format("{0:#,##0." & sDigit & "}", CDbl(stext))
                 End If
             End If
@@ -1057,12 +422,9 @@ Public Class frmPaymentVouchers
                 End If
             End If
             If language = "ar-JO" Then
-
-                ' The order of the payee parts flips when CheckISEnglishtext is true.
                 If (cmbPayDesc.Visible) Then
                     If CheckISEnglishtext(txtPayName.Text) Then
                         frmP.sPayee = sPayDesc & " " & txtPayName.Text.Trim & " " & sPhrase & " " & sPayTo
-
                     Else
                         frmP.sPayee = sPhrase & " " & sPayTo & " " & txtPayName.Text & " " & sPayDesc
                     End If
@@ -1076,29 +438,20 @@ Public Class frmPaymentVouchers
                 frmP.sAmount = "مبلغاً وقدره #" & txtAmount.Text & "# " & cmbCurrency.Text.Trim
                 frmP.Tafaqet = lblTafaqet.Text
                 frmP.Desc = "وذلك لقاء " & txtDesc.Text
-                ' U+2611 is a checked ballot box and U+2610 an empty one. Exactly one pay method
-                ' gets the checked box.
                 Dim sCheckTrue As String = ChrW(&H2611)
                 Dim sCheckFalse As String = ChrW(&H2610)
-                ' The cheque grid is passed to the print form only for cheque vouchers.
                 frmP.DGVPayCheq = Nothing
                 If rbChq.Checked = True Then
                     frmP.Paytype = "طريقة الدفع   " & sCheckTrue & " شيكات " & sCheckFalse & "  نقدا  " & sCheckFalse & "  فيزا  " & sCheckFalse & "  حوالة  "
                     frmP.DGVPayCheq = DGVPayVoucher
-
                 ElseIf rbCash.Checked = True Then
                     frmP.Paytype = "طريقة الدفع   " & sCheckFalse & " شيكات " & sCheckTrue & "  نقدا  " & sCheckFalse & "  فيزا  " & sCheckFalse & "  حوالة  "
-
                 ElseIf rbVisa.Checked = True Then
                     frmP.Paytype = "طريقة الدفع   " & sCheckFalse & " شيكات " & sCheckFalse & "  نقدا  " & sCheckTrue & "  فيزا  " & sCheckFalse & "  حوالة  "
-
                 Else
                     frmP.Paytype = "طريقة الدفع   " & sCheckFalse & " شيكات " & sCheckFalse & "  نقدا  " & sCheckFalse & "  فيزا  " & sCheckTrue & "  حوالة  "
                 End If
-
-
             Else
-
                 If (cmbPayDesc.Visible) Then
                     frmP.sPayee = "( " + sPayTo & " " & txtPayName.Text & " " & sPayDesc & " )"
                 Else
@@ -1117,135 +470,47 @@ Public Class frmPaymentVouchers
                     frmP.DGVPayCheq = DGVPayVoucher
                 ElseIf rbCash.Checked = True Then
                     frmP.Paytype = sCheckFalse & " Cheques  " & sCheckTrue & " Cash  " & sCheckFalse & " Visa  " & sCheckFalse & " Transfer  "
-
                 ElseIf rbVisa.Checked = True Then
                     frmP.Paytype = sCheckFalse & " Cheques  " & sCheckFalse & " Cash  " & sCheckTrue & " Visa  " & sCheckFalse & " Transfer  "
-
                 Else
                     frmP.Paytype = sCheckFalse & " Cheques  " & sCheckFalse & " Cash  " & sCheckFalse & " Visa  " & sCheckTrue & " Transfer  "
                 End If
-
             End If
 
             frmP.ShowDialog()
-
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
-
-
-
-
     End Sub
 
-    ''' <summary>
-    ''' A negative result means no book was chosen.
-    ''' </summary>
-    Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
+    Protected Overrides Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-
-
             Dim s As New frmBook
             s.VoucherPayment = True
             Dim iSelectedBook As Integer = s.startForm
             If Not iSelectedBook < 0 Then
                 iNotebook = iSelectedBook
-                FillPaymentVouchers()
+                FillReceivableVouchers()
             End If
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
-
-
-    End Sub
-#End Region
-#Region "Controls"
-
-    Private Sub txtAmount_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtAmount.KeyPress
-        NumericTextWithNumberDecimalSeparator(sender, e)
     End Sub
 
-#End Region
-    Dim dateTimePicker1 As DateTimePicker
-
-
-    Private Sub DateTimePickerChange(ByVal sender As Object, ByVal e As EventArgs)
-        DGVPayVoucher.CurrentCell.Value = dateTimePicker1.Text.ToString()
-    End Sub
-    Private Sub DateTimePickerClose(ByVal sender As Object, ByVal e As EventArgs)
-        dateTimePicker1.Visible = False
-    End Sub
-    Private Sub TextBox_keyPress1(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-
-        If Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back AndAlso Not e.KeyChar = NumberFormatInfo.CurrentInfo.NumberDecimalSeparator Then
-            e.Handled = True
-        End If
-
-
-    End Sub
-
-    Private Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBHeader.Click
+    Protected Overrides Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim f As New frmHeader
         f.ShowDialog()
-
     End Sub
 
-    Private Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBFooter.Click
+    Protected Overrides Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim f As New frmFooter
         f.ShowDialog()
     End Sub
 
-    Private Sub btnDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteRow.Click
-        Try
-
-            If DGVPayVoucher.SelectedCells.Count > 0 Then
-                If MessageBox.Show("حذف سطر  ", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
-
-                    ' The row is taken from the first selected cell, and the new row is never
-                    ' removed.
-                    Dim i As Integer = DGVPayVoucher.SelectedCells(0).RowIndex
-
-
-                    DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-
-                    If Not DGVPayVoucher.Rows(i).IsNewRow Then
-                        DGVPayVoucher.Rows.RemoveAt(i)
-
-                        FitRowHeights(DGVPayVoucher)
-                        DGVPayVoucher.Refresh()
-                    End If
-                    DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.CellSelect
-                End If
-            End If
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-    End Sub
-
-    Private Sub btnDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Try
-            If DGVPayVoucher.SelectedRows.Count > 0 Then
-                If MessageBox.Show("حذف البيانات  ", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = Windows.Forms.DialogResult.Yes Then
-                    DGVPayVoucher.Rows.Clear()
-                    FitRowHeights(DGVPayVoucher)
-                    DGVPayVoucher.Refresh()
-                End If
-            End If
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
-        End Try
-    End Sub
-    ''' <summary>
-    ''' A licensed copy of type 1 sees frmInfo and stops. A demo sees frmInfo and carries on. Amount
-    ''' and payee name are required before the multi-add form opens.
-    ''' </summary>
-    Private Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAll.Click
+    Protected Overrides Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             If Not bActiveDemo Then
-
                 If iLicType = 1 Then
-
-
                     Dim frmInfo As New frmInfo
                     frmInfo.ShowDialog()
                     Exit Sub
@@ -1258,13 +523,9 @@ Public Class frmPaymentVouchers
             End If
 
             If bActiveDemo Then
-
-
                 Dim frmInfo As New frmInfo
                 frmInfo.ShowDialog()
-
             End If
-
 
             If String.IsNullOrEmpty(txtAmount.Text.Trim) Then
                 MsgBox(" يجب تعبئة المبلغ ")
@@ -1279,9 +540,7 @@ Public Class frmPaymentVouchers
             frmpay.cmbcurrency = cmbCurrency.SelectedValue
             frmpay.BeneficiaryName = txtPayName.Text
             frmpay.bPaymentVoucher = True
-            ' The first grid row's cheque number and bank (Cells(3)) seed the multi-add form.
             If DGVPayVoucher.Rows.Count > 0 Then
-
                 If Not IsNothing(DGVPayVoucher.Rows(0).Cells(0).Value) Then
                     frmpay.ChequeNo = DGVPayVoucher.Rows(0).Cells(0).Value
                 End If
@@ -1291,7 +550,6 @@ Public Class frmPaymentVouchers
                 Else
                     frmpay.sBankvalue = ""
                 End If
-
             End If
 
             If Not String.IsNullOrEmpty(txtAmount.Text) Then
@@ -1308,7 +566,6 @@ Public Class frmPaymentVouchers
             dtreceipt.Columns.Add(New DataColumn("bankid", GetType(Long)))
             Dim sBankValue As String
 
-            ' A confirmed result replaces every grid row.
             If frmpay.frmStart(dtreceipt, sBankValue) Then
                 DGVPayVoucher.Rows.Clear()
                 For Each item As DataRow In dtreceipt.Rows
@@ -1318,52 +575,11 @@ Public Class frmPaymentVouchers
                         .Cells("Amount").Value = item("Amount")
                         .Cells("IssueDate").Value = item("CheqDate")
                         .Cells("BankName").Value = item("bankid")
-
                     End With
                 Next
             End If
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
-
     End Sub
-
-    Private Sub DataGridView_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
-
-        If e.Context = (DataGridViewDataErrorContexts.Formatting Or _
-          DataGridViewDataErrorContexts.PreferredSize) Then
-            e.ThrowException = False
-        End If
-    End Sub
-    Private Sub DGVPayVoucher_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DGVPayVoucher.CellFormatting
-        FormatComboCell(DGVPayVoucher, e)
-    End Sub
-    ''' <summary>
-    ''' Only the exact combination Formatting or PreferredSize is suppressed. Other error contexts
-    ''' still throw.
-    ''' </summary>
-    Private Sub DGVPayVoucher_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGVPayVoucher.DataError
-        If e.Context = (DataGridViewDataErrorContexts.Formatting Or _
-     DataGridViewDataErrorContexts.PreferredSize) Then
-            e.ThrowException = False
-        End If
-
-    End Sub
-
-    Private Sub btnPayto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPayto.Click
-        Search2()
-    End Sub
-    Private Sub Search2()
-
-
-        Dim s As New frmPayessSearch
-        Dim sName As String = ""
-        Dim iID As Double = s.StartForm(sName)
-        If Not String.IsNullOrEmpty(sName) Then
-            txtPayName.Text = sName
-
-        End If
-
-    End Sub
-
 End Class

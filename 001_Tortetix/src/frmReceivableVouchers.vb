@@ -9,20 +9,20 @@ Public Class frmReceivableVouchers
     ''' next voucher and cheque numbers.
     ''' </summary>
     Public iNotebook As Integer = 1
-    Dim dt As DataTable = New DataTable
+    Protected dt As DataTable = New DataTable
     ''' <summary>
     ''' Index into dt of the shown voucher.
     ''' </summary>
-    Dim iCount As Integer = 0
+    Protected iCount As Integer = 0
     ''' <summary>
     ''' Set by Add and repeat, cleared by Edit. It chooses insert or update in saverecord and the
     ''' duplicate cheque check in Valid.
     ''' </summary>
-    Dim BAdd As Boolean
+    Protected BAdd As Boolean
 
-    Dim iTotRecord As Integer = 0
+    Protected iTotRecord As Integer = 0
     Dim iDefaultBank As String
-    Dim dTotal As Decimal
+    Protected dTotal As Decimal
 
     Public Sub New()
 
@@ -178,7 +178,7 @@ Public Class frmReceivableVouchers
     ''' Reloads dt for iNotebook and shows its last row. An empty book clears the form and leaves
     ''' only add and book change enabled.
     ''' </summary>
-    Private Sub FillReceivableVouchers()
+    Protected Overridable Sub FillReceivableVouchers()
         Try
             dt = New DataTable
             dt = objMain.GetReceivableVouchers(iNotebook)
@@ -215,7 +215,7 @@ Public Class frmReceivableVouchers
     ''' passed. btnAddAll and btnDeleteRow are the inverse of _bAdd, so grid rows can be edited only
     ''' while Add is off, that is during entry.
     ''' </summary>
-    Private Sub EnableToolBar(ByVal bSave As Boolean, ByVal bNext As Boolean, ByVal bPreivous As Boolean, ByVal bUpdate As Boolean, ByVal bSearch As Boolean, ByVal bDelete As Boolean, ByVal _bAdd As Boolean, ByVal _last As Boolean, ByVal _first As Boolean, ByVal bCheckExchange As Boolean, ByVal bPrint As Boolean, ByVal bRepeat As Boolean)
+    Protected Sub EnableToolBar(ByVal bSave As Boolean, ByVal bNext As Boolean, ByVal bPreivous As Boolean, ByVal bUpdate As Boolean, ByVal bSearch As Boolean, ByVal bDelete As Boolean, ByVal _bAdd As Boolean, ByVal _last As Boolean, ByVal _first As Boolean, ByVal bCheckExchange As Boolean, ByVal bPrint As Boolean, ByVal bRepeat As Boolean)
 
         btnsave.Enabled = bSave
         btnnextrec.Enabled = bNext
@@ -250,7 +250,7 @@ Public Class frmReceivableVouchers
     ''' DBNull in the row (transferno, bankid) keep the cleared defaults instead of the previous
     ''' voucher's values.
     ''' </summary>
-    Private Sub FillData(ByVal iIndex As Integer)
+    Protected Overridable Sub FillData(ByVal iIndex As Integer)
         Try
 
             If dt.Rows.Count = 0 Then
@@ -340,7 +340,7 @@ Public Class frmReceivableVouchers
     ''' <summary>
     ''' Adds group separators to txtAmount. Any exception is ignored and the text stays as typed.
     ''' </summary>
-    Private Sub addcommatonumber()
+    Protected Sub addcommatonumber()
         Try
 
             Dim sValue As String
@@ -388,7 +388,7 @@ Public Class frmReceivableVouchers
     ''' True locks the fields (read-only or disabled) and False unlocks them. The grid's ReadOnly is
     ''' set only when locking.
     ''' </summary>
-    Private Sub EnableDisableControl(ByVal bEnable As Boolean)
+    Protected Overridable Sub EnableDisableControl(ByVal bEnable As Boolean)
 
 
 
@@ -424,7 +424,7 @@ Public Class frmReceivableVouchers
     ''' The default currency is the first one for the country. The date text is parsed by the picker
     ''' under the current culture. Checking rbChq shows the grid through its handler.
     ''' </summary>
-    Private Sub Clear()
+    Protected Overridable Sub Clear()
         Try
 
             Dim dt As New DataTable
@@ -559,7 +559,7 @@ Public Class frmReceivableVouchers
     ''' or more. Afterwards the form is cleared and unlocked, the next numbers are taken from the
     ''' current book, and only Save stays enabled.
     ''' </summary>
-    Private Sub Add()
+    Protected Overridable Sub Add()
 
         If bActiveDemo Then
             If iDateValidUntil <= 0 Then
@@ -595,7 +595,7 @@ Public Class frmReceivableVouchers
     ''' Like Add but without Clear, so the shown voucher's fields serve as a template. Only the
     ''' cheque rows and the numbers are replaced.
     ''' </summary>
-    Private Sub repeat()
+    Protected Overridable Sub repeat()
         Try
 
             If bActiveDemo Then
@@ -676,7 +676,7 @@ Public Class frmReceivableVouchers
     ''' amount. It then sums the rest into dTotal, which must equal txtAmount. On add, every cheque
     ''' number must be new. Every remaining row must have all four cells filled.
     ''' </summary>
-    Private Function Valid() As Boolean
+    Protected Overridable Function Valid() As Boolean
         Try
             If (txtVoucherNo.Text.Trim = String.Empty) Then
                 MsgBox("يجب ادخال رقم سند القبض")
@@ -756,7 +756,7 @@ Public Class frmReceivableVouchers
     ''' Saves the shown voucher: insert when BAdd is set, update otherwise, then the cheque rows.
     ''' Any exception is logged, and the form stays in entry mode.
     ''' </summary>
-    Private Sub saverecord()
+    Protected Overridable Sub saverecord()
         Dim iChequeType As Integer
         Dim iNotebookID As Integer
         Dim iChequeID As Integer
@@ -872,7 +872,7 @@ Public Class frmReceivableVouchers
     ''' The bank cell is checked by its EditedFormattedValue, the shown bank name, not by its id
     ''' value.
     ''' </summary>
-    Private Function checkValidRow(ByVal item As DataGridViewRow) As Boolean
+    Protected Function checkValidRow(ByVal item As DataGridViewRow) As Boolean
         Try
             If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).EditedFormattedValue) Then
                 Return True
@@ -977,7 +977,7 @@ Public Class frmReceivableVouchers
     ''' Only iLevel 0 may delete. The second prompt asks whether to undo, so only No deletes. When
     ''' the button text differs, this acts as cancel and restores the shown voucher.
     ''' </summary>
-    Private Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndelete.Click
+    Protected Overridable Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndelete.Click
         Try
 
             If btndelete.Text = "حذف" Then
@@ -1012,7 +1012,7 @@ Public Class frmReceivableVouchers
     ''' <summary>
     ''' An id of 0 means nothing was chosen. An id not in dt leaves the shown voucher unchanged.
     ''' </summary>
-    Private Sub Search1()
+    Protected Overridable Sub Search1()
 
 
         Dim s As New frmReceiptVouchersSearch
@@ -1031,7 +1031,7 @@ Public Class frmReceivableVouchers
         End If
 
     End Sub
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+    Protected Overridable Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
 
         Try
             Dim frmP As New frmPrinterVoucher
@@ -1151,7 +1151,7 @@ Public Class frmReceivableVouchers
     ''' <summary>
     ''' A negative result means no book was chosen.
     ''' </summary>
-    Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
+    Protected Overridable Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
         Try
 
 
@@ -1208,13 +1208,13 @@ Public Class frmReceivableVouchers
 
     End Sub
 
-    Private Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBHeader.Click
+    Protected Overridable Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBHeader.Click
         Dim f As New frmHeaderReceipt
         f.ShowDialog()
 
     End Sub
 
-    Private Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBFooter.Click
+    Protected Overridable Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBFooter.Click
         Dim f As New frmFooterReceipt
         f.ShowDialog()
     End Sub
@@ -1263,7 +1263,7 @@ Public Class frmReceivableVouchers
     ''' A licensed copy of type 1 sees frmInfo and stops. A demo sees frmInfo and carries on. Amount
     ''' and client name are required before the multi-add form opens.
     ''' </summary>
-    Private Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAll.Click
+    Protected Overridable Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAll.Click
         Try
             If Not bActiveDemo Then
 
