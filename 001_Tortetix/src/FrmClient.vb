@@ -248,16 +248,18 @@ Public Class FrmClient
             ' row or updates the row whose id is in lblNo.
             If BAdd Then
                 objMain.insertClient(txtPayeeName.Text.Trim)
-                Dim frmMess As New frmMessage
-                frmMess.cBackColor = Color.Transparent
-                frmMess.lblMessage.Text = "تمت العملية بنجاح "
-                frmMess.ShowDialog()
+                Using frmMess As New frmMessage
+                    frmMess.cBackColor = Color.Transparent
+                    frmMess.lblMessage.Text = "تمت العملية بنجاح "
+                    frmMess.ShowDialog()
+                End Using
             Else
                 objMain.updateClient(txtPayeeName.Text.Trim, lblNo.Text)
-                Dim frmMess As New frmMessage
-                frmMess.cBackColor = Color.Transparent
-                frmMess.lblMessage.Text = "تمت العملية بنجاح "
-                frmMess.ShowDialog()
+                Using frmMess As New frmMessage
+                    frmMess.cBackColor = Color.Transparent
+                    frmMess.lblMessage.Text = "تمت العملية بنجاح "
+                    frmMess.ShowDialog()
+                End Using
             End If
             ' Only dt is reloaded here. iCount and the displayed fields keep their values from
             ' before the save.
@@ -312,6 +314,7 @@ Public Class FrmClient
         With frm
             IDSearch = .StartForm("")
         End With
+        frm.Dispose()
 
         ' Nothing for a Double is 0, so a returned id of 0 is treated as no selection.
         If Not IDSearch = Nothing Then
@@ -328,24 +331,25 @@ Public Class FrmClient
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Try
 
-            Dim frm As New frmImportClients
-            Dim myDataGrid As New DataGridView
-            myDataGrid = frm.sStartForm
-            If Not IsNothing(myDataGrid) Then
-                Dim WF As New WaitWndFun
-                WF.Show("جاري التحميل من إكسل .. يرجى الانتظار")
-                For Each row As DataGridViewRow In myDataGrid.Rows
-                    ' Each row is inserted by its own call, so a failure part way through leaves
-                    ' the earlier rows stored.
-                    objMain.insertClient(row.Cells("Name").Value.Trim)
-                Next
+            Using frm As New frmImportClients
+                Dim myDataGrid As New DataGridView
+                myDataGrid = frm.sStartForm
+                If Not IsNothing(myDataGrid) Then
+                    Dim WF As New WaitWndFun
+                    WF.Show("جاري التحميل من إكسل .. يرجى الانتظار")
+                    For Each row As DataGridViewRow In myDataGrid.Rows
+                        ' Each row is inserted by its own call, so a failure part way through leaves
+                        ' the earlier rows stored.
+                        objMain.insertClient(row.Cells("Name").Value.Trim)
+                    Next
 
-                WF.Close()
-                dt = objMain.GetClients()
-                EnableDisableControl(True)
-                EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
-                last1()
-            End If
+                    WF.Close()
+                    dt = objMain.GetClients()
+                    EnableDisableControl(True)
+                    EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
+                    last1()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try

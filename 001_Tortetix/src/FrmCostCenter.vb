@@ -245,16 +245,18 @@ Public Class FrmCostCenter
             ' lblNo.
             If BAdd = True Then
                 objMain.insertCostCenter(txtCostCenterName.Text.Trim, txtCostCenterID.Text.Trim)
-                Dim sBuilder As New frmMessage
-                sBuilder.cBackColor = Color.Transparent
-                sBuilder.lblMessage.Text = "تمت العملية بنجاح "
-                sBuilder.ShowDialog()
+                Using sBuilder As New frmMessage
+                    sBuilder.cBackColor = Color.Transparent
+                    sBuilder.lblMessage.Text = "تمت العملية بنجاح "
+                    sBuilder.ShowDialog()
+                End Using
             Else
                 objMain.updateCostCenter(txtCostCenterName.Text.Trim, txtCostCenterID.Text.Trim, lblNo.Text)
-                Dim sBuilder As New frmMessage
-                sBuilder.cBackColor = Color.Transparent
-                sBuilder.lblMessage.Text = "تمت العملية بنجاح "
-                sBuilder.ShowDialog()
+                Using sBuilder As New frmMessage
+                    sBuilder.cBackColor = Color.Transparent
+                    sBuilder.lblMessage.Text = "تمت العملية بنجاح "
+                    sBuilder.ShowDialog()
+                End Using
             End If
             ' The list is reloaded but iCount is not moved, so later navigation uses the old row
             ' index against the new list.
@@ -298,43 +300,45 @@ Public Class FrmCostCenter
     End Sub
 
     Private Sub Search1()
-        Dim fsearch As New frmCostCenterSearch
-        ' A value of 0 means nothing was chosen. If no row's ID matches, the current record stays.
-        Dim iIndex As Double
-        Dim sMsg As String = ""
-        iIndex = fsearch.StartForm(sMsg)
-        If Not iIndex = 0 Then
-            For i As Integer = 0 To dt.Rows.Count - 1
-                ' DataTable column lookup ignores case, so "ID" finds the "id" column.
-                If iIndex = dt.Rows(i)("ID") Then
-                    iCount = i
-                    FillData(iCount)
-                    Exit For
-                End If
-            Next
-        End If
+        Using fsearch As New frmCostCenterSearch
+            ' A value of 0 means nothing was chosen. If no row's ID matches, the current record stays.
+            Dim iIndex As Double
+            Dim sMsg As String = ""
+            iIndex = fsearch.StartForm(sMsg)
+            If Not iIndex = 0 Then
+                For i As Integer = 0 To dt.Rows.Count - 1
+                    ' DataTable column lookup ignores case, so "ID" finds the "id" column.
+                    If iIndex = dt.Rows(i)("ID") Then
+                        iCount = i
+                        FillData(iCount)
+                        Exit For
+                    End If
+                Next
+            End If
+        End Using
 
     End Sub
 
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Try
-            Dim frm As New frmImportCostCenter
-            Dim dgv As New DataGridView
-            dgv = frm.sStartForm
-            If Not IsNothing(dgv) Then 'في حال تم استلام جدول
-                Dim waitwnd As New WaitWndFun
-                waitwnd.Show("جاري التحميل من إكسل .. يرجى الانتظار")
-                For Each dgvr As DataGridViewRow In dgv.Rows
-                    ' Rows are inserted one at a time. An exception stops the loop, and rows
-                    ' already handled are not rolled back here.
-                    objMain.insertCostCenter(dgvr.Cells("Name").Value.Trim, dgvr.Cells("CostCenterID").Value.ToString.Trim)
-                Next
-                waitwnd.Close()
-                dt = objMain.GetCostCenter
-                EnableDisableControl(True)
-                EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
-                last1()
-            End If
+            Using frm As New frmImportCostCenter
+                Dim dgv As New DataGridView
+                dgv = frm.sStartForm
+                If Not IsNothing(dgv) Then 'في حال تم استلام جدول
+                    Dim waitwnd As New WaitWndFun
+                    waitwnd.Show("جاري التحميل من إكسل .. يرجى الانتظار")
+                    For Each dgvr As DataGridViewRow In dgv.Rows
+                        ' Rows are inserted one at a time. An exception stops the loop, and rows
+                        ' already handled are not rolled back here.
+                        objMain.insertCostCenter(dgvr.Cells("Name").Value.Trim, dgvr.Cells("CostCenterID").Value.ToString.Trim)
+                    Next
+                    waitwnd.Close()
+                    dt = objMain.GetCostCenter
+                    EnableDisableControl(True)
+                    EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
+                    last1()
+                End If
+            End Using
         Catch ex As Exception
             writetolog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

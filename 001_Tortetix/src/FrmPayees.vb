@@ -213,18 +213,20 @@ Public Class FrmPayees
         Try
             If BAdd Then
                 objMain.insertPayee(txtPayeeName.Text.Trim, txtPayeeID.Text.Trim)
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "تمت العملية بنجاح "
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "تمت العملية بنجاح "
+                    frm.ShowDialog()
+                End Using
             Else
                 ' The update is keyed by the number in lblNo, which FillData takes from the id
                 ' column.
                 objMain.updatePayee(txtPayeeName.Text.Trim, txtPayeeID.Text.Trim, lblNo.Text)
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "تمت العملية بنجاح "
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "تمت العملية بنجاح "
+                    frm.ShowDialog()
+                End Using
             End If
             ' Reloads the table so navigation and search see the new or changed row.
             dt = objMain.GetPayees
@@ -264,45 +266,47 @@ Public Class FrmPayees
     End Sub
     Private Sub Search1()
 
-        Dim frm As New frmPayessSearch
-        Dim sSearchVal As String = ""
-        Dim lngValue As Double = frm.StartForm(sSearchVal)
-        ' StartForm returns 0 when nothing is chosen. An ID with no match in dt leaves the current
-        ' record shown.
-        If Not lngValue = 0 Then
-            For i As Integer = 0 To dt.Rows.Count - 1
-                If lngValue = dt.Rows(i).Item("ID") Then
-                    iCount = i
-                    Call FillData(iCount)
-                    Exit For
-                End If
-            Next
-        End If
+        Using frm As New frmPayessSearch
+            Dim sSearchVal As String = ""
+            Dim lngValue As Double = frm.StartForm(sSearchVal)
+            ' StartForm returns 0 when nothing is chosen. An ID with no match in dt leaves the current
+            ' record shown.
+            If Not lngValue = 0 Then
+                For i As Integer = 0 To dt.Rows.Count - 1
+                    If lngValue = dt.Rows(i).Item("ID") Then
+                        iCount = i
+                        Call FillData(iCount)
+                        Exit For
+                    End If
+                Next
+            End If
+        End Using
     End Sub
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Try
-            Dim g As New frmImportPayees
-            Dim dgv As New DataGridView
-            dgv = g.sStartForm
-            If Not IsNothing(dgv) Then
-                Dim frmWait As New WaitWndFun
-                frmWait.Show("جاري التحميل من إكسل .. يرجى الانتظار")
-                For Each dr As DataGridViewRow In dgv.Rows
-                    ' Every grid row is inserted as it is, one call each. A cell whose Value is
-                    ' Nothing throws and ends the loop, and rows already inserted stay saved.
-                    Dim sName As String = dr.Cells("Name").Value.ToString.Trim
-                    Dim sID As String = dr.Cells("PayeeID").Value.ToString.Trim
-                    objMain.insertPayee(sName, sID)
+            Using g As New frmImportPayees
+                Dim dgv As New DataGridView
+                dgv = g.sStartForm
+                If Not IsNothing(dgv) Then
+                    Dim frmWait As New WaitWndFun
+                    frmWait.Show("جاري التحميل من إكسل .. يرجى الانتظار")
+                    For Each dr As DataGridViewRow In dgv.Rows
+                        ' Every grid row is inserted as it is, one call each. A cell whose Value is
+                        ' Nothing throws and ends the loop, and rows already inserted stay saved.
+                        Dim sName As String = dr.Cells("Name").Value.ToString.Trim
+                        Dim sID As String = dr.Cells("PayeeID").Value.ToString.Trim
+                        objMain.insertPayee(sName, sID)
 
-                Next
+                    Next
 
-                frmWait.Close()
-                dt = objMain.GetPayees
-                Call EnableDisableControl(True)
-                Call EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
-                ' After import the form moves to the last row of the reloaded table.
-                Call last1()
-            End If
+                    frmWait.Close()
+                    dt = objMain.GetPayees
+                    Call EnableDisableControl(True)
+                    Call EnableToolBar(False, True, True, True, True, True, True, True, True, True, True)
+                    ' After import the form moves to the last row of the reloaded table.
+                    Call last1()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
         End Try

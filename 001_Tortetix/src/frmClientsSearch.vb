@@ -224,10 +224,11 @@ Public Class frmClientsSearch
             If txtSearch.Text.Trim <> "" Then
                 If (MessageBox.Show("هل ترغب باضافة الاسم ضمن سجل اسماء العملاء", Me.Text, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes) Then
                     objMain.insertClient(txtSearch.Text.Trim)
-                    Dim frm As New frmMessage
-                    frm.cBackColor = Color.Transparent
-                    frm.lblMessage.Text = "تمت العملية بنجاح "
-                    frm.ShowDialog()
+                    Using frm As New frmMessage
+                        frm.cBackColor = Color.Transparent
+                        frm.lblMessage.Text = "تمت العملية بنجاح "
+                        frm.ShowDialog()
+                    End Using
                     ' Refilling with the same text shows the new client and selects the first
                     ' match.
                     FillListView()

@@ -263,10 +263,11 @@ Public Class frmCostCenterSearch
                 If MessageBox.Show("هل ترغب باضافة الاسم ضمن سجل مراكز الكلفة", Me.Text, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                     objMain.insertCostCenter(txtSearch.Text.Trim, "")
-                    Dim frm As New frmMessage
-                    frm.cBackColor = Color.Transparent
-                    frm.lblMessage.Text = "تمت العملية بنجاح "
-                    frm.ShowDialog()
+                    Using frm As New frmMessage
+                        frm.cBackColor = Color.Transparent
+                        frm.lblMessage.Text = "تمت العملية بنجاح "
+                        frm.ShowDialog()
+                    End Using
 
                     ' Reloads with the same filter so the new entry appears.
                     FillListView()

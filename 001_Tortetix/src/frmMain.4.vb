@@ -54,13 +54,14 @@ Partial Public Class frmMain
 
     Private Sub TSMIBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMIBackup.Click, TSMIBackup1.Click
         Try
-            Dim myForm As New frmBackup
-            ' Both dialog results are handled the same way, so closing the backup form never
-            ' changes anything here.
-            Select Case myForm.ShowDialog()
-                Case DialogResult.OK
-                Case DialogResult.Cancel
-            End Select
+            Using myForm As New frmBackup
+                ' Both dialog results are handled the same way, so closing the backup form never
+                ' changes anything here.
+                Select Case myForm.ShowDialog()
+                    Case DialogResult.OK
+                    Case DialogResult.Cancel
+                End Select
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -77,11 +78,12 @@ Partial Public Class frmMain
                 MsgBox("هذه العملية خاصة بمدير النظام")
                 Return
             End If
-            Dim myForm As New frmRestore
-            Select Case myForm.ShowDialog()
-                Case DialogResult.OK
-                Case DialogResult.Cancel
-            End Select
+            Using myForm As New frmRestore
+                Select Case myForm.ShowDialog()
+                    Case DialogResult.OK
+                    Case DialogResult.Cancel
+                End Select
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -95,21 +97,24 @@ Partial Public Class frmMain
             ' any of these dialogs the tab still opens.
             If bActiveDemo = False Then
                 If (iLicType = 1) Then
-                    Dim oInfoFrm As New frmInfo
-                    oInfoFrm.ShowDialog()
+                    Using oInfoFrm As New frmInfo
+                        oInfoFrm.ShowDialog()
+                    End Using
                 End If
             Else
                 If bActiveDemo = True And iDateValidUntil <= 0 Then
-                    Dim oInfoFrm As New frmInfo
-                    oInfoFrm.ShowDialog()
+                    Using oInfoFrm As New frmInfo
+                        oInfoFrm.ShowDialog()
+                    End Using
                 End If
 
             End If
 
             ' In demo mode this shows frmInfo again, so an expired demo sees it twice in a row.
             If bActiveDemo = True Then
-                Dim oInfoFrm As New frmInfo
-                oInfoFrm.ShowDialog()
+                Using oInfoFrm As New frmInfo
+                    oInfoFrm.ShowDialog()
+                End Using
             End If
 
             Dim oDtNb As New DataTable
@@ -118,8 +123,9 @@ Partial Public Class frmMain
             oDtNb = objMain.GetPayableBook(0)
             Dim oNB As Integer = 1
             If (oDtNb.Rows.Count > 1) Then
-                Dim FrmDfPayableBook As New frmBookPayable
-                oNB = FrmDfPayableBook.startForm()
+                Using FrmDfPayableBook As New frmBookPayable
+                    oNB = FrmDfPayableBook.startForm()
+                End Using
                 If oNB < 0 Then Exit Sub
             End If
 
@@ -227,8 +233,9 @@ Partial Public Class frmMain
 
     Private Sub TSMIReceiptchequessettingsold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMIReceiptchequessettingsiold.Click, TSMIReceiptchequessettingsold1.Click
         Try
-            Dim newFrm As New frmReceiptSettings
-            newFrm.ShowDialog()
+            Using newFrm As New frmReceiptSettings
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -242,9 +249,10 @@ Partial Public Class frmMain
             ' A demo may open the report while iDateValidUntil is above zero, whatever its tier.
             ' frmInfo with level 3 is shown first either way.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
+                Using ofrminfo As New frmInfo
+                    ofrminfo.iLevel = 3
+                    ofrminfo.ShowDialog()
+                End Using
                 If Not iDateValidUntil > 0 Then
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
@@ -254,24 +262,27 @@ Partial Public Class frmMain
                 ' For a licensed copy the tier is checked before the remaining days. A tier below
                 ' 3 gets the edition message even if the copy has also expired.
                 If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن ضمن هذا الإصدار ")
                     Return
                 End If
                 ' iDateValidUntil counts the days left. Zero or below blocks the report for every
                 ' tier.
                 If Not iDateValidUntil > 0 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
                 End If
             End If
-            Dim newFrm As New frmReportPayCheq
-            newFrm.ShowDialog()
+            Using newFrm As New frmReportPayCheq
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -284,9 +295,10 @@ Partial Public Class frmMain
             ' This follows the same gate as the payee report above: demo needs days left, and a
             ' licensed copy needs tier 3 or above plus days left.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
+                Using ofrminfo As New frmInfo
+                    ofrminfo.iLevel = 3
+                    ofrminfo.ShowDialog()
+                End Using
                 If Not iDateValidUntil > 0 Then
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
@@ -294,22 +306,25 @@ Partial Public Class frmMain
             Else
 
                 If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن ضمن هذا الإصدار ")
                     Return
                 End If
                 If Not iDateValidUntil > 0 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
                 End If
             End If
-            Dim newFrm As New frmReportPayableCheq
-            newFrm.ShowDialog()
+            Using newFrm As New frmReportPayableCheq
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -323,15 +338,17 @@ Partial Public Class frmMain
             ' Here frmInfo is only shown, with no early return. Demo copies and tiers below 3
             ' still get the voucher tab, and expiry is not checked.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
+                Using ofrminfo As New frmInfo
+                    ofrminfo.iLevel = 3
+                    ofrminfo.ShowDialog()
+                End Using
             Else
 
                 If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                 End If
             End If
             Dim bFind As Boolean = False
@@ -368,8 +385,9 @@ Partial Public Class frmMain
                 MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                 Return
             End If
-            Dim oFrm As New frmImportCheque
-            oFrm.ShowDialog()
+            Using oFrm As New frmImportCheque
+                oFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -382,14 +400,16 @@ Partial Public Class frmMain
             ' Same pattern as payment vouchers: the info form is shown but never stops the receipt
             ' voucher tab from opening.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
-            Else
-                If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
+                Using ofrminfo As New frmInfo
                     ofrminfo.iLevel = 3
                     ofrminfo.ShowDialog()
+                End Using
+            Else
+                If Not iLicType >= 3 Then
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                 End If
             End If
             Dim bFind As Boolean = False
@@ -418,17 +438,19 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsbAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click, AboutToolStripMenuItem1.Click
-        Dim newFrm As New frmAbout()
-        ' The About form shows whatever status text the label currently holds, including the trial
-        ' or expired wording.
-        newFrm.sValidDate = lblActivateDate.Text
-        newFrm.ShowDialog()
+        Using newFrm As New frmAbout()
+            ' The About form shows whatever status text the label currently holds, including the trial
+            ' or expired wording.
+            newFrm.sValidDate = lblActivateDate.Text
+            newFrm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub TSMISettingPaymentCheques_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMISettingPaymentCheques.Click, TSMISettingPaymentCheques2.Click
         Try
-            Dim oFrm As New frmPaySettings()
-            oFrm.ShowDialog()
+            Using oFrm As New frmPaySettings()
+                oFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -447,8 +469,9 @@ Partial Public Class frmMain
 
             Else
                 If iLicType = 1 Then
-                    Dim oInfoFrm As New frmInfo
-                    oInfoFrm.ShowDialog()
+                    Using oInfoFrm As New frmInfo
+                        oInfoFrm.ShowDialog()
+                    End Using
                     Return
                 End If
                 If Not iDateValidUntil > 0 Then
@@ -456,8 +479,9 @@ Partial Public Class frmMain
                     Return
                 End If
             End If
-            Dim newFrm As New frmImportPayableChq()
-            newFrm.ShowDialog()
+            Using newFrm As New frmImportPayableChq()
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -506,8 +530,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub GggToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim newfrm As New frmMultiData
-            newfrm.ShowDialog()
+            Using newfrm As New frmMultiData
+                newfrm.ShowDialog()
+            End Using
         Catch ex As Exception
             Return
         End Try
@@ -533,20 +558,22 @@ Partial Public Class frmMain
                 MsgBox(" يرجى التواصل مع الدعم الفني للاستفسار عن ميزة تعدد قواعد البيانات ")
                 Return
             End If
-            Dim newfrm As New frmMultiData
-            newfrm.ShowDialog()
+            Using newfrm As New frmMultiData
+                newfrm.ShowDialog()
+            End Using
             ' The label is read after the dialog closes, so it shows whichever database is current
             ' even if the user cancelled.
             lblDBSelect.Text = sCurrentDBName
             ' A login is asked for only when the selected database has users. A database with an
             ' empty users table opens without one.
             If objMain.CheckUsersEmpty = False Then
-                Dim newfrm1 As New FrmLoginMulitdb
-                If newfrm1.ShowDialog <> DialogResult.OK Then
-                    ' A cancelled login closes the program; nothing below runs.
-                    Me.Close()
-                    Return
-                End If
+                Using newfrm1 As New FrmLoginMulitdb
+                    If newfrm1.ShowDialog <> DialogResult.OK Then
+                        ' A cancelled login closes the program; nothing below runs.
+                        Me.Close()
+                        Return
+                    End If
+                End Using
             End If
             fillChequeWaitNo()
             ' The status label is rebuilt because the remaining days may differ after the switch.
@@ -569,9 +596,10 @@ Partial Public Class frmMain
             ' The monthly analysis uses the same gate as the reports: demo needs days left, and a
             ' licensed copy needs tier 3 or above plus days left.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
+                Using ofrminfo As New frmInfo
+                    ofrminfo.iLevel = 3
+                    ofrminfo.ShowDialog()
+                End Using
                 If Not iDateValidUntil > 0 Then
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
@@ -579,22 +607,25 @@ Partial Public Class frmMain
             Else
 
                 If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن ضمن هذا الإصدار ")
                     Return
                 End If
                 If Not iDateValidUntil > 0 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
                 End If
             End If
-            Dim newFrm As New frmMonthlyCustomerAnalysisSearch
-            newFrm.ShowDialog()
+            Using newFrm As New frmMonthlyCustomerAnalysisSearch
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -606,9 +637,10 @@ Partial Public Class frmMain
             ' The weekly analysis is gated exactly like the monthly one. Keep the two in step if
             ' either changes.
             If bActiveDemo Then
-                Dim ofrminfo As New frmInfo
-                ofrminfo.iLevel = 3
-                ofrminfo.ShowDialog()
+                Using ofrminfo As New frmInfo
+                    ofrminfo.iLevel = 3
+                    ofrminfo.ShowDialog()
+                End Using
                 If Not iDateValidUntil > 0 Then
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
@@ -616,22 +648,25 @@ Partial Public Class frmMain
             Else
 
                 If Not iLicType >= 3 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن ضمن هذا الإصدار ")
                     Return
                 End If
                 If Not iDateValidUntil > 0 Then
-                    Dim ofrminfo As New frmInfo
-                    ofrminfo.iLevel = 3
-                    ofrminfo.ShowDialog()
+                    Using ofrminfo As New frmInfo
+                        ofrminfo.iLevel = 3
+                        ofrminfo.ShowDialog()
+                    End Using
                     MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                     Return
                 End If
             End If
-            Dim newFrm As New frmWeeklyCustomerAnalysisSearch
-            newFrm.ShowDialog()
+            Using newFrm As New frmWeeklyCustomerAnalysisSearch
+                newFrm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine &
                        ex.Message() & ex.StackTrace() & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)

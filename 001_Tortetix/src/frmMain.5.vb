@@ -10,8 +10,9 @@ Partial Public Class frmMain
 
     Private Sub PaymentVoucherSettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PaymentVoucherSettingsToolStripMenuItem.Click, PaymentVoucherSettingsToolStripMenuItem1.Click
         Try
-            Dim frm As New frmPaySetting
-            frm.ShowDialog()
+            Using frm As New frmPaySetting
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             ' Each handler in this form logs and swallows its exception, and the user is shown
             ' nothing. The entry is the timestamp, a blank line, message and stack trace, then a
@@ -21,10 +22,11 @@ Partial Public Class frmMain
     End Sub
     Private Sub TSMICompanyLogo1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMICompanyLogo.Click, TSMICompanyLogo1.Click
         Try
-            Dim frm As New frmCompanyLogo
-            ' ShowDialog blocks until the logo dialog closes, so the logo and name read below
-            ' reflect whatever it saved.
-            frm.ShowDialog()
+            Using frm As New frmCompanyLogo
+                ' ShowDialog blocks until the logo dialog closes, so the logo and name read below
+                ' reflect whatever it saved.
+                frm.ShowDialog()
+            End Using
             Dim dt As New DataTable
             dt = objMain.GetCompanyLogo()
             ' With no company row, both the logo and the name labels are hidden.
@@ -66,16 +68,18 @@ Partial Public Class frmMain
     End Sub
     Private Sub ReceiptVoucherSettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceiptVoucherSettingsToolStripMenuItem.Click, ReceiptVoucherSettingsToolStripMenuItem1.Click
         Try
-            Dim frm As New frmReceiptSetting
-            frm.ShowDialog()
+            Using frm As New frmReceiptSetting
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
     Private Sub TSMISettingsPayCheqTable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMISettingsPayCheqTable.Click, TSMSettingsPayCheqTable.Click
         Try
-            Dim frm As New frmPaymentTableSettings
-            frm.ShowDialog()
+            Using frm As New frmPaymentTableSettings
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -87,12 +91,13 @@ Partial Public Class frmMain
             Dim dtresults As New DataTable
             dtBook = objMain.GetChequesDeleted()
             If (dtBook.Rows.Count = 0) Then
-                Dim frm As New frmMessage
-                ' With no deleted cheques the method returns here, before the tab loop, so an
-                ' already open deleted-cheques tab keeps the rows it was built with.
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    ' With no deleted cheques the method returns here, before the tab loop, so an
+                    ' already open deleted-cheques tab keeps the rows it was built with.
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                    frm.ShowDialog()
+                End Using
                 Exit Sub
             End If
             ' Any existing deleted-cheques tab is dropped so the new one shows the data just
@@ -140,20 +145,21 @@ Partial Public Class frmMain
     Private Sub TSMIImportPayeesName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMIImportPayeesName.Click, TSMIImportPayeesName1.Click
         Dim WaitWnd As New WaitWndFun
         Try
-            Dim frm As New frmImportPayees
-            Dim dt As New DataGridView
-            dt = frm.sStartForm()
-            ' Nothing from sStartForm means no rows to import, and the wait window is never shown.
-            ' Close in Finally still runs.
-            If Not IsNothing(dt) Then
-                WaitWnd.Show("جاري التحميل من إكسل .. يرجى الانتظار")
-                For Each row As DataGridViewRow In dt.Rows
-                    ' The loop is inside the outer Try. A row whose cell Value is Nothing throws,
-                    ' the import stops at that row, and rows inserted before it stay. The Finally
-                    ' still closes the wait window.
-                    objMain.insertPayee(row.Cells("Name").Value.Trim, row.Cells("PayeeID").Value.ToString.Trim)
-                Next
-            End If
+            Using frm As New frmImportPayees
+                Dim dt As New DataGridView
+                dt = frm.sStartForm()
+                ' Nothing from sStartForm means no rows to import, and the wait window is never shown.
+                ' Close in Finally still runs.
+                If Not IsNothing(dt) Then
+                    WaitWnd.Show("جاري التحميل من إكسل .. يرجى الانتظار")
+                    For Each row As DataGridViewRow In dt.Rows
+                        ' The loop is inside the outer Try. A row whose cell Value is Nothing throws,
+                        ' the import stops at that row, and rows inserted before it stay. The Finally
+                        ' still closes the wait window.
+                        objMain.insertPayee(row.Cells("Name").Value.Trim, row.Cells("PayeeID").Value.ToString.Trim)
+                    Next
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -167,15 +173,17 @@ Partial Public Class frmMain
             ' the cost center tab is still opened. iLicType of 3 or more skips the dialog for a
             ' non-demo licence.
             If bActiveDemo Then
-                Dim frm As New frmInfo
-                frm.iLevel = 3
-                frm.ShowDialog()
+                Using frm As New frmInfo
+                    frm.iLevel = 3
+                    frm.ShowDialog()
+                End Using
             Else
                 If iLicType >= 3 Then
                 Else
-                    Dim frm As New frmInfo
-                    frm.iLevel = 3
-                    frm.ShowDialog()
+                    Using frm As New frmInfo
+                        frm.iLevel = 3
+                        frm.ShowDialog()
+                    End Using
                 End If
             End If
             Dim fexist As Boolean = False
@@ -255,9 +263,10 @@ Partial Public Class frmMain
                 MsgBox("هذه العملية خاصة بمدير النظام")
                 Exit Sub
             End If
-            Dim frm As New FrmUsers
-            ' The users form is reached only after the iLevel 0 check above.
-            frm.ShowDialog()
+            Using frm As New FrmUsers
+                ' The users form is reached only after the iLevel 0 check above.
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -279,8 +288,9 @@ Partial Public Class frmMain
     End Sub
     Private Sub TSMIChangePassword_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMIChangePassword.Click, TSMIChangePassword1.Click
         ' This handler has no Try, so an exception from the dialog is not logged here.
-        Dim frm As New FrmChangePass
-        frm.ShowDialog()
+        Using frm As New FrmChangePass
+            frm.ShowDialog()
+        End Using
     End Sub
 #Region " Receipt cheques Menu And ToolBar "
     Private Sub TSMIReceiptcheques_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMIReceiptcheques.Click, TSMIReceiptcheques1.Click
@@ -289,15 +299,18 @@ Partial Public Class frmMain
             ' zero or negative, a second dialog shows first. None of these dialogs stops the tab
             ' from opening.
             If Not bActiveDemo AndAlso iLicType = 1 Then
-                Dim frm As New frmInfo
-                frm.ShowDialog()
+                Using frm As New frmInfo
+                    frm.ShowDialog()
+                End Using
             ElseIf bActiveDemo And iDateValidUntil <= 0 Then
-                Dim frmDegradation As New frmInfo
-                frmDegradation.ShowDialog()
+                Using frmDegradation As New frmInfo
+                    frmDegradation.ShowDialog()
+                End Using
             End If
             If bActiveDemo Then
-                Dim frm As New frmInfo
-                frm.ShowDialog()
+                Using frm As New frmInfo
+                    frm.ShowDialog()
+                End Using
             End If
             Dim dt As New DataTable
             ' Only the row count of this table is used here.
@@ -306,9 +319,10 @@ Partial Public Class frmMain
             ' picker run and its return value replace the default.
             Dim iNotebook As Integer = 1
             If dt.Rows.Count > 1 Then
-                Dim frm As New frmBookPayable
-                frm.bReceivable = True
-                iNotebook = frm.startForm()
+                Using frm As New frmBookPayable
+                    frm.bReceivable = True
+                    iNotebook = frm.startForm()
+                End Using
                 ' A picker closed without OK returns -1: no book, so nothing opens.
                 If iNotebook < 0 Then Exit Sub
             End If
@@ -341,8 +355,9 @@ Partial Public Class frmMain
     End Sub
     Private Sub TSMIReceiptchequessettings1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMIReceiptchequessettings.Click, TSMIReceiptchequessettings1.Click
         Try
-            Dim frm As New frmReceivableSettings
-            frm.ShowDialog()
+            Using frm As New frmReceivableSettings
+                frm.ShowDialog()
+            End Using
             ' This runs after the modal dialog closes, so settings saved there are picked up.
             fillReceivableSettings()
         Catch ex As Exception
@@ -356,8 +371,9 @@ Partial Public Class frmMain
     End Sub
     Private Sub TSMISettingsReceiptChequesTable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMISettingsReceiptChequesTable.Click, TSMISettingsReceiptChequesTable1.Click
         Try
-            Dim frm As New frmReceivableTableSettings
-            frm.ShowDialog()
+            Using frm As New frmReceivableTableSettings
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -387,10 +403,11 @@ Partial Public Class frmMain
             Dim dtresults As New DataTable
             dtBook = objMain.GetReceivableChequesDeleted()
             If (dtBook.Rows.Count = 0) Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                    frm.ShowDialog()
+                End Using
                 Exit Sub
             End If
             For i As Integer = 0 To frmM.TabControl1.TabPages.Count - 1
@@ -434,8 +451,9 @@ Partial Public Class frmMain
                 MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                 Exit Sub
             End If
-            Dim frm As New frmImportReceivableCheque
-            frm.ShowDialog()
+            Using frm As New frmImportReceivableCheque
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -475,15 +493,17 @@ Partial Public Class frmMain
     Private Sub TSMIReceiptVoucher1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMIReceiptVoucher.Click, EeToolStripMenuItem.Click
         Try
             If bActiveDemo Then
-                Dim frm As New frmInfo
-                frm.iLevel = 3
-                frm.ShowDialog()
+                Using frm As New frmInfo
+                    frm.iLevel = 3
+                    frm.ShowDialog()
+                End Using
             Else
                 If iLicType >= 3 Then
                 Else
-                    Dim frm As New frmInfo
-                    frm.iLevel = 3
-                    frm.ShowDialog()
+                    Using frm As New frmInfo
+                        frm.iLevel = 3
+                        frm.ShowDialog()
+                    End Using
                 End If
             End If
             Dim fexist As Boolean = False

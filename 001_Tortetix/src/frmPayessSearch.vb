@@ -111,10 +111,11 @@ Public Class frmPayessSearch
 
                 If MessageBox.Show("هل ترغب باضافة الاسم ضمن سجل اسماء المستفيدين", Text, MessageBoxButtons.YesNo) = DialogResult.Yes Then
                     objMain.insertPayee(txtSearch.Text.Trim, "")
-                    Dim ms As New frmMessage
-                    ms.cBackColor = Drawing.Color.Transparent
-                    ms.lblMessage.Text = "تمت العملية بنجاح "
-                    ms.ShowDialog()
+                    Using ms As New frmMessage
+                        ms.cBackColor = Drawing.Color.Transparent
+                        ms.lblMessage.Text = "تمت العملية بنجاح "
+                        ms.ShowDialog()
+                    End Using
                     ' Reloads the list so the new payee appears, still filtered by the typed name.
                     FillGrid()
                 End If

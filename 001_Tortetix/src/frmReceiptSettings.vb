@@ -30,10 +30,11 @@ Public Class frmReceiptSettings
             Exit Sub
         End If
         Try
-            Dim frmAdd As New frmaddChqKeeping
-            frmAdd.bnew = True
-            ' Both grids are reloaded only when startForm returns True.
-            If frmAdd.startForm Then fillGrid()
+            Using frmAdd As New frmaddChqKeeping
+                frmAdd.bnew = True
+                ' Both grids are reloaded only when startForm returns True.
+                If frmAdd.startForm Then fillGrid()
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -42,12 +43,13 @@ Public Class frmReceiptSettings
 
     Private Sub btnUpdate_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdate.Click
         Try
-            Dim frmAdd As New frmaddChqKeeping
-            frmAdd.bnew = False
-            ' Column 0 is bound to id. If irow is -1, Rows(irow) raises an exception, which the
-            ' Catch writes to the log.
-            frmAdd.id = CInt(DGVBook.Rows(irow).Cells(0).Value)
-            If frmAdd.startForm Then fillGrid()
+            Using frmAdd As New frmaddChqKeeping
+                frmAdd.bnew = False
+                ' Column 0 is bound to id. If irow is -1, Rows(irow) raises an exception, which the
+                ' Catch writes to the log.
+                frmAdd.id = CInt(DGVBook.Rows(irow).Cells(0).Value)
+                If frmAdd.startForm Then fillGrid()
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -116,11 +118,12 @@ Public Class frmReceiptSettings
             Exit Sub
         End If
         Try
-            Dim frmAdd As New frmaddChqKeeping
-            ' The same dialog edits payable-cheque statuses when bChqStatus is True.
-            frmAdd.bChqStatus = True
-            frmAdd.bnew = True
-            If frmAdd.startForm Then fillGrid()
+            Using frmAdd As New frmaddChqKeeping
+                ' The same dialog edits payable-cheque statuses when bChqStatus is True.
+                frmAdd.bChqStatus = True
+                frmAdd.bnew = True
+                If frmAdd.startForm Then fillGrid()
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -130,11 +133,12 @@ Public Class frmReceiptSettings
 
     Private Sub btnUpdateChqStatus_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdateChqStatus.Click
         Try
-            Dim frmAdd As New frmaddChqKeeping
-            frmAdd.bChqStatus = True
-            frmAdd.bnew = False
-            frmAdd.id = CInt(DGVChqStatus.Rows(irow).Cells(0).Value)
-            If frmAdd.startForm Then fillGrid()
+            Using frmAdd As New frmaddChqKeeping
+                frmAdd.bChqStatus = True
+                frmAdd.bnew = False
+                frmAdd.id = CInt(DGVChqStatus.Rows(irow).Cells(0).Value)
+                If frmAdd.startForm Then fillGrid()
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

@@ -6,13 +6,14 @@ Partial Public Class frmReceivableCheques
     ''' client in place.
     ''' </summary>
     Private Sub SearchClient() Handles btnClientName.Click
-        Dim frm As New frmClientsSearch()
-        Dim sClientName As String = ""
-        Dim dClientCode As Double = 0.0
-        dClientCode = frm.StartForm(sClientName)
-        If Not String.IsNullOrEmpty(sClientName) Then
-            txtClientName.Text = sClientName
-        End If
+        Using frm As New frmClientsSearch()
+            Dim sClientName As String = ""
+            Dim dClientCode As Double = 0.0
+            dClientCode = frm.StartForm(sClientName)
+            If Not String.IsNullOrEmpty(sClientName) Then
+                txtClientName.Text = sClientName
+            End If
+        End Using
     End Sub
 
     Private Sub PBCheque_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PBCheque.Paint
@@ -76,10 +77,11 @@ Partial Public Class frmReceivableCheques
 
     Private Sub TSBSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBSave.Click
         saverecordTemplate()
-        Dim fMsg As New frmMessage
-        fMsg.cBackColor = Color.Transparent
-        fMsg.lblMessage.Text = "تمت العملية بنجاح "
-        fMsg.ShowDialog()
+        Using fMsg As New frmMessage
+            fMsg.cBackColor = Color.Transparent
+            fMsg.lblMessage.Text = "تمت العملية بنجاح "
+            fMsg.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -276,20 +278,21 @@ Partial Public Class frmReceivableCheques
     Private Sub PBCheque_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PBCheque.MouseDown
         If btnsave.Enabled = False Then Exit Sub
         If IsNearLine(e.Location, line1Start, line1End) Or IsNearLine(e.Location, line2Start, line2End) Then
-            Dim fchange As New changelocation
-            Dim dis As ArrayList = fchange.StartForm(DisplacementH_L, DisplacementV_L)
-            If dis.Count > 0 Then
-                TSBSave.Visible = True
-                TSBCancel.Visible = True
-                TSBReset.Visible = True
-                DisplacementH_L = dis(0)
-                DisplacementV_L = dis(1)
-                line1Start = New Point(PBCheque.Location.X + DisplacementH_L, PBCheque.Location.Y + 45 + DisplacementV_L)
-                line1End = New Point(PBCheque.Location.X + 45 + DisplacementH_L + 25, PBCheque.Location.Y + DisplacementV_L - 25)
-                line2Start = New Point(PBCheque.Location.X + DisplacementH_L, PBCheque.Location.Y + 70 + DisplacementV_L)
-                line2End = New Point(PBCheque.Location.X + 70 + DisplacementH_L, PBCheque.Location.Y + DisplacementV_L)
-                PBCheque.Invalidate()
-            End If
+            Using fchange As New changelocation
+                Dim dis As ArrayList = fchange.StartForm(DisplacementH_L, DisplacementV_L)
+                If dis.Count > 0 Then
+                    TSBSave.Visible = True
+                    TSBCancel.Visible = True
+                    TSBReset.Visible = True
+                    DisplacementH_L = dis(0)
+                    DisplacementV_L = dis(1)
+                    line1Start = New Point(PBCheque.Location.X + DisplacementH_L, PBCheque.Location.Y + 45 + DisplacementV_L)
+                    line1End = New Point(PBCheque.Location.X + 45 + DisplacementH_L + 25, PBCheque.Location.Y + DisplacementV_L - 25)
+                    line2Start = New Point(PBCheque.Location.X + DisplacementH_L, PBCheque.Location.Y + 70 + DisplacementV_L)
+                    line2End = New Point(PBCheque.Location.X + 70 + DisplacementH_L, PBCheque.Location.Y + DisplacementV_L)
+                    PBCheque.Invalidate()
+                End If
+            End Using
         End If
     End Sub
 
@@ -311,24 +314,26 @@ Partial Public Class frmReceivableCheques
     End Sub
 
     Private Sub btnBeneficiaryName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBeneficiaryName.Click
-        Dim f As New frmPayessSearch
-        Dim SelectedName As String = ""
-        f.StartForm(SelectedName)
-        If Not String.IsNullOrEmpty(SelectedName) Then
-            txtBeneficiaryName.Text = SelectedName
-        End If
+        Using f As New frmPayessSearch
+            Dim SelectedName As String = ""
+            f.StartForm(SelectedName)
+            If Not String.IsNullOrEmpty(SelectedName) Then
+                txtBeneficiaryName.Text = SelectedName
+            End If
+        End Using
     End Sub
 
     Private Sub btnCostCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCostCenter.Click
         Try
-            Dim f As New frmCostCenterSearch
-            Dim SelectedName As String = ""
-            Dim id As Double = f.StartForm(SelectedName)
-            If Not String.IsNullOrEmpty(SelectedName) Then
-                txtCostCenter.Text = SelectedName
-                ' saverecord reads the id from Tag.
-                txtCostCenter.Tag = id
-            End If
+            Using f As New frmCostCenterSearch
+                Dim SelectedName As String = ""
+                Dim id As Double = f.StartForm(SelectedName)
+                If Not String.IsNullOrEmpty(SelectedName) Then
+                    txtCostCenter.Text = SelectedName
+                    ' saverecord reads the id from Tag.
+                    txtCostCenter.Tag = id
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -339,9 +344,10 @@ Partial Public Class frmReceivableCheques
     ''' </summary>
     Private Sub btntpcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btntpcc.Click
         Try
-            Dim frm As New frmReceivableCheqTableSearch
-            frm.ClientName = txtClientName.Text.Trim
-            frm.ShowDialog()
+            Using frm As New frmReceivableCheqTableSearch
+                frm.ClientName = txtClientName.Text.Trim
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -350,7 +356,9 @@ Partial Public Class frmReceivableCheques
     Private Sub btnNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotes.Click
         Try
             ' The notes can be edited only while the cheque is being added or edited.
-            sNotes = New FrmRegNotes().StartForm(sNotes, btnsave.Enabled)
+            Using frmN As New FrmRegNotes
+                sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -361,13 +369,14 @@ Partial Public Class frmReceivableCheques
     ''' </summary>
     Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
         Try
-            Dim frmC As New frmBookPayable
-            frmC.bReceivable = True
-            Dim iBook As Integer = frmC.startForm()
-            If iBook >= 0 Then
-                iNotebook = iBook
-                FillRegisterCheque()
-            End If
+            Using frmC As New frmBookPayable
+                frmC.bReceivable = True
+                Dim iBook As Integer = frmC.startForm()
+                If iBook >= 0 Then
+                    iNotebook = iBook
+                    FillRegisterCheque()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -378,7 +387,10 @@ Partial Public Class frmReceivableCheques
     ''' </summary>
     Private Sub btnsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch.Click
         Try
-            Dim id As Double = New frmReceivableChequeSearch().StartForm(iNotebook)
+            Dim id As Double
+            Using frmS As New frmReceivableChequeSearch
+                id = frmS.StartForm(iNotebook)
+            End Using
             If id <> 0 Then
                 For i As Integer = 0 To dt.Rows.Count - 1
                     If id = dt.Rows(i)("id") Then
@@ -423,22 +435,24 @@ Partial Public Class frmReceivableCheques
     Private Sub TSBAddMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBAddMulti.Click
         Try
             If bActiveDemo = False AndAlso iLicType = 1 Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
                 Exit Sub
             End If
             If iDateValidUntil <= 0 Then
                 MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                 Exit Sub
             End If
-            Dim frm As New frmReceivableMultiAdd
-            frm.sBankvalue = cmbBank.ComboBox.SelectedValue
-            frm.iNotebook = iNotebook
-            frm.cmbcurrency = cmbcurrency.SelectedValue
-            If frm.ShowDialog() = DialogResult.OK Then
-                FillRegisterCheque()
-                frmM.fillChequeWaitNo()
-            End If
+            Using frm As New frmReceivableMultiAdd
+                frm.sBankvalue = cmbBank.ComboBox.SelectedValue
+                frm.iNotebook = iNotebook
+                frm.cmbcurrency = cmbcurrency.SelectedValue
+                If frm.ShowDialog() = DialogResult.OK Then
+                    FillRegisterCheque()
+                    frmM.fillChequeWaitNo()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -474,6 +488,7 @@ Partial Public Class frmReceivableCheques
             frm.txtduedate.Value = txtduedate.Value
             frm.txtAccountNo = txtAccountNo.Text
             frm.StartForm(False, 0)
+            frm.Dispose()
             ShowPrinted()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -483,17 +498,19 @@ Partial Public Class frmReceivableCheques
     Private Sub TSBPrintMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBPrintMulti.Click
         Try
             If bActiveDemo = False AndAlso iLicType = 1 Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
                 Exit Sub
             End If
             If iDateValidUntil <= 0 Then
                 MsgBox("هذا الإجراء غير ممكن حالياً .. يرجى تفعيل النسخة ")
                 Exit Sub
             End If
-            Dim frm As New frmPrintMultiCheque
-            frm.bReceivable = True
-            frm.ShowDialog()
+            Using frm As New frmPrintMultiCheque
+                frm.bReceivable = True
+                frm.ShowDialog()
+            End Using
             ShowPrinted()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)

@@ -619,11 +619,12 @@ Public Class frmReceivableMultiAdd
                                   CInt(objMain.GetNextReceivableChequesNo(iNotebook)), CInt(Now.Date.ToString("yyyyMMdd")), 0, iChequeID, CInt(cmbkeeping.SelectedValue), cmbkeeping.Text.Trim, txtClientName.Text.Trim, 0)
                 Next
                 objMain.UpdateReceivableConfigDefualtByKey("MultiAddBank", cmbBankName.SelectedValue)
-                Dim frm As New frmMessage
-                frm.cBackColor = System.Drawing.Color.Transparent
+                Using frm As New frmMessage
+                    frm.cBackColor = System.Drawing.Color.Transparent
 
-                frm.lblMessage.Text = "تمت العملية بنجاح "
-                frm.ShowDialog()
+                    frm.lblMessage.Text = "تمت العملية بنجاح "
+                    frm.ShowDialog()
+                End Using
                 ' Setting DialogResult on a modal form closes it.
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
             End If
@@ -638,12 +639,13 @@ Public Class frmReceivableMultiAdd
 
     Private Sub Search2()
 
-        Dim frm As New frmPayessSearch
-        Dim sSearchvla As String = ""
-        Dim id As Double = frm.StartForm(sSearchvla)
-        If Not String.IsNullOrEmpty(sSearchvla) Then
-            txtBeneficiaryName.Text = sSearchvla
-        End If
+        Using frm As New frmPayessSearch
+            Dim sSearchvla As String = ""
+            Dim id As Double = frm.StartForm(sSearchvla)
+            If Not String.IsNullOrEmpty(sSearchvla) Then
+                txtBeneficiaryName.Text = sSearchvla
+            End If
+        End Using
 
     End Sub
     Private Sub txtdaydist_TextChanged(sender As Object, e As EventArgs) Handles txtdaydist.TextChanged
@@ -777,15 +779,16 @@ Public Class frmReceivableMultiAdd
         Try
             If DGVCheuqe.SelectedRows.Count > 0 Then
                 Dim row As DataGridViewRow = DGVCheuqe.SelectedRows(0)
-                Dim editform As New frmEditForm(row)
-                If editform.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                Using editform As New frmEditForm(row)
+                    If editform.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
-                    ' Edits go into the grid cells only. The other cheques are not re-split, so
-                    ' btnOk_Click rejects the batch unless the rows still add up to the total.
-                    row.Cells("amount").Value = editform.txtAmount.Text
-                    ' Chq_date is a text column, so the picked DateTime is stored as text.
-                    row.Cells("Chq_date").Value = editform.DateTimePicker1.Value
-                End If
+                        ' Edits go into the grid cells only. The other cheques are not re-split, so
+                        ' btnOk_Click rejects the batch unless the rows still add up to the total.
+                        row.Cells("amount").Value = editform.txtAmount.Text
+                        ' Chq_date is a text column, so the picked DateTime is stored as text.
+                        row.Cells("Chq_date").Value = editform.DateTimePicker1.Value
+                    End If
+                End Using
             Else
                 MessageBox.Show("Please select a row to edit.")
             End If
@@ -800,12 +803,13 @@ Public Class frmReceivableMultiAdd
 
     Private Sub Search3()
 
-        Dim frm As New frmClientsSearch
-        Dim sSearchvla As String = ""
-        Dim id As Double = frm.StartForm(sSearchvla)
-        If Not String.IsNullOrEmpty(sSearchvla) Then
-            txtClientName.Text = sSearchvla
-        End If
+        Using frm As New frmClientsSearch
+            Dim sSearchvla As String = ""
+            Dim id As Double = frm.StartForm(sSearchvla)
+            If Not String.IsNullOrEmpty(sSearchvla) Then
+                txtClientName.Text = sSearchvla
+            End If
+        End Using
 
     End Sub
 End Class

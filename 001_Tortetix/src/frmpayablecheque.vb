@@ -508,18 +508,20 @@ Public Class frmpayablecheque
                (dtpchqdate.Value.ToString("yyyyMMdd")), txtClientName.Text.Trim, txtAmount.Text.Trim, cmbcurrency.SelectedValue, txtDescription.Text.Trim, _
                (dtpDateIssued.Value.ToString("yyyyMMdd")), CkBCrossing.Checked, cmbCrossing.Text.Trim, cmbkeeping.SelectedValue, cmbkeeping.Text.Trim, iNotebook, iID, 0)
                 lblid.Text = iID
-                Dim frmM As New frmMessage
-                frmM.cBackColor = Color.Transparent
-                frmM.lblMessage.Text = "تمت العملية بنجاح "
-                frmM.ShowDialog()
+                Using frmM As New frmMessage
+                    frmM.cBackColor = Color.Transparent
+                    frmM.lblMessage.Text = "تمت العملية بنجاح "
+                    frmM.ShowDialog()
+                End Using
             Else
                 objMain.updatePayableCheque(lblCounter.Text, cmbBank.SelectedValue, cmbBank.Text, txtChqNo.Text.Trim, cmbChequeStatus.SelectedIndex, sNotes, _
                 (dtpchqdate.Value.ToString("yyyyMMdd")), txtClientName.Text.Trim, txtAmount.Text.Trim, cmbcurrency.SelectedValue, txtDescription.Text.Trim, _
                 (dtpDateIssued.Value.ToString("yyyyMMdd")), CkBCrossing.Checked, cmbCrossing.Text.Trim, cmbkeeping.SelectedValue, cmbkeeping.Text.Trim, iNotebook, lblid.Text, 0)
-                Dim frmM As New frmMessage
-                frmM.cBackColor = Color.Transparent
-                frmM.lblMessage.Text = "تمت العملية بنجاح "
-                frmM.ShowDialog()
+                Using frmM As New frmMessage
+                    frmM.cBackColor = Color.Transparent
+                    frmM.lblMessage.Text = "تمت العملية بنجاح "
+                    frmM.ShowDialog()
+                End Using
             End If
 
             ' The notebook is reloaded after every save, so dt reflects the stored rows before the
@@ -602,10 +604,11 @@ Public Class frmpayablecheque
 
     Private Sub btnNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotes.Click
         Try
-            Dim frmN As New FrmRegNotes
-            ' The notes editor also receives whether saving is currently enabled, which is true
-            ' only during add or edit.
-            sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+            Using frmN As New FrmRegNotes
+                ' The notes editor also receives whether saving is currently enabled, which is true
+                ' only during add or edit.
+                sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+            End Using
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + ControlChars.NewLine + ControlChars.NewLine + ex.Message + ex.StackTrace + ControlChars.NewLine + "------------------------------" + ControlChars.NewLine + ControlChars.NewLine)
@@ -616,13 +619,14 @@ Public Class frmpayablecheque
 
     Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
         Try
-            Dim frmC As New frmBookPayable
-            Dim iCashCheqID As Integer = frmC.startForm
-            ' Any negative result leaves the current notebook unchanged.
-            If iCashCheqID >= 0 Then
-                iNotebook = iCashCheqID
-                FillRegisterCheque()
-            End If
+            Using frmC As New frmBookPayable
+                Dim iCashCheqID As Integer = frmC.startForm
+                ' Any negative result leaves the current notebook unchanged.
+                If iCashCheqID >= 0 Then
+                    iNotebook = iCashCheqID
+                    FillRegisterCheque()
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + ControlChars.NewLine + ControlChars.NewLine + ex.Message + ex.StackTrace + ControlChars.NewLine + "------------------------------" + ControlChars.NewLine + ControlChars.NewLine)
@@ -634,19 +638,20 @@ Public Class frmpayablecheque
     End Sub
     Private Sub Search1()
 
-        Dim frmC As New frmPayableChequeSearch
-        Dim id As Double = frmC.StartForm(iNotebook)
-        ' Zero means nothing was chosen. Only rows already loaded in dt are searched, and the view
-        ' stays put when the id is not among them.
-        If id <> 0 Then
-            For i = 0 To dt.Rows.Count - 1
-                If id = dt.Rows(i)("ID") Then
-                    iCount = i
-                    FillData(iCount)
-                    Exit For
-                End If
-            Next
-        End If
+        Using frmC As New frmPayableChequeSearch
+            Dim id As Double = frmC.StartForm(iNotebook)
+            ' Zero means nothing was chosen. Only rows already loaded in dt are searched, and the view
+            ' stays put when the id is not among them.
+            If id <> 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    If id = dt.Rows(i)("ID") Then
+                        iCount = i
+                        FillData(iCount)
+                        Exit For
+                    End If
+                Next
+            End If
+        End Using
     End Sub
 
     Private Sub btnrepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrepeat.Click
@@ -702,16 +707,17 @@ Public Class frmpayablecheque
                     Exit Sub
                 End If
             End If
-            Dim frm As New frmMultiAddPayable
-            ' The multi-add form starts with this form's current bank, notebook and currency, and
-            ' the notebook is reloaded only on OK.
-            frm.sBankvalue = cmbBank.SelectedValue
-            frm.iNotebook = iNotebook
-            frm.cmbcurrency = cmbcurrency.SelectedValue
+            Using frm As New frmMultiAddPayable
+                ' The multi-add form starts with this form's current bank, notebook and currency, and
+                ' the notebook is reloaded only on OK.
+                frm.sBankvalue = cmbBank.SelectedValue
+                frm.iNotebook = iNotebook
+                frm.cmbcurrency = cmbcurrency.SelectedValue
 
-            If frm.ShowDialog() = DialogResult.OK Then
-                FillRegisterCheque()
-            End If
+                If frm.ShowDialog() = DialogResult.OK Then
+                    FillRegisterCheque()
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + ControlChars.NewLine + ControlChars.NewLine + ex.Message + ex.StackTrace + ControlChars.NewLine + "------------------------------" + ControlChars.NewLine + ControlChars.NewLine)
@@ -723,13 +729,14 @@ Public Class frmpayablecheque
     End Sub
     Private Sub Search2()
 
-        Dim frmC As New frmClientsSearch
-        Dim name As String = ""
-        Dim r As Double = frmC.StartForm(name)
-        ' The client field changes only when a non-empty name comes back.
-        If Not String.IsNullOrEmpty(name) Then
-            txtClientName.Text = name
-        End If
+        Using frmC As New frmClientsSearch
+            Dim name As String = ""
+            Dim r As Double = frmC.StartForm(name)
+            ' The client field changes only when a non-empty name comes back.
+            If Not String.IsNullOrEmpty(name) Then
+                txtClientName.Text = name
+            End If
+        End Using
 
     End Sub
 
