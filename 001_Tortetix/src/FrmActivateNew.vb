@@ -144,11 +144,12 @@ Public Class FrmActivateNew
 
             If ValidValue(True) Then
                 If Not CheckForInternetConnection() Then
-                    Dim frmMsg As New frmMessage
-                    frmMsg.cBackColor = Color.Transparent
-                    frmMsg.Iinterval = 200
-                    frmMsg.lblMessage.Text = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
-                    frmMsg.ShowDialog()
+                    Using frmMsg As New frmMessage
+                        frmMsg.cBackColor = Color.Transparent
+                        frmMsg.Iinterval = 200
+                        frmMsg.lblMessage.Text = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
+                        frmMsg.ShowDialog()
+                    End Using
                     sError = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
                     Exit Sub
                 End If
@@ -202,12 +203,14 @@ Public Class FrmActivateNew
                 frmMsg1.Iinterval = 300
 
                 frmMsg1.ShowDialog()
+                frmMsg1.Dispose()
             Else
                 frmMsg1 = New frmMessage
                 frmMsg1.cBackColor = Color.Transparent
                 frmMsg1.lblMessage.Text = "لم يتم ارسال طلبك بنجاح .. يرجى التواصل  مع الدعم الفني من خلال واتس اب "
                 frmMsg1.Iinterval = 600
                 frmMsg1.ShowDialog()
+                frmMsg1.Dispose()
             End If
         End If
     End Sub

@@ -677,6 +677,7 @@ Public Class FrmActivatePay
                     frmM.Iinterval = 200
                     frmM.lblMessage.Text = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
                     frmM.ShowDialog()
+                    frmM.Dispose()
                     sError = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
                     Exit Sub
                 End If
@@ -714,20 +715,22 @@ Public Class FrmActivatePay
                     ' A successful online request ends the whole application, not just this form.
                     Application.Exit()
                 Else
-                    Dim frmM As New frmMessage()
-                    frmM.StartPosition = FormStartPosition.CenterScreen
-                    frmM.cBackColor = Color.Transparent
-                    frmM.lblMessage.Text = "تم ارسال طلبك بنجاح .. سنتواصل معك قريبا "
-                    frmM.Iinterval = 300
-                    frmM.ShowDialog()
+                    Using frmM As New frmMessage()
+                        frmM.StartPosition = FormStartPosition.CenterScreen
+                        frmM.cBackColor = Color.Transparent
+                        frmM.lblMessage.Text = "تم ارسال طلبك بنجاح .. سنتواصل معك قريبا "
+                        frmM.Iinterval = 300
+                        frmM.ShowDialog()
+                    End Using
                 End If
             Else
-                Dim frmM As New frmMessage()
-                frmM.StartPosition = FormStartPosition.CenterScreen
-                frmM.cBackColor = Color.Transparent
-                frmM.lblMessage.Text = "لم يتم ارسال طلبك بنجاح .." & vbCrLf & " يرجى التواصل  مع الدعم الفني من خلال واتس اب "
-                frmM.Iinterval = 600
-                frmM.ShowDialog()
+                Using frmM As New frmMessage()
+                    frmM.StartPosition = FormStartPosition.CenterScreen
+                    frmM.cBackColor = Color.Transparent
+                    frmM.lblMessage.Text = "لم يتم ارسال طلبك بنجاح .." & vbCrLf & " يرجى التواصل  مع الدعم الفني من خلال واتس اب "
+                    frmM.Iinterval = 600
+                    frmM.ShowDialog()
+                End Using
             End If
         End If
     End Sub
@@ -757,9 +760,10 @@ Public Class FrmActivatePay
 
     Private Sub label1_Click(sender As System.Object, e As System.EventArgs) Handles label1.DoubleClick
         Try
-            Dim frmc As New frmCode
-            frmc.sCode = txtCode.Text
-            frmc.ShowDialog()
+            Using frmc As New frmCode
+                frmc.sCode = txtCode.Text
+                frmc.ShowDialog()
+            End Using
 
         Catch ex As Exception
             WriteToLog(DateAndTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & _

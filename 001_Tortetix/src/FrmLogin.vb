@@ -147,8 +147,9 @@ Public Class FrmLogin
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        Dim frm As New frmDBPath
-        frm.ShowDialog()
+        Using frm As New frmDBPath
+            frm.ShowDialog()
+        End Using
     End Sub
 
 End Class

@@ -20,11 +20,12 @@ Public Class FrmLoginMulitdb
         Try
             Dim dt As DataTable = objMain.CheckUserPassword(txtUserName.Text.Trim, txtPassword.Text)
             If dt.Rows.Count = 0 Then
-                Dim frmMsgBox As New frmMessage
-                frmMsgBox.cBackColor = Color.Transparent
-                frmMsgBox.Iinterval = 300
-                frmMsgBox.lblMessage.Text = "اسم المستخدم او كلمة المرور غير صحيحة"
-                frmMsgBox.ShowDialog()
+                Using frmMsgBox As New frmMessage
+                    frmMsgBox.cBackColor = Color.Transparent
+                    frmMsgBox.Iinterval = 300
+                    frmMsgBox.lblMessage.Text = "اسم المستخدم او كلمة المرور غير صحيحة"
+                    frmMsgBox.ShowDialog()
+                End Using
                 txtPassword.Text = ""
                 txtPassword.Select()
                 Exit Sub

@@ -199,8 +199,9 @@ Public Class frmPayCheqTable
                 frmM.TabControl1.Hide()
             End If
 
-            Dim frmP As New frmPayCheqTableSearch()
-            frmP.ShowDialog()
+            Using frmP As New frmPayCheqTableSearch()
+                frmP.ShowDialog()
+            End Using
             FillDG()
 
         Catch ex As Exception
@@ -326,6 +327,7 @@ Public Class frmPayCheqTable
             frmP.DGVPayCheq = DGVPayCheq
             frmP.sSource = "Pay"
             frmP.ShowDialog()
+            frmP.Dispose()
             DGVPayCheq.Columns(7).Visible = True
 
             If bShowSignCheqTable Then DGVPayCheq.Columns(8).Visible = True

@@ -656,20 +656,22 @@ Partial Public Class FrmRegistercheks
                                             cmbChequeStatus.SelectedIndex, CkBUnderline.Checked, txtChequeNo.Text, sNotes,
                                             cmbBank.ComboBox.Text, iNotebook, lblCounter.Text, Date.Now.Date.ToString("yyyyMMdd"), cost_center, iID, 0)
                 lblid.Text = iID
-                Dim tip As New frmMessage
-                tip.cBackColor = Color.Transparent
-                tip.lblMessage.Text = "تمت العملية بنجاح "
-                tip.ShowDialog()
+                Using tip As New frmMessage
+                    tip.cBackColor = Color.Transparent
+                    tip.lblMessage.Text = "تمت العملية بنجاح "
+                    tip.ShowDialog()
+                End Using
             Else
                 objMain.updateCheque(cmbBank.ComboBox.SelectedValue, iChequeDate, txtPlace.Text.Trim(), txtBeneficiaryName.Text.Trim(), txtAmount.Text.Trim(),
                                             cmbcurrency.SelectedValue, txtCheckstatement.Text.Trim, txtUnderlinecheck.Text.Trim,
                                             txtsignaturename.Text.Trim, txtduedate.Value.ToString("yyyyMMdd"), txtAccountNo.Text.Trim,
                                             cmbChequeStatus.SelectedIndex, CkBUnderline.Checked, txtChequeNo.Text, sNotes,
                                             cmbBank.ComboBox.Text, iNotebook, cost_center, lblid.Text, 0)
-                Dim tip As New frmMessage
-                tip.cBackColor = Color.Transparent
-                tip.lblMessage.Text = "تمت العملية بنجاح "
-                tip.ShowDialog()
+                Using tip As New frmMessage
+                    tip.cBackColor = Color.Transparent
+                    tip.lblMessage.Text = "تمت العملية بنجاح "
+                    tip.ShowDialog()
+                End Using
             End If
             ' The table is reloaded so that browsing includes the saved cheque. sNotes already holds
             ' the saved notes (after an Add, row iCount is the cheque viewed before).

@@ -32,6 +32,7 @@ Partial Public Class FrmRegistercheks
         fMsg.cBackColor = Color.Transparent
         fMsg.lblMessage.Text = "تمت العملية بنجاح "
         fMsg.ShowDialog()
+        fMsg.Dispose()
     End Sub
     Private Sub saverecordTemplate()
         Dim objBankfieldesc As clsFields
@@ -379,13 +380,14 @@ Partial Public Class FrmRegistercheks
 
 
     Private Sub Search2()
-        Dim f As New frmPayessSearch
-        Dim SelectedName As String = ""
-        Dim intpayeeId As Double = f.StartForm(SelectedName)
-        ' A cancelled search returns an empty name and leaves the current text unchanged.
-        If Not String.IsNullOrEmpty(SelectedName) Then
-            Me.txtBeneficiaryName.Text = SelectedName
-        End If
+        Using f As New frmPayessSearch
+            Dim SelectedName As String = ""
+            Dim intpayeeId As Double = f.StartForm(SelectedName)
+            ' A cancelled search returns an empty name and leaves the current text unchanged.
+            If Not String.IsNullOrEmpty(SelectedName) Then
+                Me.txtBeneficiaryName.Text = SelectedName
+            End If
+        End Using
     End Sub
 
     Private Sub btnrepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrepeat.Click
@@ -424,8 +426,9 @@ Partial Public Class FrmRegistercheks
             ' Licence type 1 without an active demo is blocked outright after the info screen. The
             ' expiry check comes next, and a demo shows the info screen but still continues.
             If bActiveDemo = False AndAlso iLicType = 1 Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
                 Exit Sub
             End If
 
@@ -435,8 +438,9 @@ Partial Public Class FrmRegistercheks
             End If
 
             If bActiveDemo = True Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
             End If
 
             frm = New frmMultiAdd
@@ -449,6 +453,7 @@ Partial Public Class FrmRegistercheks
                 FillRegisterCheque()
                 frmM.fillChequeWaitNo()
             End If
+            frm.Dispose()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -458,8 +463,9 @@ Partial Public Class FrmRegistercheks
         Try
             Dim frm As frmPrintMultiCheque
             If bActiveDemo = False AndAlso iLicType = 1 Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
                 Exit Sub
             End If
 
@@ -469,12 +475,14 @@ Partial Public Class FrmRegistercheks
             End If
 
             If bActiveDemo = True Then
-                Dim frminfo As New frmInfo
-                frminfo.ShowDialog()
+                Using frminfo As New frmInfo
+                    frminfo.ShowDialog()
+                End Using
             End If
 
             frm = New frmPrintMultiCheque
             frm.ShowDialog()
+            frm.Dispose()
             ' Reload after printing so the Printed flag reflects what the dialog printed. A DBNull
             ' flag counts as not printed, and if iCount is past the last row the error is logged
             ' and the label stays as it was.
@@ -511,6 +519,7 @@ Partial Public Class FrmRegistercheks
             ' The trimmed name is passed on, so spaces at either end do not affect the lookup.
             frm.BeneficiaryName = txtBeneficiaryName.Text.Trim
             frm.ShowDialog()
+            frm.Dispose()
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -519,15 +528,16 @@ Partial Public Class FrmRegistercheks
 
     Private Sub btnCostCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCostCenter.Click
         Try
-            Dim f As New frmCostCenterSearch
-            Dim SelectedName As String = ""
-            Dim intpayeeId As Double = f.StartForm(SelectedName)
-            If Not String.IsNullOrEmpty(SelectedName) Then
-                Me.txtCostCenter.Text = SelectedName
-                ' Tag holds the id returned by the search next to the displayed name; it is set
-                ' only when a name comes back.
-                Me.txtCostCenter.Tag = intpayeeId
-            End If
+            Using f As New frmCostCenterSearch
+                Dim SelectedName As String = ""
+                Dim intpayeeId As Double = f.StartForm(SelectedName)
+                If Not String.IsNullOrEmpty(SelectedName) Then
+                    Me.txtCostCenter.Text = SelectedName
+                    ' Tag holds the id returned by the search next to the displayed name; it is set
+                    ' only when a name comes back.
+                    Me.txtCostCenter.Tag = intpayeeId
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -547,6 +557,7 @@ Partial Public Class FrmRegistercheks
             ' The list holds horizontal then vertical displacement, in the same order as the
             ' arguments. An empty list means the dialog was cancelled and nothing changes.
             dis = fchange.StartForm(DisplacementH_L, DisplacementV_L)
+            fchange.Dispose()
             If dis.Count > 0 Then
                 ' Save, Cancel and Reset become available only once a displacement has been
                 ' chosen.
@@ -684,35 +695,38 @@ Partial Public Class FrmRegistercheks
                 PanelPrinted.Visible = True
                 lblPrinted.Visible = True
             End If
+            frm.Dispose()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 
     Private Sub btnsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch.Click
-        Dim frmC As New frmChequeSearch
-        Dim id As Double = frmC.StartForm(iNotebook)
-        ' Zero means nothing was chosen; the view stays put when the id is not in dt.
-        If id <> 0 Then
-            For i = 0 To dt.Rows.Count - 1
-                If id = dt.Rows(i)("id") Then
-                    iCount = i
-                    FillData(iCount)
-                    Exit For
-                End If
-            Next
-        End If
+        Using frmC As New frmChequeSearch
+            Dim id As Double = frmC.StartForm(iNotebook)
+            ' Zero means nothing was chosen; the view stays put when the id is not in dt.
+            If id <> 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    If id = dt.Rows(i)("id") Then
+                        iCount = i
+                        FillData(iCount)
+                        Exit For
+                    End If
+                Next
+            End If
+        End Using
     End Sub
 
     Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
         Try
-            Dim frmC As New frmBook
-            Dim iBook As Integer = frmC.startForm
-            ' A cancelled picker returns -1 and leaves the current book.
-            If iBook >= 0 Then
-                iNotebook = iBook
-                FillRegisterCheque()
-            End If
+            Using frmC As New frmBook
+                Dim iBook As Integer = frmC.startForm
+                ' A cancelled picker returns -1 and leaves the current book.
+                If iBook >= 0 Then
+                    iNotebook = iBook
+                    FillRegisterCheque()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -720,9 +734,10 @@ Partial Public Class FrmRegistercheks
 
     Private Sub btnNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotes.Click
         Try
-            Dim frmN As New FrmRegNotes
-            ' The notes can be changed only while the cheque is being added or edited.
-            sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+            Using frmN As New FrmRegNotes
+                ' The notes can be changed only while the cheque is being added or edited.
+                sNotes = frmN.StartForm(sNotes, btnsave.Enabled)
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try

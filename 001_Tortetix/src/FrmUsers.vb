@@ -68,21 +68,22 @@ Public Class FrmUsers
                 ' Without another administrator nobody could reach this form again.
                 sMsg = "يجب ان يبقى مدير نظام واحد على الاقل"
             End If
-            Dim frmMsgBox As New frmMessage
-            frmMsgBox.cBackColor = Color.Transparent
-            frmMsgBox.Iinterval = 300
-            If sMsg <> "" Then
-                frmMsgBox.lblMessage.Text = sMsg
+            Using frmMsgBox As New frmMessage
+                frmMsgBox.cBackColor = Color.Transparent
+                frmMsgBox.Iinterval = 300
+                If sMsg <> "" Then
+                    frmMsgBox.lblMessage.Text = sMsg
+                    frmMsgBox.ShowDialog()
+                    Exit Sub
+                End If
+                If iUserID = 0 Then
+                    objMain.InsertUser(txtUserName.Text.Trim, txtPassword.Text, cmbLevel.SelectedIndex)
+                Else
+                    objMain.UpdatetUser(txtUserName.Text.Trim, txtPassword.Text, cmbLevel.SelectedIndex, iUserID)
+                End If
+                frmMsgBox.lblMessage.Text = "تمت العملية بنجاح "
                 frmMsgBox.ShowDialog()
-                Exit Sub
-            End If
-            If iUserID = 0 Then
-                objMain.InsertUser(txtUserName.Text.Trim, txtPassword.Text, cmbLevel.SelectedIndex)
-            Else
-                objMain.UpdatetUser(txtUserName.Text.Trim, txtPassword.Text, cmbLevel.SelectedIndex, iUserID)
-            End If
-            frmMsgBox.lblMessage.Text = "تمت العملية بنجاح "
-            frmMsgBox.ShowDialog()
+            End Using
             FillUsers()
             Clear()
         Catch ex As Exception
@@ -94,11 +95,12 @@ Public Class FrmUsers
         Try
             If iUserID = 0 Then Exit Sub
             If objMain.GetUsersAdmin(iUserID).Rows.Count = 0 Then
-                Dim frmMsgBox As New frmMessage
-                frmMsgBox.cBackColor = Color.Transparent
-                frmMsgBox.Iinterval = 300
-                frmMsgBox.lblMessage.Text = "يجب ان يبقى مدير نظام واحد على الاقل"
-                frmMsgBox.ShowDialog()
+                Using frmMsgBox As New frmMessage
+                    frmMsgBox.cBackColor = Color.Transparent
+                    frmMsgBox.Iinterval = 300
+                    frmMsgBox.lblMessage.Text = "يجب ان يبقى مدير نظام واحد على الاقل"
+                    frmMsgBox.ShowDialog()
+                End Using
                 Exit Sub
             End If
             If MessageBox.Show("حذف المستخدم " & txtUserName.Text, "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading) = DialogResult.Yes Then

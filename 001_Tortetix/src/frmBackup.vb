@@ -7,11 +7,12 @@ Public Class frmBackup
             If TabControl1.SelectedIndex = 0 Then
                 'MANUAL
                 If String.IsNullOrEmpty(txtManualPath.Text.Trim) Then
-                    Dim frmMsgBox As New frmMessage
-                    frmMsgBox.cBackColor = Color.Transparent
-                    frmMsgBox.Iinterval = 200
-                    frmMsgBox.lblMessage.Text = "يجب تحديد مسار تخزين البيانات"
-                    frmMsgBox.ShowDialog()
+                    Using frmMsgBox As New frmMessage
+                        frmMsgBox.cBackColor = Color.Transparent
+                        frmMsgBox.Iinterval = 200
+                        frmMsgBox.lblMessage.Text = "يجب تحديد مسار تخزين البيانات"
+                        frmMsgBox.ShowDialog()
+                    End Using
                     btnManualBrowse.Select()
                     Exit Sub
                 End If
@@ -58,11 +59,12 @@ Public Class frmBackup
                     zip.AddFile(GetDataBasePath() & "\TortetixMain.db", "")
                     zip.Save(filedir & filename)
                 End If
-                Dim frmMsgBox1 As New frmMessage
-                frmMsgBox1.cBackColor = Color.Transparent
-                frmMsgBox1.Iinterval = 200
-                frmMsgBox1.lblMessage.Text = "تم تخزين البيانات"
-                frmMsgBox1.ShowDialog()
+                Using frmMsgBox1 As New frmMessage
+                    frmMsgBox1.cBackColor = Color.Transparent
+                    frmMsgBox1.Iinterval = 200
+                    frmMsgBox1.lblMessage.Text = "تم تخزين البيانات"
+                    frmMsgBox1.ShowDialog()
+                End Using
                 ' Setting DialogResult closes the modal dialog.
                 DialogResult = Windows.Forms.DialogResult.OK
             Else

@@ -74,14 +74,15 @@ Public Class frmBook
             Exit Sub
         End If
         Try
-            Dim obj As New frmaddBook
-            obj.bnew = True
-            obj.VoucherPayment = VoucherPayment
-            obj.ReceiptPayment = ReceiptPayment
-            ' The grid is reloaded only when the add dialog's result is true.
-            If obj.startForm() Then
-                fillGrid()
-            End If
+            Using obj As New frmaddBook
+                obj.bnew = True
+                obj.VoucherPayment = VoucherPayment
+                obj.ReceiptPayment = ReceiptPayment
+                ' The grid is reloaded only when the add dialog's result is true.
+                If obj.startForm() Then
+                    fillGrid()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)
 
@@ -118,17 +119,18 @@ Public Class frmBook
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         Try
-            Dim obj As New frmaddBook
-            obj.bnew = False
-            obj.VoucherPayment = VoucherPayment
-            obj.ReceiptPayment = ReceiptPayment
+            Using obj As New frmaddBook
+                obj.bnew = False
+                obj.VoucherPayment = VoucherPayment
+                obj.ReceiptPayment = ReceiptPayment
 
-            obj.id = DGVBook.Rows(irow).Cells(0).Value
-            obj.bookname = DGVBook.Rows(irow).Cells(1).Value
+                obj.id = DGVBook.Rows(irow).Cells(0).Value
+                obj.bookname = DGVBook.Rows(irow).Cells(1).Value
 
-            If obj.startForm() Then
-                fillGrid()
-            End If
+                If obj.startForm() Then
+                    fillGrid()
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)

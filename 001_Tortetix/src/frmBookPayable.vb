@@ -66,14 +66,15 @@ Public Class frmBookPayable
             Exit Sub
         End If
         Try
-            Dim ofrm As New frmaddBookPayable()
-            ofrm.bReceivable = bReceivable
-            ofrm.bnew = True
-            Dim ires = ofrm.startForm()
-            ' A nonzero result means the list changed and is reloaded.
-            If ires Then
-                fillGrid()
-            End If
+            Using ofrm As New frmaddBookPayable()
+                ofrm.bReceivable = bReceivable
+                ofrm.bnew = True
+                Dim ires = ofrm.startForm()
+                ' A nonzero result means the list changed and is reloaded.
+                If ires Then
+                    fillGrid()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -122,15 +123,16 @@ Public Class frmBookPayable
 
     Private Sub btnUpdate_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdate.Click
         Try
-            Dim ofrm As New frmaddBookPayable()
-            ofrm.bnew = False
-            ofrm.bReceivable = bReceivable
-            ofrm.id = DGVBook.Rows(irow).Cells(0).Value
-            ofrm.bookname = DGVBook.Rows(irow).Cells(1).Value
-            Dim ires = ofrm.startForm()
-            If ires Then
-                fillGrid()
-            End If
+            Using ofrm As New frmaddBookPayable()
+                ofrm.bnew = False
+                ofrm.bReceivable = bReceivable
+                ofrm.id = DGVBook.Rows(irow).Cells(0).Value
+                ofrm.bookname = DGVBook.Rows(irow).Cells(1).Value
+                Dim ires = ofrm.startForm()
+                If ires Then
+                    fillGrid()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

@@ -93,10 +93,11 @@ Public Class frmCompanyLogo
                 x = objMain.UpdateCompanyLogo(txtLogoPath.Text.Trim, txtCompanyName.Text.Trim)
             End If
 
-            Dim frmMessages As New frmMessage
-            frmMessages.cBackColor = Color.Transparent
-            frmMessages.lblMessage.Text = "تم العملية بنجاح "
-            frmMessages.ShowDialog()
+            Using frmMessages As New frmMessage
+                frmMessages.cBackColor = Color.Transparent
+                frmMessages.lblMessage.Text = "تم العملية بنجاح "
+                frmMessages.ShowDialog()
+            End Using
             Me.Close()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

@@ -190,11 +190,12 @@ Public Class frmExecutionReceivableChq
             frmM.fillChequeWaitNo()
 
             FillDG()
-            Dim fr As New frmMessage
+            Using fr As New frmMessage
 
-            fr.cBackColor = Color.Transparent
-            fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
-            fr.ShowDialog()
+                fr.cBackColor = Color.Transparent
+                fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
+                fr.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try

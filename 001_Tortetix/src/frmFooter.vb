@@ -114,10 +114,11 @@ Public Class frmFooter
 
             ' The message and Close run only if the add or update did not throw. On failure the
             ' form stays open with its edits.
-            Dim frm As New frmMessage
-            frm.cBackColor = Color.Transparent
-            frm.lblMessage.Text = "تم العملية بنجاح "
-            frm.ShowDialog()
+            Using frm As New frmMessage
+                frm.cBackColor = Color.Transparent
+                frm.lblMessage.Text = "تم العملية بنجاح "
+                frm.ShowDialog()
+            End Using
             Me.Close()
 
         Catch ex As Exception

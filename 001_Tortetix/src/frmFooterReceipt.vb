@@ -96,11 +96,12 @@ Public Class frmFooterReceipt
                 objMain.UpdateReceiptVoucherFooter(txt1.Text.Trim(), txt2.Text.Trim(), txt3.Text.Trim(), txt4.Text.Trim(), ConvertFont.ConvertToString(txt1.Font), ConvertFont.ConvertToString(txt2.Font), ConvertFont.ConvertToString(txt3.Font), ConvertFont.ConvertToString(txt4.Font), txt1Alagn, txt2Alagn, txt3Alagn, txt4Alagn, id)
             End If
 
-            Dim frm As New frmMessage
-            frm.cBackColor = Color.Transparent
-            frm.lblMessage.Text = "تم العملية بنجاح "
+            Using frm As New frmMessage
+                frm.cBackColor = Color.Transparent
+                frm.lblMessage.Text = "تم العملية بنجاح "
 
-            frm.ShowDialog()
+                frm.ShowDialog()
+            End Using
             ' The form closes only after the message is dismissed. On an exception the form stays
             ' open and the error is only logged.
             Me.Close()

@@ -218,10 +218,11 @@ Public Class frmHeader
                                    txtAlign3, txtAlign4, txtLogoPath.Text.Trim, LogoAlgin, id)
 
             End If
-            Dim toturial As New frmMessage
-            toturial.cBackColor = Color.Transparent
-            toturial.lblMessage.Text = "تم العملية بنجاح "
-            toturial.ShowDialog()
+            Using toturial As New frmMessage
+                toturial.cBackColor = Color.Transparent
+                toturial.lblMessage.Text = "تم العملية بنجاح "
+                toturial.ShowDialog()
+            End Using
 
             Me.Close()
         Catch ex As Exception

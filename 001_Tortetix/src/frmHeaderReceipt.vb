@@ -185,10 +185,11 @@ Public Class frmHeaderReceipt
                 ' add call. Keep each order as shown.
                 objMain.UpdateReceiptVoucherHeader(txt1.Text.Trim, txt2.Text.Trim, txt3.Text.Trim, txt4.Text.Trim, ConvertFont.ConvertToString(txt1.Font), ConvertFont.ConvertToString(txt2.Font), ConvertFont.ConvertToString(txt3.Font), ConvertFont.ConvertToString(txt4.Font), nAlign1, nAlign2, nAlign3, nAlign4, txtLogoPath.Text.Trim, LogoAlgin, id)
             End If
-            Dim frm As New frmMessage
-            frm.cBackColor = Color.Transparent
-            frm.lblMessage.Text = "تم العملية بنجاح "
-            frm.ShowDialog()
+            Using frm As New frmMessage
+                frm.cBackColor = Color.Transparent
+                frm.lblMessage.Text = "تم العملية بنجاح "
+                frm.ShowDialog()
+            End Using
 
             Me.Close()
         Catch ex As Exception

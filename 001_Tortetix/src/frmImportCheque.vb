@@ -100,10 +100,11 @@ Public Class frmImportCheque
 
             ' This runs only after every row has been inserted without an exception.
             frmM.fillChequeWaitNo()
-            Dim obj As New frmMessage
-            obj.cBackColor = Color.Transparent
-            obj.lblMessage.Text = "تم الاستيراد بنجاح "
-            obj.ShowDialog()
+            Using obj As New frmMessage
+                obj.cBackColor = Color.Transparent
+                obj.lblMessage.Text = "تم الاستيراد بنجاح "
+                obj.ShowDialog()
+            End Using
             Me.Close()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)
@@ -249,14 +250,15 @@ Public Class frmImportCheque
     Private Sub btnValidate_Click(sender As Object, e As EventArgs) Handles btnValidate.Click
         Try
 
-            Dim obj As New frmValidatepaychq
-            ' Save becomes possible only after the validation form reports success for the current
-            ' grid.
-            If obj.sStartForm(DGVSales) = True Then
-                btnOk.Enabled = True
-            Else
-                btnOk.Enabled = False
-            End If
+            Using obj As New frmValidatepaychq
+                ' Save becomes possible only after the validation form reports success for the current
+                ' grid.
+                If obj.sStartForm(DGVSales) = True Then
+                    btnOk.Enabled = True
+                Else
+                    btnOk.Enabled = False
+                End If
+            End Using
         Catch ex As Exception
 
             WriteToLog(DateTime.Now.ToString() + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + "------------------------------" + vbCrLf + vbCrLf)

@@ -80,10 +80,11 @@ Public Class frmImportPayableChq
                 End If
                 objMain.insertPayableCheque(objMain.GetNextPayableChequesNo(bookNumber), idbank, ADRetriveEmptyIfDBNull(row.Cells(2).Value), ADRetriveEmptyIfDBNull(row.Cells(1).Value), "0", "", getdateValuetoDB(row.Cells(4).Value), ADRetriveEmptyIfDBNull(row.Cells(5).Value).Trim(), ADRetriveEmptyIfDBNull(row.Cells(3).Value), cmbcurrency.SelectedValue, ADRetriveEmptyIfDBNull(row.Cells(6).Value).Trim(), dateAdd, checkstate, ADRetriveEmptyIfDBNull(row.Cells(8).Value).Trim(), keepingid, keepername, bookNumber, i, 0)
             Next
-            Dim F As New frmMessage
-            F.cBackColor = Color.Transparent
-            F.lblMessage.Text = "تم الاستيراد بنجاح "
-            F.ShowDialog()
+            Using F As New frmMessage
+                F.cBackColor = Color.Transparent
+                F.lblMessage.Text = "تم الاستيراد بنجاح "
+                F.ShowDialog()
+            End Using
             Me.Close()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -218,14 +219,15 @@ Public Class frmImportPayableChq
 
     Private Sub btnValidate_Click(sender As Object, e As EventArgs) Handles btnValidate.Click
         Try
-            Dim object1 As New frmValidatepaychq
-            object1.Payable = True
-            ' Saving is enabled only when the validation window returns True.
-            If object1.sStartForm(DGVSales) Then
-                btnOk.Enabled = True
-            Else
-                btnOk.Enabled = False
-            End If
+            Using object1 As New frmValidatepaychq
+                object1.Payable = True
+                ' Saving is enabled only when the validation window returns True.
+                If object1.sStartForm(DGVSales) Then
+                    btnOk.Enabled = True
+                Else
+                    btnOk.Enabled = False
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

@@ -71,10 +71,11 @@ Public Class frmImportReceivableCheque
             Next
 
             frmM.fillChequeWaitNo()
-            Dim frm As New frmMessage
-            frm.cBackColor = Color.Transparent
-            frm.lblMessage.Text = "تم الاستيراد بنجاح "
-            frm.ShowDialog()
+            Using frm As New frmMessage
+                frm.cBackColor = Color.Transparent
+                frm.lblMessage.Text = "تم الاستيراد بنجاح "
+                frm.ShowDialog()
+            End Using
             Me.Close()
 
         Catch ex As Exception
@@ -237,13 +238,14 @@ Public Class frmImportReceivableCheque
 
     Private Sub btnValidate_Click(sender As System.Object, e As System.EventArgs) Handles btnValidate.Click
         Try
-            Dim frmV As New frmValidatepayReceivablechq
-            ' btnOk is enabled only when the validation form returns True for the current grid.
-            If frmV.sStartForm(DGVSales) Then
-                btnOk.Enabled = True
-            Else
-                btnOk.Enabled = False
-            End If
+            Using frmV As New frmValidatepayReceivablechq
+                ' btnOk is enabled only when the validation form returns True for the current grid.
+                If frmV.sStartForm(DGVSales) Then
+                    btnOk.Enabled = True
+                Else
+                    btnOk.Enabled = False
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

@@ -83,11 +83,12 @@ Public Class frmImportReceivableCheque1
             ' Runs only after every row has been inserted.
             frmM.fillChequeWaitNo()
 
-            Dim frmsucess = New frmMessage
-            frmsucess.cBackColor = Color.Transparent
-            frmsucess.lblMessage.Text = "تم الاستيراد بنجاح "
+            Using frmsucess = New frmMessage
+                frmsucess.cBackColor = Color.Transparent
+                frmsucess.lblMessage.Text = "تم الاستيراد بنجاح "
 
-            frmsucess.ShowDialog()
+                frmsucess.ShowDialog()
+            End Using
 
             Me.Close()
         Catch ex As Exception
@@ -250,13 +251,14 @@ Public Class frmImportReceivableCheque1
 
     Private Sub btnValidate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnValidate.Click
         Try
-            Dim frmv As New frmValidatepayReceivablechq
-            ' Saving is enabled only when the validation form returns True for the current grid.
-            If frmv.sStartForm(DGVSales) = True Then
-                btnOk.Enabled = True
-            Else
-                btnOk.Enabled = False
-            End If
+            Using frmv As New frmValidatepayReceivablechq
+                ' Saving is enabled only when the validation form returns True for the current grid.
+                If frmv.sStartForm(DGVSales) = True Then
+                    btnOk.Enabled = True
+                Else
+                    btnOk.Enabled = False
+                End If
+            End Using
 
         Catch ex As Exception
             WriteToLog(Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

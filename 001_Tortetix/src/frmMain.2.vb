@@ -84,18 +84,20 @@ Partial Public Class frmMain
             ' In multi-database mode the database is chosen first, so that the login runs against
             ' the selected database.
             If bMultiDb Then
-                Dim frmMultiData As New frmMultiData
-                frmMultiData.ShowDialog()
+                Using frmMultiData As New frmMultiData
+                    frmMultiData.ShowDialog()
+                End Using
                 ' A login is required only when users exist. With no users, the program opens
                 ' without one.
                 If objMain.CheckUsersEmpty = False Then
-                    Dim frm As New FrmLoginMulitdb
-                    If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                        ' A cancelled login closes the program; nothing below runs. The close waits
-                        ' until Load is over, as a form closed inside its own Load fails under Mono.
-                        BeginInvoke(New MethodInvoker(AddressOf Close))
-                        Return
-                    End If
+                    Using frm As New FrmLoginMulitdb
+                        If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                            ' A cancelled login closes the program; nothing below runs. The close waits
+                            ' until Load is over, as a form closed inside its own Load fails under Mono.
+                            BeginInvoke(New MethodInvoker(AddressOf Close))
+                            Return
+                        End If
+                    End Using
                 End If
                 lblDBSelect.Visible = True
                 ' The text is set again because the database chosen in the dialog can change
@@ -104,11 +106,12 @@ Partial Public Class frmMain
 
             Else
                 If objMain.CheckUsersEmpty = False Then
-                    Dim frm As New FrmLoginMulitdb
-                    If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                        BeginInvoke(New MethodInvoker(AddressOf Close))
-                        Return
-                    End If
+                    Using frm As New FrmLoginMulitdb
+                        If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                            BeginInvoke(New MethodInvoker(AddressOf Close))
+                            Return
+                        End If
+                    End Using
                 End If
             End If
 
@@ -227,6 +230,7 @@ Partial Public Class frmMain
                 lblActivateDate.Text = ResCheque.GetString("ExpiredVersion")
                 notificationForm = New frmWelcome()
                 notificationForm.ShowDialog()
+                notificationForm.Dispose()
 
             ElseIf iDateValidUntil = 1 Then
                 If bActiveDemo Then
@@ -290,8 +294,9 @@ Partial Public Class frmMain
                     End If
 
                     ' For an unpaid licence this notice is shown on every call, expired or not.
-                    Dim notify2 = New frmWelcome2
-                    notify2.ShowDialog()
+                    Using notify2 = New frmWelcome2
+                        notify2.ShowDialog()
+                    End Using
                 Else 'Version paid
                     Dim dtNotif As New DataTable
                     dtNotif = objMain.getSchema
@@ -299,8 +304,9 @@ Partial Public Class frmMain
                     ' that it does not appear again. This expects the schema to have at least one
                     ' row.
                     If CInt(dtNotif.Rows(0)("notify")) = 1 Then
-                        Dim notify3 = New frmWelcome3
-                        notify3.ShowDialog()
+                        Using notify3 = New frmWelcome3
+                            notify3.ShowDialog()
+                        End Using
                         objMain.ExecuteCommand("update schema set notify=0")
                     End If
                     TSBActivateCode.Visible = False

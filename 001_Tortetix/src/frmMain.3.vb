@@ -208,8 +208,9 @@ Partial Public Class frmMain
         dttbook = objMain.GetBook(0)
         Dim iNotbook As Integer = 1
         If dttbook.Rows.Count > 1 Then
-            Dim frbook As New frmBook
-            iNotbook = frbook.startForm
+            Using frbook As New frmBook
+                iNotbook = frbook.startForm
+            End Using
             ' A picker closed without OK returns -1: no book, so nothing opens.
             If iNotbook < 0 Then Exit Sub
         End If
@@ -336,12 +337,13 @@ Partial Public Class frmMain
                     IO.Directory.CreateDirectory(FilePath & "\Update")
                 End If
                 If CheckForInternetConnection() = False Then
-                    Dim frmmsg As New frmMessage
-                    frmmsg.cBackColor = Color.Transparent
-                    frmmsg.Iinterval = 200
-                    frmmsg.lblMessage.Text = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
+                    Using frmmsg As New frmMessage
+                        frmmsg.cBackColor = Color.Transparent
+                        frmmsg.Iinterval = 200
+                        frmmsg.lblMessage.Text = "لا يوجد شبكة انترنت متاحة .. الرجاء الاتصال بالنت"
 
-                    frmmsg.ShowDialog()
+                        frmmsg.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
                 waitForm.Show("جاري التحضير لتطويرالنظام")
@@ -475,8 +477,9 @@ Partial Public Class frmMain
                 End If
             End If
         End If
-        Dim frmactiv As New FrmActivatePay
-        frmactiv.ShowDialog()
+        Using frmactiv As New FrmActivatePay
+            frmactiv.ShowDialog()
+        End Using
 
     End Sub
 

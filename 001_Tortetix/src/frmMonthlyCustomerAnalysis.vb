@@ -261,8 +261,9 @@ Public Class frmMonthlyCustomerAnalysis
             Else
                 frmM.TabControl1.Hide()
             End If
-            Dim f As New frmMonthlyCustomerAnalysisSearch
-            f.ShowDialog()
+            Using f As New frmMonthlyCustomerAnalysisSearch
+                f.ShowDialog()
+            End Using
             FillGridView()
         Catch ex As Exception
             Throw ex
@@ -348,11 +349,12 @@ Public Class frmMonthlyCustomerAnalysis
     End Sub
     Private Sub PrintTable()
         Try
-            Dim f As New frmMonthlyCustomerAnalysisPrinter
-            f.sSource = "Monthly"
-            ' The printer form receives this same grid object, not a copy of its rows.
-            f.DGVPayCheq = Me.DGVPayCheq
-            f.ShowDialog()
+            Using f As New frmMonthlyCustomerAnalysisPrinter
+                f.sSource = "Monthly"
+                ' The printer form receives this same grid object, not a copy of its rows.
+                f.DGVPayCheq = Me.DGVPayCheq
+                f.ShowDialog()
+            End Using
 
         Catch ex As Exception
 

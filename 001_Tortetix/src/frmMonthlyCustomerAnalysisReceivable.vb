@@ -240,8 +240,9 @@ Public Class frmMonthlyCustomerAnalysisReceivable
             Else
                 frmM.TabControl1.Hide()
             End If
-            Dim x As New frmMonthlyCustomerAnalysisSearch
-            x.ShowDialog()
+            Using x As New frmMonthlyCustomerAnalysisSearch
+                x.ShowDialog()
+            End Using
 
             FillGridView()
         Catch ex As Exception
@@ -314,11 +315,12 @@ Public Class frmMonthlyCustomerAnalysisReceivable
     End Sub
     Private Sub PrintTable()
         Try
-            Dim x As New frmMonthlyCustomerAnalysisPrinter
-            x.sSource = "Monthly"
-            ' The printer form receives this same grid object.
-            x.DGVPayCheq = DGVPayCheq
-            x.ShowDialog()
+            Using x As New frmMonthlyCustomerAnalysisPrinter
+                x.sSource = "Monthly"
+                ' The printer form receives this same grid object.
+                x.DGVPayCheq = DGVPayCheq
+                x.ShowDialog()
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try

@@ -640,10 +640,11 @@ Public Class frmMultiAdd
                     objMain.insertCheque(cmbBankName.SelectedValue, chqDate, Me.txtPlace.Text.Trim, Me.txtBeneficiaryName.Text.Trim, DGVCheuqe.Rows(i).Cells(2).Value, Me.cmbcurrency1.SelectedValue, (txtCheckstatement.Text.Trim), (txtUnderlinecheck.Text.Trim), (txtsignaturename.Text.Trim), CInt(Now.Date.ToString("yyyyMMdd")), "", 0, CkBUnderline.Checked, DGVCheuqe.Rows(i).Cells(1).Value, "", cmbBankName.Text, iNotebook, objMain.GetNextRegisterChequesNo(iNotebook), CInt(Now.Date.ToString("yyyyMMdd")), 0, chqNo, 0)
                 Next
                 objMain.UpdateConfigDefualtByKey("MultiAddBank", cmbBankName.SelectedValue)
-                Dim frmMessage As New frmMessage
-                frmMessage.cBackColor = Color.Transparent
-                frmMessage.lblMessage.Text = "تمت العملية بنجاح "
-                frmMessage.ShowDialog()
+                Using frmMessage As New frmMessage
+                    frmMessage.cBackColor = Color.Transparent
+                    frmMessage.lblMessage.Text = "تمت العملية بنجاح "
+                    frmMessage.ShowDialog()
+                End Using
 
                 ' Setting DialogResult closes the modal form, and frmStart sees OK.
                 Me.DialogResult = DialogResult.OK
@@ -660,14 +661,15 @@ Public Class frmMultiAdd
     End Sub
 
     Private Sub Search2()
-        Dim frm As New frmPayessSearch
-        Dim NameEn As String = ""
+        Using frm As New frmPayessSearch
+            Dim NameEn As String = ""
 
-        ' StartForm fills NameEn by reference. An empty name leaves the beneficiary unchanged.
-        Dim id As Double = frm.StartForm(NameEn)
-        If Not String.IsNullOrEmpty(NameEn) Then
-            Me.txtBeneficiaryName.Text = NameEn
-        End If
+            ' StartForm fills NameEn by reference. An empty name leaves the beneficiary unchanged.
+            Dim id As Double = frm.StartForm(NameEn)
+            If Not String.IsNullOrEmpty(NameEn) Then
+                Me.txtBeneficiaryName.Text = NameEn
+            End If
+        End Using
     End Sub
 
     Private Sub txtdaydist_TextChanged(sender As Object, e As EventArgs) Handles txtdaydist.TextChanged
@@ -817,12 +819,13 @@ Public Class frmMultiAdd
 
             If DGVCheuqe.SelectedRows.Count > 0 Then
                 Dim row As DataGridViewRow = DGVCheuqe.SelectedRows(0)
-                Dim EditForm As New frmEditForm(row)
-                If EditForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    row.Cells("amount").Value = EditForm.txtAmount.Text
-                    row.Cells("Chq_date").Value = EditForm.DateTimePicker1.Value
+                Using EditForm As New frmEditForm(row)
+                    If EditForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        row.Cells("amount").Value = EditForm.txtAmount.Text
+                        row.Cells("Chq_date").Value = EditForm.DateTimePicker1.Value
 
-                End If
+                    End If
+                End Using
             Else
                 MessageBox.Show("Please select a row to edit.")
 

@@ -361,11 +361,12 @@ Public Class frmMultiAddPayable
                                                 CInt(Now.Date.ToString("yyyyMMdd")), CkBUnderline.Checked, txtUnderlinecheck.Text.Trim, cmbkeeping.SelectedValue, cmbkeeping.Text, iNotebook, outputvoucherID, 0)
                 Next
 
-                Dim sform As New frmMessage
-                sform.cBackColor = Color.Transparent
-                sform.lblMessage.Text = "تمت العملية بنجاح "
+                Using sform As New frmMessage
+                    sform.cBackColor = Color.Transparent
+                    sform.lblMessage.Text = "تمت العملية بنجاح "
 
-                sform.ShowDialog()
+                    sform.ShowDialog()
+                End Using
                 ' Setting DialogResult closes the modal dialog. With an empty grid the click does
                 ' nothing.
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -380,13 +381,14 @@ Public Class frmMultiAddPayable
     End Sub
 
     Private Sub Search2()
-        Dim s As New frmClientsSearch()
-        Dim sClientName As String = ""
-        Dim dClientID As Double = s.StartForm(sClientName)
-        ' The name is replaced only when the search returns one.
-        If Not String.IsNullOrEmpty(sClientName) Then
-            txtClientName.Text = sClientName
-        End If
+        Using s As New frmClientsSearch()
+            Dim sClientName As String = ""
+            Dim dClientID As Double = s.StartForm(sClientName)
+            ' The name is replaced only when the search returns one.
+            If Not String.IsNullOrEmpty(sClientName) Then
+                txtClientName.Text = sClientName
+            End If
+        End Using
 
     End Sub
 

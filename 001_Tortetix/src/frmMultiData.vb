@@ -39,11 +39,12 @@ Public Class frmMultiData
     End Function
 
     Private Sub ShowMessage(ByVal sMsg As String)
-        Dim frmMsgBox As New frmMessage
-        frmMsgBox.cBackColor = Color.Transparent
-        frmMsgBox.Iinterval = 300
-        frmMsgBox.lblMessage.Text = sMsg
-        frmMsgBox.ShowDialog()
+        Using frmMsgBox As New frmMessage
+            frmMsgBox.cBackColor = Color.Transparent
+            frmMsgBox.Iinterval = 300
+            frmMsgBox.lblMessage.Text = sMsg
+            frmMsgBox.ShowDialog()
+        End Using
     End Sub
 
     Private Sub DGVDatabases_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DGVDatabases.SelectionChanged

@@ -92,10 +92,11 @@ Public Class frmPayCheqDeletedTable
 
     Private Sub TSBPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBPrint.Click
         Try
-            Dim printer As New frmDeletedPayPrinter
-            printer.DGVPayCheq = DGVPayCheq
-            printer.sSource = "DeletedPay"
-            printer.ShowDialog()
+            Using printer As New frmDeletedPayPrinter
+                printer.DGVPayCheq = DGVPayCheq
+                printer.sSource = "DeletedPay"
+                printer.ShowDialog()
+            End Using
             DGVPayCheq.AutoResizeRows()
             DGVPayCheq.Refresh()
         Catch ex As Exception

@@ -36,10 +36,11 @@ Public Class frmPayCheqTableSearch
                                            Me.txtDesc.Text.Trim, sSql, fromdate, todate, txtNotebookNo.Text.Trim, Me.cmbChequeStatus.SelectedIndex, txtsignaturename.Text.Trim, CostCenterId, CInt(Me.cmbcurrency.SelectedValue), txtAmount.Text.Trim)
             ' With no rows, the dialog stays open so the filters can be changed.
             If dt.Rows.Count = 0 Then
-                Dim fMsg As New frmMessage
-                fMsg.cBackColor = Color.Transparent
-                fMsg.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                fMsg.ShowDialog()
+                Using fMsg As New frmMessage
+                    fMsg.cBackColor = Color.Transparent
+                    fMsg.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                    fMsg.ShowDialog()
+                End Using
             Else
                 ' Drops the first earlier result tab, so repeated searches do not pile up tabs
                 ' with the same title.
@@ -179,41 +180,44 @@ Public Class frmPayCheqTableSearch
         Search2()
     End Sub
     Private Sub Search2()
-        Dim fSearch As New frmPayessSearch
-        Dim sText As String = ""
-        Dim payerId As Double
-        payerId = fSearch.StartForm(sText)
-        ' An empty result from the lookup leaves the current payee text unchanged.
-        If Not String.IsNullOrEmpty(sText) Then
-            Me.txtPayee.Text = sText
-        End If
+        Using fSearch As New frmPayessSearch
+            Dim sText As String = ""
+            Dim payerId As Double
+            payerId = fSearch.StartForm(sText)
+            ' An empty result from the lookup leaves the current payee text unchanged.
+            If Not String.IsNullOrEmpty(sText) Then
+                Me.txtPayee.Text = sText
+            End If
+        End Using
 
     End Sub
     Private Sub btnBookNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBookNo.Click
         Try
-            Dim fBook As New frmBook
-            Dim Id As Integer = fBook.startForm
-            ' A negative Id from frmBook clears the book number filter.
-            If Id >= 0 Then
-                txtNotebookNo.Text = Id
-            Else
-                txtNotebookNo.Text = ""
-            End If
+            Using fBook As New frmBook
+                Dim Id As Integer = fBook.startForm
+                ' A negative Id from frmBook clears the book number filter.
+                If Id >= 0 Then
+                    txtNotebookNo.Text = Id
+                Else
+                    txtNotebookNo.Text = ""
+                End If
+            End Using
         Catch ex As Exception
         End Try
     End Sub
     Private Sub btnCostCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCostCenter.Click
         Try
-            Dim fSearch As New frmCostCenterSearch
-            Dim sText As String = ""
-            Dim payerId As Double
-            payerId = fSearch.StartForm(sText)
-            If Not String.IsNullOrEmpty(sText) Then
-                ' Text and Tag are set together; btnOK reads the Tag only when the Text is not
-                ' empty.
-                Me.txtCostCenter.Text = sText
-                Me.txtCostCenter.Tag = payerId
-            End If
+            Using fSearch As New frmCostCenterSearch
+                Dim sText As String = ""
+                Dim payerId As Double
+                payerId = fSearch.StartForm(sText)
+                If Not String.IsNullOrEmpty(sText) Then
+                    ' Text and Tag are set together; btnOK reads the Tag only when the Text is not
+                    ' empty.
+                    Me.txtCostCenter.Text = sText
+                    Me.txtCostCenter.Tag = payerId
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try

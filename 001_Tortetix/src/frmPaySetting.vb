@@ -45,10 +45,11 @@ Public Class frmPaySetting
                 objMain.AddPaymentVoucherSettings(txtVocherName.Text.Trim, IIf(CkBLine.Checked, 1, 0), txtCompanyInfo.Text.Trim, sFont, CInt(nudHeaderMargin.Value), CInt(nudFooterMargin.Value))
             End If
             objMain.UpdatePaymentVoucherSettings(txtVocherName.Text.Trim, IIf(CkBLine.Checked, 1, 0), txtCompanyInfo.Text.Trim, sFont, CInt(nudHeaderMargin.Value), CInt(nudFooterMargin.Value), IIf(CkBAddMr.Checked, 1, 0), txtPhrase.Text.Trim)
-            Dim frmmsg As New frmMessage
-            frmmsg.cBackColor = Color.Transparent
-            frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-            frmmsg.ShowDialog()
+            Using frmmsg As New frmMessage
+                frmmsg.cBackColor = Color.Transparent
+                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                frmmsg.ShowDialog()
+            End Using
             Me.Close()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

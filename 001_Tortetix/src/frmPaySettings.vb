@@ -442,10 +442,11 @@ Public Class frmPaySettings
 
                     ' Marks every stored cheque as printed. No filter is passed.
                     objMain.UpdateAllChequestoPrinted()
-                    Dim msg As New frmMessage()
-                    msg.cBackColor = Color.Transparent
-                    msg.lblMessage.Text = "تمت العملية بنجاح "
-                    msg.ShowDialog()
+                    Using msg As New frmMessage()
+                        msg.cBackColor = Color.Transparent
+                        msg.lblMessage.Text = "تمت العملية بنجاح "
+                        msg.ShowDialog()
+                    End Using
                 End If
             End If
         Catch ex As Exception

@@ -137,8 +137,9 @@ Public Class frmPayableCheqTable
                 frmM.TabControl1.Hide()
             End If
 
-            Dim frm As New frmPayableCheqTableSearch()
-            frm.ShowDialog()
+            Using frm As New frmPayableCheqTableSearch()
+                frm.ShowDialog()
+            End Using
             ' Rebinds whatever dt holds once the dialog closes.
             FillDG()
         Catch ex As Exception
@@ -232,18 +233,19 @@ Public Class frmPayableCheqTable
 
     Private Sub PrintTable()
         Try
-            Dim frm As New frmPayPrinter
-            ' Columns(7) is ChqDesc by its position in the designer's AddRange. Reordering columns
-            ' in the UI changes DisplayIndex, not this index. The column is hidden only while the
-            ' print dialog is open.
-            DGVPayCheq.Columns(7).Visible = False
-            frm.bPayable = True
-            ' The printer form receives this same grid object, so it sees the hidden description
-            ' column and the current rows.
-            frm.DGVPayCheq = DGVPayCheq
-            frm.sSource = "Payable"
+            Using frm As New frmPayPrinter
+                ' Columns(7) is ChqDesc by its position in the designer's AddRange. Reordering columns
+                ' in the UI changes DisplayIndex, not this index. The column is hidden only while the
+                ' print dialog is open.
+                DGVPayCheq.Columns(7).Visible = False
+                frm.bPayable = True
+                ' The printer form receives this same grid object, so it sees the hidden description
+                ' column and the current rows.
+                frm.DGVPayCheq = DGVPayCheq
+                frm.sSource = "Payable"
 
-            frm.ShowDialog()
+                frm.ShowDialog()
+            End Using
             DGVPayCheq.Columns(7).Visible = True
             ' Rows are resized again because their heights depend on the wrapped text of the
             ' restored description column.

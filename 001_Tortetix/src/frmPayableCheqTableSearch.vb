@@ -22,10 +22,11 @@ Public Class frmPayableCheqTableSearch
             Dim dt As DataTable = objMain.GetPayableChequesbyValue(CInt(cmbBank.SelectedValue), txtClientName.Text.Trim, d1, d2,
                                                                   txtDesc.Text.Trim, Ssql, cmbChequeStatus.SelectedIndex)
             If dt.Rows.Count = 0 Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "  " & "لا يوجد نتائج للعرض"
-                Call frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "  " & "لا يوجد نتائج للعرض"
+                    Call frm.ShowDialog()
+                End Using
                 Exit Sub
             End If
 
@@ -100,11 +101,12 @@ Public Class frmPayableCheqTableSearch
     End Sub
 
     Private Sub btnClientName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClientName.Click
-        Dim frm As New frmClientsSearch
-        Dim des As String = ""
-        frm.StartForm(des)
-        If Not String.IsNullOrEmpty(des) Then
-            txtClientName.Text = des
-        End If
+        Using frm As New frmClientsSearch
+            Dim des As String = ""
+            frm.StartForm(des)
+            If Not String.IsNullOrEmpty(des) Then
+                txtClientName.Text = des
+            End If
+        End Using
     End Sub
 End Class

@@ -192,11 +192,12 @@ Public Class frmPaymentCheque
             frmM.fillChequeWaitNo()
 
             FillDG()
-            Dim fr As New frmMessage
+            Using fr As New frmMessage
 
-            fr.cBackColor = Color.Transparent
-            fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
-            fr.ShowDialog()
+                fr.cBackColor = Color.Transparent
+                fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
+                fr.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try

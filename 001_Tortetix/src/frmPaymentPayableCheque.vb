@@ -194,11 +194,12 @@ Public Class frmPaymentPayableCheque
             frmM.fillChequeWaitNo()
 
             FillDG()
-            Dim fr As New frmMessage
+            Using fr As New frmMessage
 
-            fr.cBackColor = Color.Transparent
-            fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
-            fr.ShowDialog()
+                fr.cBackColor = Color.Transparent
+                fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
+                fr.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try

@@ -760,9 +760,10 @@ Public Class frmPaymentVouchers
             If objMain.GetVoucherPaymentBook(iNotebook).Rows.Count = 0 Then
 
 
-                Dim s As New frmBook
-                s.VoucherPayment = True
-                iNotebookID = s.startForm
+                Using s As New frmBook
+                    s.VoucherPayment = True
+                    iNotebookID = s.startForm
+                End Using
 
                 If iNotebookID = -1 Then
                     MsgBox("يجب اختيار دفتر ")
@@ -800,10 +801,11 @@ Public Class frmPaymentVouchers
 
                 End If
 
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
 
             Else
                 objMain.updatePaymentVouchers(txtVoucherNo.Text.Trim, dtpVoucherDate.Value.ToString("yyyyMMdd"), cmbPayTo.SelectedIndex, txtPayName.Text.Trim, cmbPayDesc.SelectedIndex,
@@ -826,10 +828,11 @@ Public Class frmPaymentVouchers
                     Next
 
                 End If
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
             End If
 
             ' The list is reloaded so navigation sees the saved voucher. The main form's
@@ -992,19 +995,20 @@ Public Class frmPaymentVouchers
     Private Sub Search1()
 
 
-        Dim s As New frmPayVouchersSearch
-        Dim id As Double = s.StartForm(iNotebook)
-        If id <> 0 Then
-            For i = 0 To dt.Rows.Count - 1
-                If id = dt.Rows(i)("ID") Then
-                    Me.iCount = i
-                    Me.FillData(iCount)
-                    Exit For
+        Using s As New frmPayVouchersSearch
+            Dim id As Double = s.StartForm(iNotebook)
+            If id <> 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    If id = dt.Rows(i)("ID") Then
+                        Me.iCount = i
+                        Me.FillData(iCount)
+                        Exit For
 
-                End If
-            Next
+                    End If
+                Next
 
-        End If
+            End If
+        End Using
 
     End Sub
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -1128,6 +1132,7 @@ Public Class frmPaymentVouchers
             End If
 
             frmP.ShowDialog()
+            frmP.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -1145,13 +1150,14 @@ Public Class frmPaymentVouchers
         Try
 
 
-            Dim s As New frmBook
-            s.VoucherPayment = True
-            Dim iSelectedBook As Integer = s.startForm
-            If Not iSelectedBook < 0 Then
-                iNotebook = iSelectedBook
-                FillPaymentVouchers()
-            End If
+            Using s As New frmBook
+                s.VoucherPayment = True
+                Dim iSelectedBook As Integer = s.startForm
+                If Not iSelectedBook < 0 Then
+                    iNotebook = iSelectedBook
+                    FillPaymentVouchers()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -1185,14 +1191,16 @@ Public Class frmPaymentVouchers
     End Sub
 
     Private Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBHeader.Click
-        Dim f As New frmHeader
-        f.ShowDialog()
+        Using f As New frmHeader
+            f.ShowDialog()
+        End Using
 
     End Sub
 
     Private Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBFooter.Click
-        Dim f As New frmFooter
-        f.ShowDialog()
+        Using f As New frmFooter
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteRow.Click
@@ -1246,8 +1254,9 @@ Public Class frmPaymentVouchers
                 If iLicType = 1 Then
 
 
-                    Dim frmInfo As New frmInfo
-                    frmInfo.ShowDialog()
+                    Using frmInfo As New frmInfo
+                        frmInfo.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
             End If
@@ -1260,8 +1269,9 @@ Public Class frmPaymentVouchers
             If bActiveDemo Then
 
 
-                Dim frmInfo As New frmInfo
-                frmInfo.ShowDialog()
+                Using frmInfo As New frmInfo
+                    frmInfo.ShowDialog()
+                End Using
 
             End If
 
@@ -1322,6 +1332,7 @@ Public Class frmPaymentVouchers
                     End With
                 Next
             End If
+            frmpay.Dispose()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -1356,13 +1367,14 @@ Public Class frmPaymentVouchers
     Private Sub Search2()
 
 
-        Dim s As New frmPayessSearch
-        Dim sName As String = ""
-        Dim iID As Double = s.StartForm(sName)
-        If Not String.IsNullOrEmpty(sName) Then
-            txtPayName.Text = sName
+        Using s As New frmPayessSearch
+            Dim sName As String = ""
+            Dim iID As Double = s.StartForm(sName)
+            If Not String.IsNullOrEmpty(sName) Then
+                txtPayName.Text = sName
 
-        End If
+            End If
+        End Using
 
     End Sub
 

@@ -237,9 +237,10 @@ Public Class frmPrintMultiCheque
                 ' origin at the paper corner.
                 Dim margin = New System.Drawing.Printing.Margins(0, 0, 0, 0)
                 PrintDocument1.DefaultPageSettings.Margins = margin
-                Dim objPrint As New frmPrinter
-                objPrint.bReceivable = bReceivable
-                PrintDocument1.PrinterSettings.PrinterName = objPrint.StartForm(True, CInt(lblCount.Text))
+                Using objPrint As New frmPrinter
+                    objPrint.bReceivable = bReceivable
+                    PrintDocument1.PrinterSettings.PrinterName = objPrint.StartForm(True, CInt(lblCount.Text))
+                End Using
                 ' Picks the printer paper size whose RawKind is 9; FirstOrDefault gives Nothing
                 ' when the printer offers none.
                 PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes.Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = 9).FirstOrDefault

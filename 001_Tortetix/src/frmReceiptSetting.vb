@@ -43,10 +43,11 @@ Public Class frmReceiptSetting
             Else
                 objMain.UpdateReceiptVoucherSettings(txtVocherName.Text.Trim, IIf(CkBLine.Checked, 1, 0), txtCompanyInfo.Text.Trim, sFont, CInt(nudHeaderMargin.Value), CInt(nudFooterMargin.Value))
             End If
-            Dim frmmsg As New frmMessage
-            frmmsg.cBackColor = Color.Transparent
-            frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-            frmmsg.ShowDialog()
+            Using frmmsg As New frmMessage
+                frmmsg.cBackColor = Color.Transparent
+                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                frmmsg.ShowDialog()
+            End Using
             Me.Close()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

@@ -658,9 +658,10 @@ Public Class frmReceiptVouchers
             ' When GetVoucherReceiptBook returns no rows for iNotebook, the user must pick a book.
             ' A result of -1 cancels the save before anything is written.
             If objMain.GetVoucherReceiptBook(iNotebook).Rows.Count = 0 Then
-                Dim frmb As New frmBook
-                frmb.ReceiptPayment = True
-                id = frmb.startForm()
+                Using frmb As New frmBook
+                    frmb.ReceiptPayment = True
+                    id = frmb.startForm()
+                End Using
                 If id = -1 Then
                     MsgBox("يجب اختيار دفتر ")
                     Exit Sub
@@ -700,10 +701,11 @@ Public Class frmReceiptVouchers
                 Else
                 End If
 
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
             Else
 
                 objMain.updateReceiptVouchers(CInt(txtVoucherNo.Text.Trim), CInt(dtpVoucherDate.Value.ToString("yyyyMMdd")), cmbPayTo.SelectedIndex, _
@@ -738,10 +740,11 @@ Public Class frmReceiptVouchers
                     Next
                 End If
 
-                Dim frmmsg1 As New frmMessage
-                frmmsg1.cBackColor = Color.Transparent
-                frmmsg1.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg1.ShowDialog()
+                Using frmmsg1 As New frmMessage
+                    frmmsg1.cBackColor = Color.Transparent
+                    frmmsg1.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg1.ShowDialog()
+                End Using
             End If
             ' dt is reloaded so navigation sees the saved voucher. The fields keep the values just
             ' saved, and iCount is not moved.
@@ -907,6 +910,7 @@ Public Class frmReceiptVouchers
         Dim nReturn As Double
 
         nReturn = frmB.StartForm(iNotebook)
+        frmB.Dispose()
 
         If nReturn <> 0 Then
 
@@ -996,6 +1000,7 @@ Public Class frmReceiptVouchers
 
             End If
             frm.ShowDialog()
+            frm.Dispose()
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -1008,13 +1013,14 @@ Public Class frmReceiptVouchers
     ''' </summary>
     Private Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckExchange.Click
         Try
-            Dim frm As New frmBook
-            frm.ReceiptPayment = True
-            Dim excid As Integer = frm.startForm()
-            If excid >= 0 Then
-                iNotebook = excid
-                FillReceiptVouchers()
-            End If
+            Using frm As New frmBook
+                frm.ReceiptPayment = True
+                Dim excid As Integer = frm.startForm()
+                If excid >= 0 Then
+                    iNotebook = excid
+                    FillReceiptVouchers()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
@@ -1032,15 +1038,16 @@ Public Class frmReceiptVouchers
     ''' Only the client name text is used; an empty result keeps the name already typed.
     ''' </summary>
     Private Sub Search2()
-        Dim frm As New frmClientsSearch
-        Dim str_make As String = ""
-        Dim ReturnVal As Double
+        Using frm As New frmClientsSearch
+            Dim str_make As String = ""
+            Dim ReturnVal As Double
 
-        ReturnVal = frm.StartForm(str_make)
+            ReturnVal = frm.StartForm(str_make)
 
-        If Not String.IsNullOrEmpty(str_make) Then
-            txtPayName.Text = str_make
-        End If
+            If Not String.IsNullOrEmpty(str_make) Then
+                txtPayName.Text = str_make
+            End If
+        End Using
 
     End Sub
 
@@ -1049,13 +1056,14 @@ Public Class frmReceiptVouchers
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Dim cc = TryCast(dgv.Columns(e.ColumnIndex), DataGridViewButtonColumn)
             If Not (cc Is Nothing) AndAlso e.RowIndex >= 0 Then
-                Dim frmc As New frmCalender
-                Dim strdate As String = frmc.startForm
-                If strdate = "" Then
+                Using frmc As New frmCalender
+                    Dim strdate As String = frmc.startForm
+                    If strdate = "" Then
 
-                Else
-                    DGVPayVoucher.CurrentCell.Value = strdate
-                End If
+                    Else
+                        DGVPayVoucher.CurrentCell.Value = strdate
+                    End If
+                End Using
             End If
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -1110,13 +1118,15 @@ Public Class frmReceiptVouchers
     End Sub
 
     Private Sub TSBHeader_Click(sender As Object, e As EventArgs) Handles TSBHeader.Click
-        Dim frm As New frmHeaderReceipt
-        frm.ShowDialog()
+        Using frm As New frmHeaderReceipt
+            frm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub TSBFooter_Click(sender As Object, e As EventArgs) Handles TSBFooter.Click
-        Dim frm As New frmFooterReceipt
-        frm.ShowDialog()
+        Using frm As New frmFooterReceipt
+            frm.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -1161,8 +1171,9 @@ Public Class frmReceiptVouchers
         Try
             If Not bActiveDemo Then
                 If iLicType = 1 Then
-                    Dim frm As New frmInfo
-                    frm.ShowDialog()
+                    Using frm As New frmInfo
+                        frm.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
             End If
@@ -1173,8 +1184,9 @@ Public Class frmReceiptVouchers
             End If
 
             If bActiveDemo Then
-                Dim frm As New frmInfo
-                frm.ShowDialog()
+                Using frm As New frmInfo
+                    frm.ShowDialog()
+                End Using
             End If
 
             If String.IsNullOrEmpty(txtAmount.Text.Trim) Then
@@ -1229,6 +1241,7 @@ Public Class frmReceiptVouchers
                     row1.Cells("BankName").Value = item.Item("bankid")
                 Next
             End If
+            frmA.Dispose()
 
 
         Catch ex As Exception

@@ -60,12 +60,13 @@ Public Class frmReceivableBook
         End If
 
         Try
-            Dim frm As New frmaddReceivableBook
+            Using frm As New frmaddReceivableBook
 
-            frm.bnew = True
-            If frm.startForm Then
-                fillGrid()
-            End If
+                frm.bnew = True
+                If frm.startForm Then
+                    fillGrid()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
 
@@ -96,17 +97,18 @@ Public Class frmReceivableBook
     Private Sub btnUpdate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpdate.Click
         Try
 
-            Dim frm As New frmaddReceivableBook
+            Using frm As New frmaddReceivableBook
 
-            frm.bnew = False
-            ' Cells(0) is the hidden id column and Cells(1) the name, in the designer's column
-            ' order.
-            frm.id = CInt(Me.DGVBook.Rows(irow).Cells(0).Value)
-            frm.bookname = CStr(Me.DGVBook.Rows(irow).Cells(1).Value)
+                frm.bnew = False
+                ' Cells(0) is the hidden id column and Cells(1) the name, in the designer's column
+                ' order.
+                frm.id = CInt(Me.DGVBook.Rows(irow).Cells(0).Value)
+                frm.bookname = CStr(Me.DGVBook.Rows(irow).Cells(1).Value)
 
-            If frm.startForm Then
-                fillGrid()
-            End If
+                If frm.startForm Then
+                    fillGrid()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
 

@@ -182,11 +182,12 @@ Public Class frmReceivableCheqDeletedTable
 
     Private Sub PrintTable()
         Try
-            Dim printer As New frmDeletedPayPrinter
-            printer.DGVPayCheq = DGVPayCheq
-            printer.sSource = "DeletedPay"
-            printer.bPayable = True
-            printer.ShowDialog()
+            Using printer As New frmDeletedPayPrinter
+                printer.DGVPayCheq = DGVPayCheq
+                printer.sSource = "DeletedPay"
+                printer.bPayable = True
+                printer.ShowDialog()
+            End Using
             ' Row heights are recalculated after the print dialog closes, because that dialog is
             ' handed this same grid.
             FitRowHeights(DGVPayCheq)

@@ -189,9 +189,10 @@ Public Class frmReceivableCheqTable
             Else
                 frmM.TabControl1.Hide()
             End If
-            Dim frmSearch As New frmReceivableCheqTableSearch()
+            Using frmSearch As New frmReceivableCheqTableSearch()
 
-            frmSearch.ShowDialog()
+                frmSearch.ShowDialog()
+            End Using
             FillDG()
 
         Catch ex As Exception
@@ -321,6 +322,7 @@ Public Class frmReceivableCheqTable
 
             PayPrinter.sSource = "Pay"
             PayPrinter.ShowDialog()
+            PayPrinter.Dispose()
 
             ' The restore below re-shows a column only when its setting allows it, so columns
             ' hidden at load stay hidden. An exception from the printer dialog skips this restore.

@@ -33,10 +33,11 @@ Public Class frmReceivableCheqTableSearch
 
             ' With no rows the user only sees a message and this search form stays open.
             If dt.Rows.Count = 0 Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "  " & "لا يوجد نتائج للعرض"
-                Call frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "  " & "لا يوجد نتائج للعرض"
+                    Call frm.ShowDialog()
+                End Using
                 Exit Sub
             End If
 
@@ -192,26 +193,28 @@ Public Class frmReceivableCheqTableSearch
         Search2()
     End Sub
     Private Sub Search2()
-        Dim frm As New frmPayessSearch
-        Dim des As String = ""
-        Dim ID As Double = frm.StartForm(des)
-        If Not String.IsNullOrEmpty(des) Then
-            txtPayee.Text = des
-        End If
+        Using frm As New frmPayessSearch
+            Dim des As String = ""
+            Dim ID As Double = frm.StartForm(des)
+            If Not String.IsNullOrEmpty(des) Then
+                txtPayee.Text = des
+            End If
+        End Using
     End Sub
 
 
     Private Sub btnBookNo_Click(sender As System.Object, e As System.EventArgs) Handles btnBookNo.Click
         Try
-            Dim Frm = New frmBookPayable()
-            Frm.bReceivable = True
-            Dim StartNo As Integer = Frm.startForm()
-            ' A negative result from the book picker clears the book filter.
-            If StartNo >= 0 Then
-                txtNotebookNo.Text = StartNo
-            Else
-                txtNotebookNo.Text = ""
-            End If
+            Using Frm = New frmBookPayable()
+                Frm.bReceivable = True
+                Dim StartNo As Integer = Frm.startForm()
+                ' A negative result from the book picker clears the book filter.
+                If StartNo >= 0 Then
+                    txtNotebookNo.Text = StartNo
+                Else
+                    txtNotebookNo.Text = ""
+                End If
+            End Using
         Catch ex As Exception
 
         End Try
@@ -220,15 +223,16 @@ Public Class frmReceivableCheqTableSearch
 
     Private Sub btnCostCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCostCenter.Click
         Try
-            Dim frm As New frmCostCenterSearch
-            Dim des As String = ""
-            Dim ID As Double = frm.StartForm(des)
-            If Not String.IsNullOrEmpty(des) Then
-                ' The Tag keeps the id that btnOK_Click reads. It is only updated when a
-                ' description comes back.
-                txtCostCenter.Text = des
-                txtCostCenter.Tag = ID
-            End If
+            Using frm As New frmCostCenterSearch
+                Dim des As String = ""
+                Dim ID As Double = frm.StartForm(des)
+                If Not String.IsNullOrEmpty(des) Then
+                    ' The Tag keeps the id that btnOK_Click reads. It is only updated when a
+                    ' description comes back.
+                    txtCostCenter.Text = des
+                    txtCostCenter.Tag = ID
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + Environment.NewLine + Environment.NewLine + ex.Message + ex.StackTrace + Environment.NewLine + "------------------------------" + Environment.NewLine + Environment.NewLine)
 
@@ -244,11 +248,12 @@ Public Class frmReceivableCheqTableSearch
         SearchClient()
     End Sub
     Private Sub SearchClient()
-        Dim frm As New frmClientsSearch
-        Dim des As String = ""
-        Dim ID As Double = frm.StartForm(des)
-        If Not String.IsNullOrEmpty(des) Then
-            txtClientName.Text = des
-        End If
+        Using frm As New frmClientsSearch
+            Dim des As String = ""
+            Dim ID As Double = frm.StartForm(des)
+            If Not String.IsNullOrEmpty(des) Then
+                txtClientName.Text = des
+            End If
+        End Using
     End Sub
 End Class

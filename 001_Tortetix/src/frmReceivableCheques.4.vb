@@ -133,10 +133,11 @@ Partial Public Class frmReceivableCheques
 
                 lblid.Text = listChequeid
 
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "تمت العملية بنجاح "
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "تمت العملية بنجاح "
+                    frm.ShowDialog()
+                End Using
 
             Else
                 objMain.updateReceivableCheque(cmbBank.ComboBox.SelectedValue, CInt(sdate), txtPlace.Text.Trim, txtBeneficiaryName.Text.Trim, _
@@ -145,10 +146,11 @@ Partial Public Class frmReceivableCheques
                                         txtAccountNo.Text.Trim, _
                                         cmbChequeStatus.SelectedIndex, CkBUnderline.Checked, txtChequeNo.Text, sNotes, cmbBank.ComboBox.Text, iNotebook, iCostcenterid, lblid.Text, cmbkeeping.SelectedValue, cmbkeeping.Text.Trim, txtClientName.Text.Trim, 0)
 
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "تمت العملية بنجاح "
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "تمت العملية بنجاح "
+                    frm.ShowDialog()
+                End Using
 
             End If
             ' The list is reloaded before Notes is read from row iCount, so the row reflects what

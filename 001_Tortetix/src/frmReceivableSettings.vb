@@ -454,9 +454,10 @@ Public Class frmReceivableSettings
                 ans = MessageBox.Show("التراجع عن التعديل", "تنبيه", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign Or MessageBoxOptions.RtlReading)
                 If ans = Windows.Forms.DialogResult.No Then
                     objMain.UpdateAllReceivableChequestoPrinted()
-                    Dim m As New frmMessage With {.cBackColor = Color.Transparent}
-                    m.lblMessage.Text = "تمت العملية بنجاح "
-                    m.ShowDialog()
+                    Using m As New frmMessage With {.cBackColor = Color.Transparent}
+                        m.lblMessage.Text = "تمت العملية بنجاح "
+                        m.ShowDialog()
+                    End Using
                 End If
             End If
 

@@ -783,8 +783,9 @@ Public Class frmReceivableVouchers
             If objMain.GetVoucherReceivableBook(iNotebook).Rows.Count = 0 Then
 
 
-                Dim s As New frmReceivableBook
-                iNotebookID = s.startForm
+                Using s As New frmReceivableBook
+                    iNotebookID = s.startForm
+                End Using
 
                 If iNotebookID = -1 Then
                     MsgBox("يجب اختيار دفتر ")
@@ -823,10 +824,11 @@ Public Class frmReceivableVouchers
 
                 End If
 
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
 
             Else
                 objMain.updateReceivableVouchers(txtVoucherNo.Text.Trim, dtpVoucherDate.Value.ToString("yyyyMMdd"), cmbPayTo.SelectedIndex, txtPayName.Text.Trim, cmbPayDesc.SelectedIndex,
@@ -849,10 +851,11 @@ Public Class frmReceivableVouchers
                     Next
 
                 End If
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
             End If
 
             ' The list is reloaded so navigation sees the saved voucher. The main form's
@@ -1015,20 +1018,21 @@ Public Class frmReceivableVouchers
     Private Sub Search1()
 
 
-        Dim s As New frmReceiptVouchersSearch
-        s.FormOld = True
-        Dim id As Double = s.StartForm(iNotebook)
-        If id <> 0 Then
-            For i = 0 To dt.Rows.Count - 1
-                If id = dt.Rows(i)("ID") Then
-                    Me.iCount = i
-                    Me.FillData(iCount)
-                    Exit For
+        Using s As New frmReceiptVouchersSearch
+            s.FormOld = True
+            Dim id As Double = s.StartForm(iNotebook)
+            If id <> 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    If id = dt.Rows(i)("ID") Then
+                        Me.iCount = i
+                        Me.FillData(iCount)
+                        Exit For
 
-                End If
-            Next
+                    End If
+                Next
 
-        End If
+            End If
+        End Using
 
     End Sub
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -1138,6 +1142,7 @@ Public Class frmReceivableVouchers
             End If
 
             frmP.ShowDialog()
+            frmP.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -1155,12 +1160,13 @@ Public Class frmReceivableVouchers
         Try
 
 
-            Dim s As New frmReceivableBook
-            Dim iSelectedBook As Integer = s.startForm
-            If Not iSelectedBook < 0 Then
-                iNotebook = iSelectedBook
-                FillReceivableVouchers()
-            End If
+            Using s As New frmReceivableBook
+                Dim iSelectedBook As Integer = s.startForm
+                If Not iSelectedBook < 0 Then
+                    iNotebook = iSelectedBook
+                    FillReceivableVouchers()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -1180,13 +1186,14 @@ Public Class frmReceivableVouchers
 
     Private Sub SearchClient()
 
-        Dim s As New frmClientsSearch
-        Dim sName As String = ""
-        Dim iID As Double = s.StartForm(sName)
-        If Not String.IsNullOrEmpty(sName) Then
-            txtClientName.Text = sName
+        Using s As New frmClientsSearch
+            Dim sName As String = ""
+            Dim iID As Double = s.StartForm(sName)
+            If Not String.IsNullOrEmpty(sName) Then
+                txtClientName.Text = sName
 
-        End If
+            End If
+        End Using
 
     End Sub
 #End Region
@@ -1209,14 +1216,16 @@ Public Class frmReceivableVouchers
     End Sub
 
     Private Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBHeader.Click
-        Dim f As New frmHeaderReceipt
-        f.ShowDialog()
+        Using f As New frmHeaderReceipt
+            f.ShowDialog()
+        End Using
 
     End Sub
 
     Private Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBFooter.Click
-        Dim f As New frmFooterReceipt
-        f.ShowDialog()
+        Using f As New frmFooterReceipt
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteRow.Click
@@ -1270,8 +1279,9 @@ Public Class frmReceivableVouchers
                 If iLicType = 1 Then
 
 
-                    Dim frmInfo As New frmInfo
-                    frmInfo.ShowDialog()
+                    Using frmInfo As New frmInfo
+                        frmInfo.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
             End If
@@ -1284,8 +1294,9 @@ Public Class frmReceivableVouchers
             If bActiveDemo Then
 
 
-                Dim frmInfo As New frmInfo
-                frmInfo.ShowDialog()
+                Using frmInfo As New frmInfo
+                    frmInfo.ShowDialog()
+                End Using
 
             End If
 
@@ -1347,6 +1358,7 @@ Public Class frmReceivableVouchers
                     End With
                 Next
             End If
+            frmreceive.Dispose()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -1381,13 +1393,14 @@ Public Class frmReceivableVouchers
     Private Sub Search2()
 
 
-        Dim s As New frmPayessSearch
-        Dim sName As String = ""
-        Dim iID As Double = s.StartForm(sName)
-        If Not String.IsNullOrEmpty(sName) Then
-            txtPayName.Text = sName
+        Using s As New frmPayessSearch
+            Dim sName As String = ""
+            Dim iID As Double = s.StartForm(sName)
+            If Not String.IsNullOrEmpty(sName) Then
+                txtPayName.Text = sName
 
-        End If
+            End If
+        End Using
 
     End Sub
 

@@ -20,20 +20,22 @@ Public Class frmReportPayCheq
             Dim Query As String = ""
 
             If txtPayee.Text.Trim() = String.Empty Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "يجب ادخال اسم المستفيد"
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "يجب ادخال اسم المستفيد"
+                    frm.ShowDialog()
+                End Using
                 txtPayee.SelectAll()
                 Return
             End If
 
             dt = objMain.GetChequesbyPayee(txtPayee.Text.Trim(), Query)
             If dt.Rows.Count = 0 Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                    frm.ShowDialog()
+                End Using
                 Exit Sub
             End If
 
@@ -71,12 +73,13 @@ Public Class frmReportPayCheq
     End Sub
 
     Private Sub btnBeneficiaryName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBeneficiaryName.Click
-        Dim fSearch As New frmPayessSearch
-        Dim sText As String = ""
-        fSearch.StartForm(sText)
-        If Not String.IsNullOrEmpty(sText) Then
-            txtPayee.Text = sText
-        End If
+        Using fSearch As New frmPayessSearch
+            Dim sText As String = ""
+            fSearch.StartForm(sText)
+            If Not String.IsNullOrEmpty(sText) Then
+                txtPayee.Text = sText
+            End If
+        End Using
     End Sub
 
 End Class

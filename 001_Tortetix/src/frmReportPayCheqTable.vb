@@ -236,8 +236,9 @@ Public Class frmReportPayCheqTable
                 frmM.TabControl1.Hide()
             End If
             ' The dialog is modal; the grids refill for the same sPayeeName only after it closes.
-            Dim frmNew As New frmReportPayCheq
-            frmNew.ShowDialog()
+            Using frmNew As New frmReportPayCheq
+                frmNew.ShowDialog()
+            End Using
             FillDG()
 
         Catch ex As Exception
@@ -387,6 +388,7 @@ Public Class frmReportPayCheqTable
             frm.sHeader = " جدول شيكات المستفيد " & sPayeeName
             frm.sSource = "ReportPay"
             frm.ShowDialog()
+            frm.Dispose()
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & ControlChars.NewLine & ControlChars.NewLine & _

@@ -15,10 +15,11 @@ Public Class frmReportPayableCheq
             ' Trimmed, so a name of only spaces counts as empty; the same trimmed text is searched
             ' and handed to the report.
             If txtPayee.Text.Trim() = String.Empty Then
-                Dim frm As New frmMessage
-                frm.cBackColor = Color.Transparent
-                frm.lblMessage.Text = "يجب ادخال اسم العميل"
-                frm.ShowDialog()
+                Using frm As New frmMessage
+                    frm.cBackColor = Color.Transparent
+                    frm.lblMessage.Text = "يجب ادخال اسم العميل"
+                    frm.ShowDialog()
+                End Using
                 ' Selects the text so the user can retype the name at once.
                 txtPayee.SelectAll()
                 Return
@@ -30,10 +31,11 @@ Public Class frmReportPayableCheq
                 dt = objMain.GetChequesbyClient(txtPayee.Text.Trim(), Query)
                 ' Returning here leaves the dialog open and the main window's tabs untouched.
                 If dt.Rows.Count = 0 Then
-                    Dim frm As New frmMessage
-                    frm.cBackColor = Color.Transparent
-                    frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                    frm.ShowDialog()
+                    Using frm As New frmMessage
+                        frm.cBackColor = Color.Transparent
+                        frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                        frm.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
 
@@ -79,10 +81,11 @@ Public Class frmReportPayableCheq
             Else
                 dt = objMain.GetReceivableChequesbyClient(txtPayee.Text.Trim(), Query)
                 If dt.Rows.Count = 0 Then
-                    Dim frm As New frmMessage
-                    frm.cBackColor = Color.Transparent
-                    frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
-                    frm.ShowDialog()
+                    Using frm As New frmMessage
+                        frm.cBackColor = Color.Transparent
+                        frm.lblMessage.Text = "  لا يوجد نتائج للعرض"
+                        frm.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
 
@@ -140,14 +143,15 @@ Public Class frmReportPayableCheq
     End Sub
 
     Private Sub Search2()
-        Dim frmSearchClients As New frmClientsSearch
-        Dim PayeeName = ""
-        Dim iID As Double = frmSearchClients.StartForm(PayeeName)
+        Using frmSearchClients As New frmClientsSearch
+            Dim PayeeName = ""
+            Dim iID As Double = frmSearchClients.StartForm(PayeeName)
 
-        ' An empty name from the lookup leaves the typed text unchanged.
-        If Not String.IsNullOrEmpty(PayeeName) Then
-            txtPayee.Text = PayeeName
-        End If
+            ' An empty name from the lookup leaves the typed text unchanged.
+            If Not String.IsNullOrEmpty(PayeeName) Then
+                txtPayee.Text = PayeeName
+            End If
+        End Using
 
     End Sub
 

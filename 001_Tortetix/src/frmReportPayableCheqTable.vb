@@ -145,8 +145,9 @@ Public Class frmReportPayableCheqTable
             ' When no pages remain, the main tab control is hidden instead of selecting an index.
             If frmM.TabControl1.TabPages.Count > 0 Then frmM.TabControl1.SelectedIndex = frmM.TabControl1.TabPages.Count - 1 Else frmM.TabControl1.Hide()
 
-            Dim frm As New frmReportPayableCheq
-            frm.ShowDialog()
+            Using frm As New frmReportPayableCheq
+                frm.ShowDialog()
+            End Using
             FillDG()
         Catch ex As Exception
             Throw ex
@@ -259,6 +260,7 @@ Public Class frmReportPayableCheqTable
             frm.sHeader = " شيكات المستفيد  " & sPayeeName
             frm.sSource = "ReportPayable"
             frm.ShowDialog()
+            frm.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)

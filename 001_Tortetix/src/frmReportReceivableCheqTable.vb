@@ -243,8 +243,9 @@ Public Class frmReportReceivableCheqTable
             Else
                 frmM.TabControl1.Hide()
             End If
-            Dim vr As New frmReportPayableCheq()
-            vr.ShowDialog()
+            Using vr As New frmReportPayableCheq()
+                vr.ShowDialog()
+            End Using
             ' The grids are refilled only after the modal dialog closes.
             FillDG()
 
@@ -374,6 +375,7 @@ Public Class frmReportReceivableCheqTable
             x.sSource = "ReportPayable"
             x.bReceivable = True
             x.ShowDialog()
+            x.Dispose()
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf _

@@ -26,11 +26,12 @@ Public Class frmRestore
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Try
             If Not File.Exists(txtPath.Text.Trim) Then
-                Dim frmMsgBox As New frmMessage
-                frmMsgBox.cBackColor = Color.Transparent
-                frmMsgBox.Iinterval = 200
-                frmMsgBox.lblMessage.Text = "يجب تحديد ملف النسخة الاحتياطية"
-                frmMsgBox.ShowDialog()
+                Using frmMsgBox As New frmMessage
+                    frmMsgBox.cBackColor = Color.Transparent
+                    frmMsgBox.Iinterval = 200
+                    frmMsgBox.lblMessage.Text = "يجب تحديد ملف النسخة الاحتياطية"
+                    frmMsgBox.ShowDialog()
+                End Using
                 btnBrowse.Select()
                 Exit Sub
             End If

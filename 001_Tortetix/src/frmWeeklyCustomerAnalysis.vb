@@ -222,8 +222,9 @@ Public Class frmWeeklyCustomerAnalysis
                 frmM.TabControl1.Hide()
             End If
 
-            Dim frmS As New frmWeeklyCustomerAnalysisSearch
-            frmS.ShowDialog()
+            Using frmS As New frmWeeklyCustomerAnalysisSearch
+                frmS.ShowDialog()
+            End Using
             FillGridView()
 
 
@@ -295,13 +296,14 @@ Public Class frmWeeklyCustomerAnalysis
     Private Sub PrintTable()
         Try
 
-            Dim GrdPrint As New frmMonthlyCustomerAnalysisPrinter
-            GrdPrint.bWeekly = True
-            GrdPrint.sSource = "Weekly"
+            Using GrdPrint As New frmMonthlyCustomerAnalysisPrinter
+                GrdPrint.bWeekly = True
+                GrdPrint.sSource = "Weekly"
 
 
-            GrdPrint.DGVPayCheq = DGVPayCheq
-            GrdPrint.ShowDialog()
+                GrdPrint.DGVPayCheq = DGVPayCheq
+                GrdPrint.ShowDialog()
+            End Using
 
         Catch ex As Exception
             WriteToLog(System.DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)

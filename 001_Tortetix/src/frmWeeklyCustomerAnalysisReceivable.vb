@@ -238,9 +238,10 @@ Public Class frmWeeklyCustomerAnalysisReceivable
             End If
 
 
-            Dim Tabopen As New frmWeeklyCustomerAnalysisSearch
+            Using Tabopen As New frmWeeklyCustomerAnalysisSearch
 
-            Tabopen.ShowDialog()
+                Tabopen.ShowDialog()
+            End Using
             FillGridView()
         Catch ex As Exception
             Throw ex
@@ -312,12 +313,13 @@ Public Class frmWeeklyCustomerAnalysisReceivable
     End Sub
     Private Sub PrintTable()
         Try
-            Dim frmPrint As New frmMonthlyCustomerAnalysisPrinter
-            frmPrint.bWeekly = True
-            frmPrint.sSource = "Weekly"
-            frmPrint.DGVPayCheq = (Me.DGVPayCheq)
+            Using frmPrint As New frmMonthlyCustomerAnalysisPrinter
+                frmPrint.bWeekly = True
+                frmPrint.sSource = "Weekly"
+                frmPrint.DGVPayCheq = (Me.DGVPayCheq)
 
-            frmPrint.ShowDialog()
+                frmPrint.ShowDialog()
+            End Using
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
