@@ -9,6 +9,7 @@ Partial Class frmPayPrinter
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing Then PrintPreviewDialog1.Dispose()
         Finally
             MyBase.Dispose(disposing)
         End Try
