@@ -45,10 +45,11 @@ Public Class frmPayCheqDeletedTable
     ''' </summary>
     Protected Overrides Sub PrintTable()
         Try
-            Dim printer As New frmDeletedPayPrinter
-            printer.DGVPayCheq = DGVPayCheq
-            printer.sSource = "DeletedPay"
-            printer.ShowDialog()
+            Using printer As New frmDeletedPayPrinter
+                printer.DGVPayCheq = DGVPayCheq
+                printer.sSource = "DeletedPay"
+                printer.ShowDialog()
+            End Using
             FitRowHeights(DGVPayCheq)
             DGVPayCheq.Refresh()
         Catch ex As Exception

@@ -57,10 +57,11 @@ Public Class frmPaymentPayableCheque
             frmM.fillChequeWaitNo()
 
             FillDG()
-            Dim fr As New frmMessage
-            fr.cBackColor = Color.Transparent
-            fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
-            fr.ShowDialog()
+            Using fr As New frmMessage
+                fr.cBackColor = Color.Transparent
+                fr.lblMessage.Text = "تم تنفيذ الشيكات بنجاح "
+                fr.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try

@@ -273,9 +273,10 @@ Public Class frmPaymentVouchers
             End If
             iNotebookID = 1
             If objMain.GetVoucherPaymentBook(iNotebook).Rows.Count = 0 Then
-                Dim s As New frmBook
-                s.VoucherPayment = True
-                iNotebookID = s.startForm
+                Using s As New frmBook
+                    s.VoucherPayment = True
+                    iNotebookID = s.startForm
+                End Using
 
                 If iNotebookID = -1 Then
                     MsgBox("يجب اختيار دفتر ")
@@ -303,10 +304,11 @@ Public Class frmPaymentVouchers
                 Else
                 End If
 
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
             Else
                 objMain.updatePaymentVouchers(txtVoucherNo.Text.Trim, dtpVoucherDate.Value.ToString("yyyyMMdd"), cmbPayTo.SelectedIndex, txtPayName.Text.Trim, cmbPayDesc.SelectedIndex,
                                         txtAmount.Text.Trim, cmbCurrency.SelectedValue, iChequeType, txtDesc.Text.Trim, iNotebookID, lblCounter.Text, lblid.Text, txtLegalInfo.Text.Trim, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text)
@@ -324,10 +326,11 @@ Public Class frmPaymentVouchers
                         End If
                     Next
                 End If
-                Dim frmmsg As New frmMessage
-                frmmsg.cBackColor = Color.Transparent
-                frmmsg.lblMessage.Text = "تمت العملية بنجاح "
-                frmmsg.ShowDialog()
+                Using frmmsg As New frmMessage
+                    frmmsg.cBackColor = Color.Transparent
+                    frmmsg.lblMessage.Text = "تمت العملية بنجاح "
+                    frmmsg.ShowDialog()
+                End Using
             End If
 
             dt = objMain.GetPaymentVouchers(iNotebook)
@@ -365,17 +368,18 @@ Public Class frmPaymentVouchers
     End Sub
 
     Protected Overrides Sub Search1()
-        Dim s As New frmPayVouchersSearch
-        Dim id As Double = s.StartForm(iNotebook)
-        If id <> 0 Then
-            For i = 0 To dt.Rows.Count - 1
-                If id = dt.Rows(i)("ID") Then
-                    Me.iCount = i
-                    Me.FillData(iCount)
-                    Exit For
-                End If
-            Next
-        End If
+        Using s As New frmPayVouchersSearch
+            Dim id As Double = s.StartForm(iNotebook)
+            If id <> 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    If id = dt.Rows(i)("ID") Then
+                        Me.iCount = i
+                        Me.FillData(iCount)
+                        Exit For
+                    End If
+                Next
+            End If
+        End Using
     End Sub
 
     Protected Overrides Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -478,6 +482,7 @@ Public Class frmPaymentVouchers
             End If
 
             frmP.ShowDialog()
+            frmP.Dispose()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
@@ -485,34 +490,38 @@ Public Class frmPaymentVouchers
 
     Protected Overrides Sub btnCheckExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim s As New frmBook
-            s.VoucherPayment = True
-            Dim iSelectedBook As Integer = s.startForm
-            If Not iSelectedBook < 0 Then
-                iNotebook = iSelectedBook
-                FillReceivableVouchers()
-            End If
+            Using s As New frmBook
+                s.VoucherPayment = True
+                Dim iSelectedBook As Integer = s.startForm
+                If Not iSelectedBook < 0 Then
+                    iNotebook = iSelectedBook
+                    FillReceivableVouchers()
+                End If
+            End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 
     Protected Overrides Sub TSBHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim f As New frmHeader
-        f.ShowDialog()
+        Using f As New frmHeader
+            f.ShowDialog()
+        End Using
     End Sub
 
     Protected Overrides Sub TSBFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim f As New frmFooter
-        f.ShowDialog()
+        Using f As New frmFooter
+            f.ShowDialog()
+        End Using
     End Sub
 
     Protected Overrides Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             If Not bActiveDemo Then
                 If iLicType = 1 Then
-                    Dim frmInfo As New frmInfo
-                    frmInfo.ShowDialog()
+                    Using frmInfo As New frmInfo
+                        frmInfo.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
             End If
@@ -523,8 +532,9 @@ Public Class frmPaymentVouchers
             End If
 
             If bActiveDemo Then
-                Dim frmInfo As New frmInfo
-                frmInfo.ShowDialog()
+                Using frmInfo As New frmInfo
+                    frmInfo.ShowDialog()
+                End Using
             End If
 
             If String.IsNullOrEmpty(txtAmount.Text.Trim) Then
@@ -578,6 +588,7 @@ Public Class frmPaymentVouchers
                     End With
                 Next
             End If
+            frmpay.Dispose()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
