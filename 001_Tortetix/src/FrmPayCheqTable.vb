@@ -498,7 +498,7 @@ Public Class frmPayCheqTable
                     For row As Integer = 0 To DGVPayCheq.Rows.Count - 1
                         For Each cell As DataGridViewCell In DGVPayCheq.Rows(row).Cells
 
-                            If cell.Value.ToString = sWord Then
+                            If Convert.ToString(cell.Value) = sWord Then
                                 _iTot += 1
                                 Exit For
                             End If
@@ -530,7 +530,7 @@ Public Class frmPayCheqTable
                     For row As Integer = rowindex To 0 Step -1
                         For Each cell As DataGridViewCell In DGVPayCheq.Rows(row).Cells
 
-                            If cell.Value.ToString = sWord Then
+                            If Convert.ToString(cell.Value) = sWord Then
                                 DGVPayCheq.ClearSelection()
                                 DGVPayCheq.Rows(row).Selected = True
                                 DGVPayCheq.FirstDisplayedScrollingRowIndex = row
@@ -589,7 +589,7 @@ Public Class frmPayCheqTable
 
                     For row As Integer = rowindex To DGVPayCheq.Rows.Count - 1
                         For Each cell As DataGridViewCell In DGVPayCheq.Rows(row).Cells
-                            If cell.Value.ToString = sWord Then
+                            If Convert.ToString(cell.Value) = sWord Then
                                 DGVPayCheq.ClearSelection()
                                 DGVPayCheq.Rows(row).Selected = True
                                 DGVPayCheq.FirstDisplayedScrollingRowIndex = row
@@ -639,7 +639,8 @@ done:
             iCurrent = _iCurrent
 
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + _
+                       "------------------------------" + vbCrLf + vbCrLf)
         End Try
     End Sub
 
@@ -720,6 +721,7 @@ done:
             ' For example, amounts 100 and 250.5 give a row reading مجموع and 350.5. This row
             ' stays in dt, so search, print and the Excel export all see it as data.
             dt.Rows.Add(Nothing, Nothing, Nothing, "مجموع", total, Nothing, Nothing)
+            lastWord = String.Empty
             FillDG()
 
 
