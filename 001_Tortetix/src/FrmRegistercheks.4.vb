@@ -190,6 +190,7 @@ Partial Public Class FrmRegistercheks
                     txtFullamount2.TextAlign = dr("Alignment")
                     Dim g As Graphics = txtFullamount2.CreateGraphics
                     Dim sz As SizeF = g.MeasureString(str, txtFullamount2.Font)
+                    g.Dispose()
                     ' The width grows to the measured text plus 7 pixels so the figure is not
                     ' clipped. Otherwise it resets to the configured width.
                     If sz.Width > txtFullamount2.Width Then
@@ -247,12 +248,12 @@ Partial Public Class FrmRegistercheks
                         Try
 
                             ' Any failure reading either offset resets both to zero.
-                            If Not IsDBNull(dtrecfield.Rows(0)("DisplacementV")) And Not String.IsNullOrEmpty(dtrecfield.Rows(0)("DisplacementV")) Then
+                            If Not IsDBNull(dtrecfield.Rows(0)("DisplacementV")) AndAlso Not String.IsNullOrEmpty(dtrecfield.Rows(0)("DisplacementV")) Then
                                 DisplacementV_L = dtrecfield.Rows(0)("DisplacementV")
                             Else
                                 DisplacementV_L = 0
                             End If
-                            If Not IsDBNull(dtrecfield.Rows(0)("DisplacementH")) And Not String.IsNullOrEmpty(dtrecfield.Rows(0)("DisplacementH")) Then
+                            If Not IsDBNull(dtrecfield.Rows(0)("DisplacementH")) AndAlso Not String.IsNullOrEmpty(dtrecfield.Rows(0)("DisplacementH")) Then
                                 DisplacementH_L = dtrecfield.Rows(0)("DisplacementH")
                             Else
                                 DisplacementH_L = 0
@@ -288,7 +289,7 @@ Partial Public Class FrmRegistercheks
                     str = txtduedate.Value
                     If bAlignDate Then
                         ' The due date's string form must also split into three parts here.
-                        str = str.Split(DateSeparator)(2) & DateSeparator & str.Split(DateSeparator)(1) & DateSeparator & str.Split("/")(0)
+                        str = str.Split(DateSeparator)(2) & DateSeparator & str.Split(DateSeparator)(1) & DateSeparator & str.Split(DateSeparator)(0)
 
                     End If
                     ' This local shadows the class-level bDateSeparated, so the due date never
