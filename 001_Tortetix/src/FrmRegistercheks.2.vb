@@ -636,7 +636,10 @@ Partial Public Class FrmRegistercheks
             If Valid() = False Then
                 Return
             End If
-            saverecordTemplate()
+            Try
+                saverecordTemplate()
+            Catch
+            End Try
             Dim iChequeDate As String
             ' The date is sent as an eight-digit year-month-day string, or as "0" when the cheque
             ' carries no date.

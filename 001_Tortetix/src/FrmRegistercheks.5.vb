@@ -24,9 +24,13 @@ Partial Public Class FrmRegistercheks
     End Sub
 
     Private Sub TSBSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBSave.Click
-        ' saverecordTemplate catches and logs its own errors, so the success message below also
-        ' appears after a failed save.
-        saverecordTemplate()
+        ' saverecordTemplate logs its own errors and passes them on, so the success message below
+        ' appears only after a completed save.
+        Try
+            saverecordTemplate()
+        Catch ex As Exception
+            Exit Sub
+        End Try
         Dim fMsg As frmMessage
         fMsg = New frmMessage()
         fMsg.cBackColor = Color.Transparent
@@ -163,11 +167,10 @@ Partial Public Class FrmRegistercheks
                 objMain.Addbankrecfield(objBankfieldesc, cmbBank.ComboBox.SelectedValue)
             End If
 
-            ' The underline record is also written when either displacement is positive, even if
-            ' the field is not highlighted. Only positive values force this; a negative
-            ' displacement alone passes the early exit but does not save here. This is the only
+            ' The underline record is also written when either displacement is nonzero, even if
+            ' the field is not highlighted. Negative values force this as well. This is the only
             ' record that carries DisplacementV and DisplacementH.
-            If (txtUnderlinecheck2.Visible AndAlso txtUnderlinecheck2.BackColor = Color.FromArgb(70, 0, 255, 255)) Or DisplacementV_L > 0 Or DisplacementH_L > 0 Then
+            If (txtUnderlinecheck2.Visible AndAlso txtUnderlinecheck2.BackColor = Color.FromArgb(70, 0, 255, 255)) Or DisplacementV_L <> 0 Or DisplacementH_L <> 0 Then
                 objBankfieldesc = New clsFields
                 objBankfieldesc.Fieldname = "txtUnderlinecheck"
                 objBankfieldesc.fontsize = txtUnderlinecheck2.Font.Size
@@ -245,6 +248,7 @@ Partial Public Class FrmRegistercheks
             disableTemplateControl()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+            Throw
         End Try
     End Sub
     ''' <summary>
