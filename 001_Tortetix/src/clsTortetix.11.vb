@@ -25,6 +25,7 @@ Partial Public Class clsTortetix
             writer.WriteString(sDesc)
 
             writer.WriteEndElement()
+            writer.WriteEndElement()
         Catch ex As Exception
             Throw ex
 
