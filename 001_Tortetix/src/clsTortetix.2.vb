@@ -205,9 +205,8 @@ Partial Public Class clsTortetix
 				sAnd = " and "
 			End If
 
-			' An Integer never converts to an empty string, so this branch always runs and the
-			' date range is always applied.
-			If Not String.IsNullOrEmpty(sDateStart) Then
+			' The date range is applied when either bound is non-zero.
+			If sDateStart > 0 OrElse sDateEnd > 0 Then
 				' Cheques with CheqDate 0 are counted whatever the range, so undated cheques
 				' always appear in the totals.
 				sWhere &= sAnd & " (CheqDate between " & sDateStart & " and " & sDateEnd & " or (CheqDate=0)) "
@@ -442,7 +441,6 @@ Partial Public Class clsTortetix
 			Dim sAnd As String = ""
 
 			If idBank > 0 Then
-				sAnd = " and "
 				Dim dtBank As New DataTable
 				Dim sbankid As String = ""
 				' A main bank id is expanded to its branch banks, and the first column of each
@@ -458,6 +456,7 @@ Partial Public Class clsTortetix
 				If listArrayIDs.Count > 0 Then
 					sbankid = String.Join(",", listArrayIDs.ToArray())
 					sWhere &= "bankid in (" & sbankid & ") "
+					sAnd = " and "
 				End If
 			End If
 
