@@ -144,8 +144,7 @@ Partial Public Class clsTortetix
             ' keeps its database type instead of becoming text.
             If Not bThousandcommaTableReceivable Then Return dtCheq
             Dim WithSeparateur As DataTable = New DataTable
-            ' Any exception while building rows ends this block silently, and the rows copied so
-            ' far are returned as a normal result.
+            ' Any exception while building rows is passed on to the caller.
             Try
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("id", GetType(Long)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("ChequeNo", GetType(Long)))
@@ -215,7 +214,7 @@ Partial Public Class clsTortetix
                 ' This marks every built row unchanged, so the table shows no pending edits.
                 WithSeparateur.AcceptChanges()
             Catch ex As Exception
-
+                Throw
             End Try
 
             Return WithSeparateur
@@ -328,8 +327,7 @@ Partial Public Class clsTortetix
             dtCheq = GetDataTable(sSql)
             If Not bThousandcommaTable Then Return dtCheq
             Dim WithSeparateur As DataTable = New DataTable
-            ' A failure while copying rows ends the copy silently, and the partial table is
-            ' returned.
+            ' A failure while copying rows is passed on to the caller.
             Try
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("id", GetType(Long)))
                 WithSeparateur.Columns.Add(New System.Data.DataColumn("ChequeNo", GetType(Long)))
@@ -388,7 +386,7 @@ Partial Public Class clsTortetix
                 Next
                 WithSeparateur.AcceptChanges()
             Catch ex As Exception
-
+                Throw
             End Try
 
             Return WithSeparateur
@@ -460,7 +458,7 @@ Partial Public Class clsTortetix
             dtCheq = GetDataTable(sSql)
 
             ' The amount formatting follows the same rules as the search methods. Any row failure
-            ' returns the rows built so far.
+            ' is passed on to the caller.
             If Not bThousandcommaTable Then Return dtCheq
 
             Dim WithSeparateur As DataTable = New DataTable
@@ -505,7 +503,7 @@ Partial Public Class clsTortetix
                 Next
                 WithSeparateur.AcceptChanges()
             Catch ex As Exception
-
+                Throw
             End Try
             Return WithSeparateur
         Catch ex As Exception
