@@ -27,7 +27,7 @@ Partial Public Class clsTortetix
             End If
 
 
-            If Not String.IsNullOrEmpty(sDateStart) Then
+            If sDateStart <> 0 OrElse sDateEnd <> 0 Then
                 sWhere &= sAnd & " ChqDate between " & sDateStart & " and " & sDateEnd
                 sAnd = " and "
             End If
