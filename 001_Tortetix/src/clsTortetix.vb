@@ -345,7 +345,7 @@ Partial Public Class clsTortetix
             Dim sAnd As String = ""
             If Not String.IsNullOrEmpty(sValue) Then
                 If IsNumeric(sValue) Then
-                    sWhere = " ChequeNo=" & sValue
+                    sWhere = " ChequeNo=" & CDbl(sValue).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
 
                 Else
                     sWhere = " BeneficiaryName like'%" & Replace(sValue, "'", "''") & "%'"
@@ -659,6 +659,8 @@ Partial Public Class clsTortetix
             Return True
         Catch ex As Exception
             Throw ex
+        Finally
+            Disconnect()
         End Try
     End Function
     Function UpdateReceivableConfigDefualtByKey(ByVal Key As String, ByVal Value As String) As Boolean
@@ -671,6 +673,8 @@ Partial Public Class clsTortetix
             Return True
         Catch ex As Exception
             Throw ex
+        Finally
+            Disconnect()
         End Try
     End Function
 
@@ -689,6 +693,8 @@ Partial Public Class clsTortetix
             Return True
         Catch ex As Exception
             Throw ex
+        Finally
+            Disconnect()
         End Try
     End Function
 
