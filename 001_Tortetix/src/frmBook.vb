@@ -175,6 +175,7 @@ Public Class frmBook
                         objMain.DelBook(DGVBook.Rows(irow).Cells(0).Value)
                     End If
                     fillGrid()
+                    irow = -1
                 End If
             End If
         Catch ex As Exception
