@@ -82,8 +82,8 @@ Public Class frmBookPayable
     End Sub
 
     Private Sub DGVBook_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVBook.CellClick
-        ' irow is set only here and in Load, so update and delete act on the last clicked row, not
-        ' on one reached by keyboard.
+        ' irow is set here, in Load and on selection change, so update and delete act on the
+        ' current row.
         irow = DGVBook.CurrentRow.Index
         btnUpdate.Enabled = True
     End Sub
@@ -139,7 +139,9 @@ Public Class frmBookPayable
     End Sub
 
     Private Sub DGVBook_SelectionChanged(sender As Object, e As System.EventArgs) Handles DGVBook.SelectionChanged
-
+        If DGVBook.CurrentRow IsNot Nothing Then
+            irow = DGVBook.CurrentRow.Index
+        End If
     End Sub
 
 
