@@ -126,10 +126,10 @@ Public Class frmClientsSearch
                     End If
                 Loop
             Case Else
-                txtSearch.Focus()
-                ' bWrite is set only after focus moved to the list, where the text box would not
+                ' The key is added here only when focus was elsewhere, since the text box would not
                 ' receive this key itself.
-                If bWrite Then txtSearch.Text &= e.KeyChar
+                If Not txtSearch.Focused Then txtSearch.Text &= e.KeyChar
+                txtSearch.Focus()
                 txtSearch.Select(txtSearch.Text.Length, 1)
                 bWrite = False
                 index = 0
@@ -195,9 +195,10 @@ Public Class frmClientsSearch
 
             e.DrawBackground()
 
-            Dim textBrush As New SolidBrush(e.ForeColor)
+            Using textBrush As New SolidBrush(e.ForeColor)
 
-            e.Graphics.DrawString(hdr.Text, e.Font, textBrush, e.Bounds.X + x, 5, StringFormat.GenericDefault)
+                e.Graphics.DrawString(hdr.Text, e.Font, textBrush, e.Bounds.X + x, 5, StringFormat.GenericDefault)
+            End Using
 
         Catch ex As Exception
 
