@@ -21,10 +21,12 @@ Public Class frmCompanyLogo
             ' image is never scaled.
             PictureBox1.Width = img.Width
             PictureBox1.Height = img.Height
+            Dim oldImg As Image = PictureBox1.Image
             PictureBox1.Image = img
+            If oldImg IsNot Nothing Then oldImg.Dispose()
             Call btnAlignCenterImage_Click(sender, e)
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
 
