@@ -231,10 +231,11 @@ Public Class frmCostCenterSearch
             e.DrawBackground()
 
             'Draw header's text
-            Dim _strBrush As SolidBrush = New SolidBrush(e.ForeColor)
+            Using _strBrush As SolidBrush = New SolidBrush(e.ForeColor)
 
 
-            e.Graphics.DrawString(lvcol.Text, e.Font, _strBrush, e.Bounds.X + _stringYPos, 5, StringFormat.GenericDefault)
+                e.Graphics.DrawString(lvcol.Text, e.Font, _strBrush, e.Bounds.X + _stringYPos, 5, StringFormat.GenericDefault)
+            End Using
 
             Exit Sub
         Catch ex As Exception
