@@ -37,24 +37,26 @@ Public Class frmDBPath
             End If
 
         Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
 
     Private Sub frmDBPath_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim rk As Microsoft.Win32.RegistryKey = Nothing
         Try
 
 
             ' GetValue returns Nothing when the key itself is missing, so the key is opened first
             ' to test that it exists. The empty-string default covers only a missing ServerDir
             ' value.
-            Dim rk As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\CyroVia\Tortetix")
+            rk = My.Computer.Registry.CurrentUser.OpenSubKey("Software\CyroVia\Tortetix")
             If rk IsNot Nothing Then
                 Dim serverDir As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroVia\Tortetix", "ServerDir", "")
                 txtManualPath.Text = serverDir
             End If
 
         Finally
-            My.Computer.Registry.CurrentUser.Close()
+            If rk IsNot Nothing Then rk.Close()
         End Try
 
     End Sub
