@@ -229,6 +229,9 @@ Public Class frmDeletedPayPrinter
 
 
                 g.DrawString(myString, fontHeader, System.Drawing.Brushes.Black, rf, sfHorizCenter)
+                sf1.Dispose()
+                sfHorizCenter.Dispose()
+                sfVertRight.Dispose()
 
 
 
@@ -262,6 +265,7 @@ Public Class frmDeletedPayPrinter
                     y += iRowIterator
                 End If
 
+                fontHeader.Dispose()
                 newpage = False
 
                 For row As Integer = Me.mRow To Me.DGVPayCheq.RowCount - 1
@@ -312,15 +316,17 @@ Public Class frmDeletedPayPrinter
 
                         ' Once mRow passes the last index, every row has been drawn and
                         ' HasMorePages stays False.
-                        If Not (Me.mRow > Me.DGVPayCheq.RowCount - 1) Then
+                        If Not (Me.mRow > Me.DGVPayCheq.RowCount - 1) AndAlso Not Me.DGVPayCheq.Rows(Me.mRow).IsNewRow Then
                             e.HasMorePages = True
                             newpage = True
 
+                            sf.Dispose()
                             Exit Sub
                         End If
                     End If
 
                 Next
+                sf.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -379,6 +385,9 @@ Public Class frmDeletedPayPrinter
 
 
                 g.DrawString(myString, fontHeader, Brushes.Black, rf, sfHorizCenter)
+                sf1.Dispose()
+                sfHorizCenter.Dispose()
+                sfVertRight.Dispose()
 
 
 
@@ -417,6 +426,7 @@ Public Class frmDeletedPayPrinter
                 y += iRowIterator
             End If
 
+            fontHeader.Dispose()
             newpage = False
 
 
@@ -464,16 +474,18 @@ Public Class frmDeletedPayPrinter
 
                 If y + iRowIterator + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
 
-                    If Not (Me.mRow > Me.DGVPayCheq.RowCount - 1) Then
+                    If Not (Me.mRow > Me.DGVPayCheq.RowCount - 1) AndAlso Not Me.DGVPayCheq.Rows(Me.mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
 
+                        sf.Dispose()
                         Exit Sub
                     End If
                 End If
 
 
             Next
+            sf.Dispose()
         Catch ex As Exception
             WriteToLog(Date.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
