@@ -80,14 +80,15 @@ Public Class frmFooter
     End Sub
 
     ''' <summary>
-    ''' Load errors are only logged. If loading fails, badd keeps its initial True, so a later save
-    ''' adds a new row.
+    ''' Load errors are logged. If the stored row could not be read, saving is turned off, so a
+    ''' failed load cannot add a second row.
     ''' </summary>
     Private Sub frmHeader_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
             FillControl()
 
         Catch ex As Exception
+            If badd Then btnSave.Enabled = False
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
