@@ -66,12 +66,13 @@ Public Class frmFooterReceipt
         End If
     End Sub
     Private Sub frmHeader_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' A load failure is only logged, so the form still opens, with empty or partly filled
-        ' boxes.
+        ' A load failure is logged, and Save is disabled if the stored row could not be read; the
+        ' form still opens, with empty or partly filled boxes.
         Try
             FillControl()
         Catch ex As Exception
             Dim myex As Exception = ex
+            If badd Then btnSave.Enabled = False
             WriteToLog(Now.ToString() + vbCrLf + vbCrLf + myex.Message + myex.StackTrace + vbCrLf + _
                                                "------------------------------" + vbCrLf + vbCrLf)
         End Try
