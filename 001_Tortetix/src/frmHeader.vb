@@ -108,13 +108,15 @@ Public Class frmHeader
                 ' spill past the 922 x 165 panel.
                 PictureBox1.Width = originalImage.Width
                 PictureBox1.Height = originalImage.Height
+                Dim oldImage As Image = PictureBox1.Image
                 PictureBox1.Image = originalImage
+                If oldImage IsNot Nothing Then oldImage.Dispose()
 
                 ' Re-centres the box because its width just changed, and resets LogoAlgin to 2.
                 btnAlignCenterImage_Click(sender, e)
             End If
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
 
@@ -301,7 +303,9 @@ Public Class frmHeader
                         originalImage = Image.FromFile(txtLogoPath.Text, True)
                         PictureBox1.Width = originalImage.Width
                         PictureBox1.Height = originalImage.Height
+                        Dim oldImage As Image = PictureBox1.Image
                         PictureBox1.Image = originalImage
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
 
 
                     End If
