@@ -96,20 +96,24 @@ Public Class frmHeaderReceipt
             If opf.FileName <> "" Then
                 Dim logoImage As Image = Nothing
                 Dim newImage As Image = Nothing
-                logoImage = System.Drawing.Image.FromFile(opf.FileName, True)
+                Using fileImage As Image = System.Drawing.Image.FromFile(opf.FileName, True)
+                    logoImage = New Bitmap(fileImage)
+                End Using
 
                 txtLogoPath.Text = opf.FileName
                 ' The picture box is sized to the image first, because the centring below uses its
                 ' width.
                 PictureBox1.Width = logoImage.Width
                 PictureBox1.Height = logoImage.Height
+                Dim oldImage As Image = PictureBox1.Image
                 PictureBox1.Image = logoImage
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 ' Each new image starts centred and resets LogoAlgin to 2.
                 btnAlignCenterImage_Click(sender, e)
             End If
 
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 
@@ -257,12 +261,16 @@ Public Class frmHeaderReceipt
                     If IO.File.Exists(txtLogoPath.Text) = True Then
                         Dim logoImage As Image = Nothing
                         Dim newImage As Image = Nothing
-                        logoImage = System.Drawing.Image.FromFile(txtLogoPath.Text, True)
+                        Using fileImage As Image = System.Drawing.Image.FromFile(txtLogoPath.Text, True)
+                            logoImage = New Bitmap(fileImage)
+                        End Using
 
 
                         PictureBox1.Width = logoImage.Width
                         PictureBox1.Height = logoImage.Height
+                        Dim oldImage As Image = PictureBox1.Image
                         PictureBox1.Image = logoImage
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
 
                     End If
                 End If
