@@ -45,10 +45,17 @@ Public Class frmImportPayableChq
             End If
 
             For Each row As DataGridViewRow In DGVSales.Rows
+                If objTools.GetBankcatchByName(CountryValue, row.Cells(2).Value, tbSearchColumnname).Rows.Count = 0 Then
+                    MsgBox("اسم البنك غير صحيح في السطر " & row.Cells(0).Value)
+                    Exit Sub
+                End If
+            Next
+
+            For Each row As DataGridViewRow In DGVSales.Rows
                 Dim tbbankcatch As New DataTable
                 ' The bank name shown in the grid is looked up again in the current language
-                ' column. If no bank matches, Rows(0) throws, the catch below logs it, and rows
-                ' already inserted in this loop stay saved.
+                ' column. Every name was checked before this loop, so no row is inserted
+                ' when one of them does not match.
                 tbbankcatch = objTools.GetBankcatchByName(CountryValue, row.Cells(2).Value, tbSearchColumnname)
                 Dim idbank As Integer = tbbankcatch.Rows(0)("id")
                 Dim checkstate As Boolean = False
@@ -100,6 +107,7 @@ Public Class frmImportPayableChq
                 openFileDialog.RestoreDirectory = False
                 If openFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtFilePath.Text = openFileDialog.FileName
+                    btnOk.Enabled = False
                     Call DGVSales.Rows.Clear()
                     Dim tbSearchColumnname As String
                     ' set columnname for search 
@@ -195,10 +203,13 @@ Public Class frmImportPayableChq
                         DGVSales.Refresh()
                     Catch ex As Exception
                         ' The row limit is only detected by matching this exact message text,
-                        ' case-insensitively. Any other load error leaves whatever rows were
-                        ' already added and shows nothing.
+                        ' case-insensitively. Any other load error clears the grid and shows
+                        ' the error.
                         If ex.Message.ToLower.Contains("free version is limited to 150 rows and 5 sheets") Then
                             MsgBox(" الحد الأقصى لعدد الأسطر المستورده هو 150")
+                        Else
+                            DGVSales.Rows.Clear()
+                            MsgBox("تعذر تحميل ملف الإكسل" & vbCrLf & ex.Message)
                         End If
                     End Try
                     ' Validation is offered whenever rows exist, even after a load that stopped
