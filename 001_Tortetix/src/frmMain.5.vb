@@ -43,7 +43,9 @@ Partial Public Class frmMain
                         ' Image.FromFile keeps the file locked while the image is alive, so the
                         ' file cannot be replaced on disk while it is shown here.
                         img = Image.FromFile(dt.Rows(0).Item("logoPath"), True)
+                        img1 = lblLOGO.BackgroundImage
                         lblLOGO.BackgroundImage = img
+                        If img1 IsNot Nothing Then img1.Dispose()
                         lblLOGO.Visible = True
                     Else
                         lblLOGO.BackgroundImage = Nothing
@@ -105,7 +107,9 @@ Partial Public Class frmMain
             ' read, and only the first matching caption is removed.
             For i As Integer = 0 To frmM.TabControl1.TabPages.Count - 1
                 If frmM.TabControl1.TabPages(i).Text = ResCheque.GetString("PayCheqTableDeleted") Then
+                    Dim oldPage As TabPage = frmM.TabControl1.TabPages(i)
                     frmM.TabControl1.TabPages.RemoveAt(i)
+                    oldPage.Dispose()
                     Exit For
                 End If
             Next
