@@ -386,7 +386,9 @@ Public Class frmMonthlyCustomerAnalysis
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
 
             ' Returns when no file name was chosen.
             If SaveFileDialog1.FileName = "" Then
@@ -490,10 +492,22 @@ Public Class frmMonthlyCustomerAnalysis
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(Date.Now.ToString & ControlChars.NewLine &
+                       ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine &
+                       ControlChars.NewLine)
+        End Try
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(Date.Now.ToString & ControlChars.NewLine &
+                       ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine &
+                       ControlChars.NewLine)
+        End Try
     End Sub
 End Class
