@@ -298,6 +298,9 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 Dim mHDBrush = Brushes.Black
 
                 g.DrawString(sPayCheqTable, headerFont, mHDBrush, textArea, centeredFormat)
+                centeredFormat.Dispose()
+                rightAlignedFormat.Dispose()
+                baseFormat.Dispose()
 
 
                 ' The header takes column visibility from the row at mRow, which must exist.
@@ -360,7 +363,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 ' Breaks the page when one more row of the same height plus 1 cm would pass the
                 ' bottom. Setting newpage makes the next page repeat the title and column headers.
                 If (mY + mHeigh) + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
-                    If (mRow) <= DGVPayCheq.RowCount - 1 Then
+                    If (mRow) <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
                         Exit For
@@ -371,6 +374,8 @@ Public Class frmMonthlyCustomerAnalysisPrinter
 
 
             Next
+            headerFont.Dispose()
+            mFormatflag.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
@@ -419,6 +424,9 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 Dim mHDBrush = Brushes.Black
 
                 g.DrawString(sPayCheqTable, headerFont, mHDBrush, textArea, centeredFormat)
+                centeredFormat.Dispose()
+                rightAlignedFormat.Dispose()
+                baseFormat.Dispose()
 
 
                 row = DGVPayCheq.Rows(mRow)
@@ -475,7 +483,7 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                 mRow = i + 1
 
                 If (mY + mHeigh) + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
-                    If (mRow) <= DGVPayCheq.RowCount - 1 Then
+                    If (mRow) <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
                         Exit For
@@ -484,6 +492,8 @@ Public Class frmMonthlyCustomerAnalysisPrinter
                     End If
                 End If
             Next
+            headerFont.Dispose()
+            mFormatflag.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
