@@ -48,6 +48,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property ActiveWorkbook As Workbook
 
+        Public Property DisplayAlerts As Boolean = True
+
         Public ReadOnly Property LanguageSettings As Global.Microsoft.Office.Core.LanguageSettings
             Get
                 Return _languageSettings
@@ -117,6 +119,9 @@ Namespace Microsoft.Office.Interop.Excel
                 If _sheet.Cells.AutoFitted Then ws.Columns().AdjustToContents()
                 book.SaveAs(CStr(Filename))
             End Using
+        End Sub
+
+        Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
         End Sub
     End Class
 

@@ -102,6 +102,7 @@ Public Class frmMonthlyCustomerAnalysisReceivable
         Return DateSerial(intYear, intMonth + 1, 0)
     End Function
     Private Sub FillGridView()
+        Dim newStartDate As Date = sDate
         Try
             Dim b As Boolean = True
             Dim e As Boolean = True
@@ -122,7 +123,6 @@ Public Class frmMonthlyCustomerAnalysisReceivable
             ' The loops below move the public field sDate forward month by month. newStartDate
             ' keeps the first month so sDate can be reset for every customer and restored
             ' afterwards. Without the reset, the next refill would start months later.
-            Dim newStartDate As Date = sDate
             Dim j As Integer = 0
             ' Rows are added unbound. j keeps counting across both sections, so receivable rows
             ' follow cheque rows and the numbers in column 0 run on without a break.
@@ -216,6 +216,7 @@ Public Class frmMonthlyCustomerAnalysisReceivable
                 DGVPayCheq.Rows(0).Selected = True
             End If
         Catch ex As Exception
+            sDate = newStartDate
             Throw ex
         End Try
     End Sub
@@ -342,17 +343,18 @@ Public Class frmMonthlyCustomerAnalysisReceivable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim x As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim CurCulture As System.Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
 
 
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             If SaveFileDialog1.FileName = "" Then Exit Sub
-            Dim x As New Microsoft.Office.Interop.Excel.Application
+            x = New Microsoft.Office.Interop.Excel.Application
             Dim wb As Microsoft.Office.Interop.Excel.Workbook
             Dim ws As Microsoft.Office.Interop.Excel.Worksheet
-            Dim CurCulture As System.Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
             ' The thread culture is switched to Excel's UI language while the workbook is built
             ' through interop.
             Dim newCulture As System.Globalization.CultureInfo = New System.Globalization.CultureInfo(x.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -413,9 +415,21 @@ Public Class frmMonthlyCustomerAnalysisReceivable
             releaseObject(ws)
             releaseObject(wb)
             releaseObject(x)
+            x = Nothing
             System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+            If x IsNot Nothing Then
+                Try
+                    x.DisplayAlerts = False
+                    x.Workbooks.Close()
+                    x.Quit()
+                Catch ex2 As Exception
+                End Try
+                releaseObject(x)
+            End If
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = CurCulture
         End Try
     End Sub
     Private Sub releaseObject(ByVal obj As Object)
@@ -445,10 +459,18 @@ Public Class frmMonthlyCustomerAnalysisReceivable
     ''' Every change of either combo box re-runs all the report queries.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
     End Sub
 End Class
