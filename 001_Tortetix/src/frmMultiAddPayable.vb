@@ -298,6 +298,7 @@ Public Class frmMultiAddPayable
             ' If a first instalment was present, this raises its TextChanged handler, which shows
             ' the "enter total first" message.
             txtmonthlyInstallment.Text = ""
+            FillGrid()
         Else
 
             If Val(txtmonthlyInstallment.Text) >= Val(txtTotalAmount.Text) Then
