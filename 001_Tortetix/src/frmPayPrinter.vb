@@ -342,6 +342,7 @@ Public Class frmPayPrinter
                 top += height
             End If
 
+            font.Dispose()
             newpage = False
 
             ' Resumes at mRow, the first row not printed on an earlier page.
@@ -386,7 +387,7 @@ Public Class frmPayPrinter
                 If top + height + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
                     ' When the row just drawn was the last one, no further page is requested even
                     ' if the page is full.
-                    If mRow <= DGVPayCheq.RowCount - 1 Then
+                    If mRow <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
                         Return
@@ -514,7 +515,7 @@ Public Class frmPayPrinter
                 mRow = i + 1
                 ' Same page-break rule as the left-to-right layout: mRow is the next row to print.
                 If top + height + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
-                    If mRow <= DGVPayCheq.RowCount - 1 Then
+                    If mRow <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
                         Return
