@@ -164,10 +164,10 @@ Public Class frmPayableCheqTable
             ' The stored font may be "name,size" or "name;size", with an optional "pt" suffix. For
             ' example, "Arial, 14.25pt" gives "Arial" and 14.25. CSng parses the size using the
             ' thread culture set in New.
-            If sFont.Contains(",") Then
-                tmpFont = sFont.Split(","c)
-            Else
+            If sFont.Contains(";") Then
                 tmpFont = sFont.Split(";"c)
+            Else
+                tmpFont = sFont.Split(","c)
             End If
             Try
                 FontDialogScreen.Font = New Font(tmpFont(0), CSng(tmpFont(1).Replace("pt", "")))
@@ -274,16 +274,17 @@ Public Class frmPayableCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim appl As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim ci As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             If SaveFileDialog1.FileName = "" Then Exit Sub
-            Dim appl As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.ApplicationClass
+            appl = New Microsoft.Office.Interop.Excel.ApplicationClass
             Dim wb As Microsoft.Office.Interop.Excel.Workbook
             Dim ws As Microsoft.Office.Interop.Excel.Worksheet
             Dim newci As System.Globalization.CultureInfo
-            Dim ci As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' Workbook calls run with the thread culture switched to Excel's UI language.
             newci = New System.Globalization.CultureInfo(appl.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = newci
@@ -336,6 +337,7 @@ Public Class frmPayableCheqTable
             releaseObject(ws)
             releaseObject(wb)
             releaseObject(appl)
+            appl = Nothing
             ' Opens the saved file with whatever program is associated with .xlsx.
             System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
@@ -348,6 +350,16 @@ Public Class frmPayableCheqTable
                        "------------------------------" + _
                        Chr(13) + Chr(10) + _
                        Chr(13) + Chr(10))
+            Try
+                If appl IsNot Nothing Then
+                    appl.DisplayAlerts = False
+                    appl.Quit()
+                    releaseObject(appl)
+                End If
+            Catch
+            End Try
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = ci
         End Try
 
     End Sub
@@ -392,7 +404,7 @@ Public Class frmPayableCheqTable
                         ' Each row is counted at most once, because Exit For stops at the first
                         ' matching cell. _iTot is a count of rows, not cells.
                         For Each Cell As DataGridViewCell In DGVPayCheq.Rows(iRow).Cells
-                            If Cell.Value.ToString = sWord Then
+                            If IsNothing(Cell.Value) = False AndAlso Cell.Value.ToString = sWord Then
                                 _iTot += 1
 
                                 Exit For
@@ -420,7 +432,7 @@ Public Class frmPayableCheqTable
                 If bMatchCase Then
                     For iRow As Integer = rowindex To 0 Step -1
                         For Each Cell As DataGridViewCell In DGVPayCheq.Rows(iRow).Cells
-                            If Cell.Value.ToString = sWord Then
+                            If IsNothing(Cell.Value) = False AndAlso Cell.Value.ToString = sWord Then
                                 DGVPayCheq.ClearSelection()
                                 DGVPayCheq.Rows(iRow).Selected = True
                                 DGVPayCheq.FirstDisplayedScrollingRowIndex = iRow
@@ -476,7 +488,7 @@ Public Class frmPayableCheqTable
                 If bMatchCase Then
                     For iRow As Integer = rowindex To DGVPayCheq.Rows.Count - 1
                         For Each Cell As DataGridViewCell In DGVPayCheq.Rows(iRow).Cells
-                            If Cell.Value.ToString = sWord Then
+                            If IsNothing(Cell.Value) = False AndAlso Cell.Value.ToString = sWord Then
                                 DGVPayCheq.ClearSelection()
                                 DGVPayCheq.Rows(iRow).Selected = True
                                 DGVPayCheq.FirstDisplayedScrollingRowIndex = iRow
@@ -583,6 +595,7 @@ SearchDone:
             ' sSql must be set before this call, because it supplies the query whose result
             ' replaces the bound table.
             dt = objMain.GetDataTable(sSql)
+            lastWord = String.Empty
             FillDG()
         Catch ex As Exception
             Throw ex
