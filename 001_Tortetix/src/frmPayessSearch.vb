@@ -15,8 +15,9 @@ Public Class frmPayessSearch
     Public Function StartForm(Optional ByRef str As String = "") As Double
         Try
 
+            bSelectRecord = False
             ShowDialog()
-            If DGVSales.SelectedRows.Count = 1 Then
+            If bSelectRecord AndAlso DGVSales.SelectedRows.Count = 1 Then
                 str = DGVSales.SelectedRows(0).Cells("Name").Value.ToString
                 Return Convert.ToInt32(DGVSales.SelectedRows(0).Cells("ID").Value.ToString)
             Else
@@ -147,6 +148,7 @@ Public Class frmPayessSearch
 
     Private Sub DGVSales_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVSales.CellDoubleClick
         ' Closes without clearing the selection, so the double-clicked row is returned.
+        bSelectRecord = True
         Me.Close()
     End Sub
 
