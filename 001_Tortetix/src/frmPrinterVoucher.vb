@@ -456,6 +456,7 @@ Public Class frmPrinterVoucher
 
                 Dim ImgRect As New Rectangle(CurrentX, CurrentY, InvoiceWidth, ImgHeught)
                 g.DrawImage(bitmap, ximg, CurrentY, ImgWidth, ImgHeught)
+                bitmap.Dispose()
 
             End If
 
@@ -513,14 +514,14 @@ Public Class frmPrinterVoucher
     End Sub
 
     ''' <summary>
-    ''' Arabic body. CurrentX is fixed at 50 rather than taken from leftMargin, which matches
-    ''' MarginBounds.Left only with 50-unit margins.
+    ''' Arabic body. CurrentX is taken from leftMargin, which matches
+    ''' MarginBounds.Left for any margins.
     ''' </summary>
     Private Sub SetData(ByVal g As Graphics, ByVal VocherName As String, iSpaceHeader As Integer)
         Dim fpr As New StringFormat
         Try
             CurrentY = CurrentY + iSpaceHeader
-            CurrentX = 50
+            CurrentX = leftMargin
             ' Centres the title: with width 727 and a 201-wide title, 50 + 263 = 313.
             Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25, FontStyle.Underline)).Width)) / 2
             g.DrawString(VocherName, New Font("Arial", 25, FontStyle.Underline), BlackBrush, iPos, CurrentY)
@@ -603,7 +604,7 @@ Public Class frmPrinterVoucher
         Dim fpr As New StringFormat
         Try
             CurrentY = CurrentY + iSpaceHeader
-            CurrentX = 50
+            CurrentX = leftMargin
             Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25, FontStyle.Underline)).Width)) / 2
             g.DrawString(VocherName, New Font("Arial", 25, FontStyle.Underline), BlackBrush, iPos, CurrentY)
             CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 25, FontStyle.Underline).GetHeight(g)) + 20
@@ -732,6 +733,14 @@ Public Class frmPrinterVoucher
             rows = DGVPayCheq.Rows(mRow)
             right = CurrentX + ((InvoiceWidth - GridWidth) / 2)
 
+            ' When the header and the first row do not fit below the details, the grid starts on
+            ' the next page.
+            If newpage = False AndAlso top + 2 * rows.Height + If(iLine = 1, CentimeterToPixel(1.0), 0) > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                newpage = True
+                Exit Sub
+            End If
+
             ' Columns run from last to first, so column 0 ends up at the right edge for
             ' right-to-left reading. The header cells take their sizes from row mRow, the first
             ' row printed on this page.
@@ -852,6 +861,12 @@ Public Class frmPrinterVoucher
 
             rows = DGVPayCheq.Rows(mRow)
             right = CurrentX + ((InvoiceWidth - GridWidth) / 2)
+
+            If newpage = False AndAlso top + 2 * rows.Height + If(iLine = 1, CentimeterToPixel(1.0), 0) > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                newpage = True
+                Exit Sub
+            End If
 
             For colNum As Integer = 0 To rows.Cells.Count - 1
                 cell = rows.Cells(colNum)
