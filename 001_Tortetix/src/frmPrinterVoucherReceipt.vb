@@ -329,6 +329,7 @@ Public Class frmPrinterVoucherReceipt
             CurrentY = CurrentY + CentimeterToPixel(3)
             Dim pn As New Pen(System.Drawing.Color.Black, 2)
             e.Graphics.DrawLine(pn, leftMargin, bottomMargin - 20, rightMargin, bottomMargin - 20)
+            pn.Dispose()
         End If
 
         ' Company info is drawn on every page, at a fixed place near the bottom margin.
@@ -472,7 +473,7 @@ Public Class frmPrinterVoucherReceipt
             Dim strFormat As New StringFormat()
 
             If System.IO.File.Exists(sLogoPath) Then
-                Dim imagsheader As New Bitmap(sLogoPath)
+                Using imagsheader As New Bitmap(sLogoPath)
                 imgHeight = imagsheader.Height()
                 Dim ImgWidth = imagsheader.Width
                 ' Height is capped at 120 while the width is kept, so a taller logo is squashed
@@ -500,6 +501,7 @@ Public Class frmPrinterVoucherReceipt
                 End Select
                 Dim logorec As New Rectangle(CurrentX, CurrentY, InvoiceWidth, imgHeight)
                 g.DrawImage(imagsheader, pointx, CurrentY, ImgWidth, imgHeight)
+                End Using
             End If
 
             Dim xRight As Integer
@@ -571,71 +573,82 @@ Public Class frmPrinterVoucherReceipt
 
     Private Sub SetData(ByVal g As Graphics, ByVal VocherName As String, ByVal iSpaceHeader As Integer)
         Dim strFormat As New StringFormat()
+        Dim fTitle As New Font("Arial", 25.0F, FontStyle.Underline)
+        Dim f17 As New Font("Arial", 17.0F)
+        Dim f18 As New Font("Arial", 18.0F)
+        Dim f19 As New Font("Arial", 19.0F)
+        Dim f19B As New Font("Arial", 19.0F, FontStyle.Bold)
         Try
             CurrentY = CurrentY + iSpaceHeader
             ' Centring example: with a 700 wide area and a 200 wide title, x = CurrentX + 250.
-            Dim x As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25.0F, FontStyle.Underline)).Width)) / 2
-            g.DrawString(VocherName, New Font("Arial", 25.0F, FontStyle.Underline), BlackBrush, x, CurrentY)
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 25.0F, FontStyle.Underline).GetHeight(g)) + 20
+            Dim x As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, fTitle).Width)) / 2
+            g.DrawString(VocherName, fTitle, BlackBrush, x, CurrentY)
+            CurrentY = CurrentY + Convert.ToInt32(fTitle.GetHeight(g)) + 20
 
             Dim RSide As String = "رقم السند  " & iVochNo
-            Dim xRight As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(RSide, New Font("Arial", 18.0F)).Width))
+            Dim xRight As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(RSide, f18).Width))
 
             ' Number and date share one rectangle. The right-to-left format puts the number at the
             ' right edge, and the Near format puts the date at the left.
             Dim strForma As New StringFormat(StringFormatFlags.DirectionRightToLeft)
-            Dim rec As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
-            g.DrawString(RSide, New Font("Arial", 18.0F), BlackBrush, rec, strForma)
+            Dim rec As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString(RSide, f18, BlackBrush, rec, strForma)
 
             strFormat.Alignment = StringAlignment.Near
             strFormat.LineAlignment = StringAlignment.Near
-            g.DrawString(" تاريخ السند " & dVochDate, New Font("Arial", 18.0F), BlackBrush, rec, strFormat)
+            g.DrawString(" تاريخ السند " & dVochDate, f18, BlackBrush, rec, strFormat)
 
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)) + 20
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
 
             ' Payer, amount, words and purpose appear only when newpage is False, i.e. on the
             ' first page.
             If newpage = False Then
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
 
 
                 strFormat.Alignment = StringAlignment.Center
                 strFormat.LineAlignment = StringAlignment.Center
-                g.DrawString(Paytype, New Font("Arial", 18.0F), BlackBrush, rec, strFormat)
+                g.DrawString(Paytype, f18, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)) + 35
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 19.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 35
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19.GetHeight(g)))
                 ' Far alignment puts the payer at the right edge. The rectangle is sized for 19 pt
                 ' while the text is 17 pt.
                 strFormat.Alignment = StringAlignment.Far
                 strFormat.LineAlignment = StringAlignment.Far
-                g.DrawString(sPayee, New Font("Arial", 17.0F), BlackBrush, rec, strFormat)
+                g.DrawString(sPayee, f17, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g)) + 20
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 19.0F, FontStyle.Bold).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 20
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19B.GetHeight(g)))
                 strFormat.Alignment = StringAlignment.Center
                 strFormat.LineAlignment = StringAlignment.Center
-                g.DrawString(sAmount, New Font("Arial", 19.0F, FontStyle.Bold), BlackBrush, rec, strFormat)
+                g.DrawString(sAmount, f19B, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 19.0F, FontStyle.Bold).GetHeight(g)) + 20
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f17.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Center
                 strFormat.LineAlignment = StringAlignment.Center
-                g.DrawString(Tafaqet, New Font("Arial", 17.0F), BlackBrush, rec, strFormat)
+                g.DrawString(Tafaqet, f17, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g)) + 35
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 35
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
                 ' Right-to-left with Near alignment puts the description at the right edge.
                 strForma = New StringFormat(StringFormatFlags.DirectionRightToLeft)
                 strForma.Alignment = StringAlignment.Near
                 strForma.LineAlignment = StringAlignment.Near
-                g.DrawString(Desc, New Font("Arial", 17.0F), BlackBrush, rec, strForma)
+                g.DrawString(Desc, f17, BlackBrush, rec, strForma)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g))
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g))
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            fTitle.Dispose()
+            f17.Dispose()
+            f18.Dispose()
+            f19.Dispose()
+            f19B.Dispose()
         End Try
     End Sub
 
@@ -645,71 +658,86 @@ Public Class frmPrinterVoucherReceipt
     ''' </summary>
     Private Sub SetDataEN(ByVal g As Graphics, ByVal VocherName As String, ByVal iSpaceHeader As Integer)
         Dim strFormat As New StringFormat()
+        Dim fTitle As New Font("Arial", 25.0F, FontStyle.Underline)
+        Dim f17 As New Font("Arial", 17.0F)
+        Dim f17B As New Font("Arial", 17.0F, FontStyle.Bold)
+        Dim f18 As New Font("Arial", 18.0F)
+        Dim f18B As New Font("Arial", 18.0F, FontStyle.Bold)
+        Dim f19B As New Font("Arial", 19.0F, FontStyle.Bold)
+        Dim f20 As New Font("Arial", 20.0F)
         Try
             CurrentY = CurrentY + iSpaceHeader
-            Dim x As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25.0F, FontStyle.Underline)).Width)) / 2
-            g.DrawString(VocherName, New Font("Arial", 25.0F, FontStyle.Underline), BlackBrush, x, CurrentY)
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 25.0F, FontStyle.Underline).GetHeight(g)) + 20
+            Dim x As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, fTitle).Width)) / 2
+            g.DrawString(VocherName, fTitle, BlackBrush, x, CurrentY)
+            CurrentY = CurrentY + Convert.ToInt32(fTitle.GetHeight(g)) + 20
 
             Dim LSide As String = "Voucher No " & iVochNo
-            Dim xRight As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(LSide, New Font("Arial", 18.0F)).Width))
+            Dim xRight As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(LSide, f18).Width))
             strFormat.Alignment = StringAlignment.Far
             strFormat.LineAlignment = StringAlignment.Far
 
-            Dim rec As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
-            g.DrawString(LSide, New Font("Arial", 18.0F), BlackBrush, rec, strFormat)
+            Dim rec As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString(LSide, f18, BlackBrush, rec, strFormat)
 
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)) + 20
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
             strFormat.Alignment = StringAlignment.Far
             strFormat.LineAlignment = StringAlignment.Far
-            rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
-            g.DrawString("Voucher Date " & dVochDate, New Font("Arial", 18.0F), BlackBrush, rec, strFormat)
+            rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString("Voucher Date " & dVochDate, f18, BlackBrush, rec, strFormat)
 
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)) + 20
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
 
 
             If newpage = False Then
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F, FontStyle.Bold).GetHeight(g)))
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18B.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Near
                 strFormat.LineAlignment = StringAlignment.Near
-                g.DrawString("Receipt Method: ", New Font("Arial", 18.0F, FontStyle.Bold), BlackBrush, rec, strFormat)
-                g.DrawString(Paytype, New Font("Arial", 18.0F), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Receipt Method: ", New Font("Arial", 18.0F, FontStyle.Bold)).Width), CurrentY + 3)
+                g.DrawString("Receipt Method: ", f18B, BlackBrush, rec, strFormat)
+                g.DrawString(Paytype, f18, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Receipt Method: ", f18B).Width), CurrentY + 3)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 18.0F, FontStyle.Bold).GetHeight(g)) + 35
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 20.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f18B.GetHeight(g)) + 35
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f20.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Near
                 strFormat.LineAlignment = StringAlignment.Near
-                g.DrawString("Received from: ", New Font("Arial", 17.0F, FontStyle.Bold), BlackBrush, rec, strFormat)
-                g.DrawString(sPayee, New Font("Arial", 17.0F), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Received from: ", New Font("Arial", 17.0F, FontStyle.Bold)).Width), CurrentY)
+                g.DrawString("Received from: ", f17B, BlackBrush, rec, strFormat)
+                g.DrawString(sPayee, f17, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Received from: ", f17B).Width), CurrentY)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 19.0F, FontStyle.Bold).GetHeight(g)) + 20
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 19.0F, FontStyle.Bold).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19B.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Center
                 strFormat.LineAlignment = StringAlignment.Center
-                g.DrawString(sAmount, New Font("Arial", 19.0F, FontStyle.Bold), BlackBrush, rec, strFormat)
+                g.DrawString(sAmount, f19B, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 19.0F, FontStyle.Bold).GetHeight(g)) + 20
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f17.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Center
                 strFormat.LineAlignment = StringAlignment.Center
-                g.DrawString(Tafaqet, New Font("Arial", 17.0F), BlackBrush, rec, strFormat)
+                g.DrawString(Tafaqet, f17, BlackBrush, rec, strFormat)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 17.0F).GetHeight(g)) + 35
-                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(New Font("Arial", 18.0F).GetHeight(g)))
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 35
+                rec = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
 
                 strFormat.Alignment = StringAlignment.Near
                 strFormat.LineAlignment = StringAlignment.Near
-                g.DrawString("Purpose of :", New Font("Arial", 17.0F, FontStyle.Bold), BlackBrush, rec, strFormat)
-                g.DrawString(Desc, New Font("Arial", 17.0F), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Purpose of :", New Font("Arial", 17.0F, FontStyle.Bold)).Width), CurrentY)
+                g.DrawString("Purpose of :", f17B, BlackBrush, rec, strFormat)
+                g.DrawString(Desc, f17, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Purpose of :", f17B).Width), CurrentY)
 
-                CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 17.0F, FontStyle.Bold).GetHeight(g))
+                CurrentY = CurrentY + Convert.ToInt32(f17B.GetHeight(g))
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            fTitle.Dispose()
+            f17.Dispose()
+            f17B.Dispose()
+            f18.Dispose()
+            f18B.Dispose()
+            f19B.Dispose()
+            f20.Dispose()
         End Try
     End Sub
 
