@@ -116,7 +116,6 @@ Public Class frmReceiptVouchers
             ' cmbCurrency.SelectedValue, and that only selects an item once the data source is in
             ' place.
             FillCurrencyRec()
-            FillReceiptVouchers()
 
             cmbkeeping.ValueMember = "id"
 
@@ -135,6 +134,7 @@ Public Class frmReceiptVouchers
             If cmbkeeping.Items.Count > 0 Then
                 cmbkeeping.SelectedIndex = 0
             End If
+            FillReceiptVouchers()
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -316,7 +316,7 @@ Public Class frmReceiptVouchers
         If bEnable = True Then
             DGVPayVoucher.ReadOnly = True
         Else
-
+            DGVPayVoucher.ReadOnly = False
         End If
         cmbkeeping.Enabled = Not bEnable
         cmbCrossing.Enabled = Not bEnable
@@ -388,10 +388,10 @@ Public Class frmReceiptVouchers
     End Sub
 
     ''' <summary>
-    ''' This runs only when rbChq's own state changes. GBTransfer is hidden first and shown again
+    ''' This runs when rbChq's or rbTransfer's state changes. GBTransfer is hidden first and shown again
     ''' only when the new choice is rbTransfer.
     ''' </summary>
-    Private Sub rbChq_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbChq.CheckedChanged
+    Private Sub rbChq_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbChq.CheckedChanged, rbTransfer.CheckedChanged
         GBTransfer.Visible = False
         If rbChq.Checked = True Then
             DGVPayVoucher.Visible = True
@@ -411,8 +411,8 @@ Public Class frmReceiptVouchers
 
     ''' <summary>
     ''' This also runs on currency change so the amount in words follows the currency. A trailing
-    ''' "." is dropped, so "12." is read as 12. The French branch parses with a dot decimal; the
-    ''' other branches use the current culture. Parse errors are logged, and the label keeps its
+    ''' "." is dropped, so "12." is read as 12. All branches parse with the current culture.
+    ''' Parse errors are logged, and the label keeps its
     ''' previous text.
     ''' </summary>
     Private Sub txtAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAmount.TextChanged, cmbCurrency.SelectedIndexChanged
@@ -432,7 +432,7 @@ Public Class frmReceiptVouchers
                 ElseIf language = "en-GB" Then
                     str = ZALRETRAEnglish(CDbl(st), CInt(cmbCurrency.SelectedValue), False, False)
                 Else
-                    str = ZALRETRAFrance(Double.Parse(st, New System.Globalization.CultureInfo("en-US")), CInt(cmbCurrency.SelectedValue), False, False)
+                    str = ZALRETRAFrance(CDbl(st), CInt(cmbCurrency.SelectedValue), False, False)
                 End If
 
 
@@ -583,7 +583,7 @@ Public Class frmReceiptVouchers
 
                     If (String.IsNullOrEmpty(txtAmount.Text.Trim) AndAlso dTotal = 0) Then
 
-                    ElseIf dTotal <> Convert.ToDouble(txtAmount.Text.Trim) Then
+                    ElseIf CDec(dTotal) <> Convert.ToDecimal(txtAmount.Text.Trim) Then
                         MsgBox(" مجموع الشيكات لا يساوي مبلغ السند")
                         txtAmount.Select()
                         Return False
@@ -969,8 +969,10 @@ Public Class frmReceiptVouchers
                 ElseIf rbCash.Checked = True Then
                     frm.Paytype = "طريقة القبض   " + nsenc + " شيكات " + senc + "  نقدا  " + nsenc + "  فيزا  "
 
-                Else
+                ElseIf rbVisa.Checked = True Then
                     frm.Paytype = "طريقة القبض   " + nsenc + " شيكات " + nsenc + "  نقدا  " + senc + "  فيزا  "
+                Else
+                    frm.Paytype = "طريقة القبض   " + nsenc + " شيكات " + nsenc + "  نقدا  " + nsenc + "  فيزا  " + senc + "  حوالة  "
                 End If
             Else
                 If cmbPayDesc.Visible = True Then
@@ -994,8 +996,10 @@ Public Class frmReceiptVouchers
                 ElseIf rbCash.Checked = True Then
                     frm.Paytype = nsenc + " Cheques  " + senc + " Cash  " + nsenc + " Visa  "
 
-                Else
+                ElseIf rbVisa.Checked = True Then
                     frm.Paytype = nsenc + " Cheques  " + nsenc + " Cash  " + senc + " Visa  "
+                Else
+                    frm.Paytype = nsenc + " Cheques  " + nsenc + " Cash  " + nsenc + " Visa  " + senc + " Transfer  "
                 End If
 
             End If
