@@ -215,20 +215,22 @@ Public Class frmReceivableCheqDeletedTable
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
-            If SaveFileDialog1.FileName = "" Then
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK OrElse SaveFileDialog1.FileName = "" Then
                 Exit Sub
             End If
             Dim objApp As Excel.Application = New Excel.ApplicationClass
             Dim originalCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+            Dim objBook As Excel._Workbook = Nothing
+            Dim objSheet As Excel._Worksheet = Nothing
+            Try
             ' Excel's interface language is read so the thread culture can be set to match it
             ' before any workbook call, and the interop calls then run under the same culture as
             ' Excel.
             Dim newCulture As CultureInfo = New CultureInfo(objApp.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             Thread.CurrentThread.CurrentCulture = newCulture
             objApp.Workbooks.Add()
-            Dim objBook As Excel._Workbook = objApp.ActiveWorkbook
-            Dim objSheet As Excel._Worksheet = objBook.ActiveSheet
+            objBook = objApp.ActiveWorkbook
+            objSheet = objBook.ActiveSheet
             objSheet.DisplayRightToLeft = True
             With objSheet.Cells.Font
                 .Name = DGVPayCheq.ColumnHeadersDefaultCellStyle.Font.Name
@@ -273,11 +275,18 @@ Public Class frmReceivableCheqDeletedTable
             ' The saved file is then opened with its associated program.
             objBook.SaveAs(SaveFileDialog1.FileName)
             objApp.Workbooks.Close()
-            objApp.Quit()
+            Finally
+                Try
+                    objApp.DisplayAlerts = False
+                    objApp.Quit()
+                Finally
+                    Thread.CurrentThread.CurrentCulture = originalCulture
+                End Try
 
-            releaseObject(objSheet)
-            releaseObject(objBook)
-            releaseObject(objApp)
+                releaseObject(objSheet)
+                releaseObject(objBook)
+                releaseObject(objApp)
+            End Try
             System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
