@@ -348,6 +348,7 @@ Partial Class frmReceivableCheqTable
         Me.Controls.Add(Me.btnClose)
         Me.DoubleBuffered = True
         Me.KeyPreview = True
+        MyBase.Name = "frmReceivableCheqTable"
         Me.ToolTip1.SetToolTip(Me, resources.GetString("$this.ToolTip"))
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         CType(Me.DGVPayCheq, System.ComponentModel.ISupportInitialize).EndInit()
