@@ -380,6 +380,10 @@ Public Class frmReceivableCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim oApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim oldCi As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
 
         Try
             SaveFileDialog1.Title = "Save Excel File"
@@ -391,15 +395,12 @@ Public Class frmReceivableCheqTable
             If SaveFileDialog1.FileName = "" Then
                 Exit Sub
             End If
-            Dim oApp As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.Application
-            Dim oBook As Microsoft.Office.Interop.Excel.Workbook
-            Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
+            oApp = New Microsoft.Office.Interop.Excel.Application
 
 
             Dim ci As CultureInfo
             ' The thread culture is switched to Excel's UI language before workbook calls, because
             ' Excel interop can reject calls made under a different locale.
-            Dim oldCi As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ci = New CultureInfo(oApp.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = ci
 
@@ -456,10 +457,26 @@ Public Class frmReceivableCheqTable
             releaseObject(oSheet)
             releaseObject(oBook)
             releaseObject(oApp)
+            oSheet = Nothing
+            oBook = Nothing
+            oApp = Nothing
             Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + _
               "------------------------------" + vbCrLf + vbCrLf)
+            Try
+                If oBook IsNot Nothing Then oBook.Close(False)
+                If oApp IsNot Nothing Then
+                    oApp.DisplayAlerts = False
+                    oApp.Quit()
+                End If
+            Catch
+            End Try
+            If oSheet IsNot Nothing Then releaseObject(oSheet)
+            If oBook IsNot Nothing Then releaseObject(oBook)
+            If oApp IsNot Nothing Then releaseObject(oApp)
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCi
         End Try
     End Sub
     ''' <summary>
