@@ -334,8 +334,13 @@ Partial Public Class frmReceivableCheques
             dt1 = New DataTable
             dt1 = objTools.Getchequeimage(iBankID)
             Dim m_Stream As New MemoryStream(CType(dt1.Rows(0).Item("image"), Byte()))
+            Dim oldImage As Image = PBCheque.Image
+            Dim oldCheque As Image = chequeiamge
             PBCheque.Image = Image.FromStream(m_Stream)
+            m_Stream.Position = 0
             chequeiamge = Image.FromStream(m_Stream)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldCheque IsNot Nothing AndAlso oldCheque IsNot oldImage Then oldCheque.Dispose()
             ' Width and height are divided by 10 before CentimeterToPixel. For example, a stored
             ' width of 180 becomes 18 cm.
             PBCheque.Width = CentimeterToPixel(dt1.Rows(0).Item("width") / 10)
