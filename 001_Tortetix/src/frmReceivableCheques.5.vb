@@ -206,6 +206,7 @@ Partial Public Class frmReceivableCheques
 
                     Dim g As Graphics = txtFullamount2.CreateGraphics()
                     Dim size As SizeF = g.MeasureString(str, txtFullamount2.Font)
+                    g.Dispose()
                     If size.Width > txtFullamount2.Width Then
                         ' When the text would clip, the control is widened to the measured width
                         ' plus 7 pixels. Otherwise the stored width is restored.
@@ -319,7 +320,7 @@ Partial Public Class frmReceivableCheques
                     ' no "/" replacement and no numeral translation.
                     str = txtduedate.Value
                     If bAlignDateReceivable = True Then
-                        str = str.Split(DateSeparatorReceivable)(2) & DateSeparatorReceivable & str.Split(DateSeparatorReceivable)(1) & DateSeparatorReceivable & str.Split("/")(0)
+                        str = str.Split(DateSeparatorReceivable)(2) & DateSeparatorReceivable & str.Split(DateSeparatorReceivable)(1) & DateSeparatorReceivable & str.Split(DateSeparatorReceivable)(0)
                     End If
                     Dim bDateSeparated As Boolean = False
                     If Not IsDBNull(dr("DateSeparated")) AndAlso CInt(dr("DateSeparated")) = 1 Then
