@@ -37,6 +37,8 @@ Partial Public Class frmReceivableCheques
             ' displacement, the first goes from (10, 65) to (55, 20).
             g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 45 + dV, PBCheque.Location.X + 45 + dH, PBCheque.Location.Y + dV)
             g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 70 + dV, PBCheque.Location.X + 70 + dH, PBCheque.Location.Y + dV)
+            MyPen.Dispose()
+            myBrush.Dispose()
         End If
     End Sub
 
