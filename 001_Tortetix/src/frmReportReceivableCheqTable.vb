@@ -393,21 +393,23 @@ Public Class frmReportReceivableCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(sender As System.Object, e As System.EventArgs) Handles TSBToExcel.Click
+        Dim app As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo = _
+                    System.Threading.Thread.CurrentThread.CurrentCulture
         Try
 
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
 
             ' An empty FileName means no file was chosen. Excel is not started in that case.
             If SaveFileDialog1.FileName = "" Then
                 Exit Sub
 
             End If
-            Dim app As New Microsoft.Office.Interop.Excel.Application
-
-            Dim oldCI As System.Globalization.CultureInfo = _
-                        System.Threading.Thread.CurrentThread.CurrentCulture
+            app = New Microsoft.Office.Interop.Excel.Application
 
             'Use the culture of Excel's user interface language while exporting.
             System.Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(app.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -489,6 +491,7 @@ Public Class frmReportReceivableCheqTable
             releaseObject(worksheet)
             releaseObject(workbook)
             releaseObject(app)
+            app = Nothing
             ' The saved file is opened with the shell's default handler for .xlsx.
             System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
 
@@ -496,6 +499,16 @@ Public Class frmReportReceivableCheqTable
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf _
                         & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
 
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
+            If app IsNot Nothing Then
+                Try
+                    app.DisplayAlerts = False
+                    app.Quit()
+                Catch
+                End Try
+                releaseObject(app)
+            End If
         End Try
 
     End Sub
@@ -533,7 +546,7 @@ Public Class frmReportReceivableCheqTable
                 If (bMatchCase) Then
                     For i As Integer = 0 To DGVCheqPending.Rows.Count - 1
                         For Each Cell As DataGridViewCell In DGVCheqPending.Rows(i).Cells
-                            If (Cell.Value.ToString() = sWord) Then
+                            If Not IsNothing(Cell.Value) AndAlso (Cell.Value.ToString() = sWord) Then
                                 _iTot += 1
                                 Exit For
                             End If
@@ -560,7 +573,7 @@ Public Class frmReportReceivableCheqTable
                 If (bMatchCase) Then
                     For i As Integer = rowindex To 0 Step -1
                         For Each Cell As DataGridViewCell In DGVCheqPending.Rows(i).Cells
-                            If (Cell.Value.ToString() = sWord) Then
+                            If Not IsNothing(Cell.Value) AndAlso (Cell.Value.ToString() = sWord) Then
                                 DGVCheqPending.ClearSelection()
                                 DGVCheqPending.Rows(i).Selected = True
                                 DGVCheqPending.FirstDisplayedScrollingRowIndex = i
@@ -609,7 +622,7 @@ Public Class frmReportReceivableCheqTable
                 If (bMatchCase) Then
                     For i As Integer = rowindex To DGVCheqPending.Rows.Count - 1
                         For Each Cell As DataGridViewCell In DGVCheqPending.Rows(i).Cells
-                            If Cell.Value.ToString() = sWord Then
+                            If Not IsNothing(Cell.Value) AndAlso Cell.Value.ToString() = sWord Then
                                 DGVCheqPending.ClearSelection()
                                 DGVCheqPending.Rows(i).Selected = True
                                 DGVCheqPending.FirstDisplayedScrollingRowIndex = i
