@@ -15,7 +15,7 @@ Public Class frmValidatepayReceivablechq
                 Return True
             End If
         Catch ex As Exception
-            Return ("")
+            Return False
         End Try
     End Function
 
@@ -38,6 +38,7 @@ Public Class frmValidatepayReceivablechq
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         Try
+            Timer1.Stop()
             Dim bOK As Boolean = False
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = _dg.Rows.Count
@@ -114,7 +115,7 @@ Public Class frmValidatepayReceivablechq
                     End If
                 End If
 
-                ProgressBar1.Increment(percentage)
+                ProgressBar1.Increment(1)
                 index = index + 1
                 lblStatus.Text = "إجمالي عدد الاسطر الصحيحة  (" & index & ")"
                 ' Reset to True after each fully checked row. Any Exit For leaves it False, so OK
