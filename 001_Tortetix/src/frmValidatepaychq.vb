@@ -19,7 +19,7 @@ Public Class frmValidatepaychq
             End If
             Return True
         Catch ex As Exception
-            Return ""
+            Return False
         End Try
     End Function
 
@@ -46,14 +46,14 @@ Public Class frmValidatepaychq
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Try
+            Me.Timer1.Stop()
             Dim flag As Boolean = False
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = _dg.Rows.Count
             Dim furtherProgress As Integer = 0
             If _dg.Rows.Count > 0 Then
-                ' Share of 100 per row, rounded to an Integer. For example, 4 rows give 25 and 3
-                ' rows give 33.
-                furtherProgress = (100 / _dg.Rows.Count)
+                ' One step per row, matching the Maximum of the row count.
+                furtherProgress = 1
             End If
 
             Dim iRows As Integer = 0
@@ -123,8 +123,8 @@ Public Class frmValidatepaychq
                         flag = False
                         Exit For
                     End If
-                    ' Custody values above 4 are rejected here.
-                    If Not IsDBNull(dr.Cells(9).Value) AndAlso (CType(dr.Cells(9).Value, Integer) > 4) Then
+                    ' Custody values outside 1 to 4 are rejected here.
+                    If Not IsDBNull(dr.Cells(9).Value) AndAlso Not IsNothing(dr.Cells(9).Value) AndAlso (CType(dr.Cells(9).Value, Integer) > 4 OrElse CType(dr.Cells(9).Value, Integer) < 1) Then
                         lblResult.Text = "مشكلة في السطر رقم   " & (iRows + 1).ToString & "يجب ان تكون عهدة الشيك رقم من 1-4 "
                         flag = False
                         Exit For
