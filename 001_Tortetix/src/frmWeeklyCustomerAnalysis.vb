@@ -335,6 +335,7 @@ Public Class frmWeeklyCustomerAnalysis
             Dim xlApp As New Microsoft.Office.Interop.Excel.Application
 
             Dim savedCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
+            Try
             ' Excel calls can fail when the thread culture differs from Excel's UI language, so
             ' the culture is switched to Excel's language for the export and restored afterwards.
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(xlApp.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -399,6 +400,16 @@ Public Class frmWeeklyCustomerAnalysis
 
             releaseObject(xlApp)
             System.Threading.Thread.CurrentThread.CurrentCulture = savedCulture
+            Catch exExport As Exception
+                System.Threading.Thread.CurrentThread.CurrentCulture = savedCulture
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Finally
+                    releaseObject(xlApp)
+                End Try
+                Throw
+            End Try
 
             ' Opens the saved file with its associated application.
             System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
