@@ -105,6 +105,7 @@ Public Class frmWeeklyCustomerAnalysisReceivable
     End Sub
 
     Private Sub FillGridView()
+        Dim sTempDate = sDate
         Try
             Dim bIsCheq As Boolean = True
             Dim bIsPayment As Boolean = True
@@ -120,7 +121,6 @@ Public Class frmWeeklyCustomerAnalysisReceivable
             If ComboBox2.SelectedIndex = 1 Then
                 iSignal = 0
             End If
-            Dim sTempDate = sDate
             Dim iRCount As Integer = 0
             ' Rows are added one at a time, so a refill must start from an empty grid.
             DGVPayCheq.Rows.Clear()
@@ -214,6 +214,8 @@ Public Class frmWeeklyCustomerAnalysisReceivable
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            sDate = sTempDate
         End Try
     End Sub
 
@@ -346,13 +348,14 @@ Public Class frmWeeklyCustomerAnalysisReceivable
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' An empty name means no file was chosen.
             If SaveFileDialog1.FileName = "" Then
                 Exit Sub
             Else
                 Dim ex As New Microsoft.Office.Interop.Excel.ApplicationClass
                 Dim saveCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+                Try
                 ' Excel interop calls can fail when the thread culture differs from Excel's UI
                 ' language, so the thread culture is matched to it before any workbook call.
                 Dim cultInfo As New CultureInfo(ex.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -412,6 +415,14 @@ Public Class frmWeeklyCustomerAnalysisReceivable
                 releaseObject(Sheet)
                 releaseObject(Wkb)
                 releaseObject(ex)
+                Catch
+                    ex.DisplayAlerts = False
+                    ex.Quit()
+                    releaseObject(ex)
+                    Throw
+                Finally
+                    Thread.CurrentThread.CurrentCulture = saveCulture
+                End Try
                 Process.Start(SaveFileDialog1.FileName)
             End If
         Catch ex As Exception
