@@ -529,7 +529,12 @@ Public Class frmpayablecheque
             dt = objMain.GetpayableCheques(iNotebook)
             If BAdd Then iCount = dt.Rows.Count - 1
             If Not String.IsNullOrEmpty(sNotes) Then
-                sNotes = dt.Rows.Item(iCount)("Notes")
+                For i = 0 To dt.Rows.Count - 1
+                    If dt.Rows(i)("id").ToString = lblid.Text Then
+                        sNotes = dt.Rows(i)("Notes")
+                        Exit For
+                    End If
+                Next
                 btnNotes.BackColor = Color.Red
             Else
                 btnNotes.BackColor = SystemColors.ActiveCaption
