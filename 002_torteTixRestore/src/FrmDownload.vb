@@ -29,7 +29,7 @@ Public Class FrmDownload
                     sClientDB = args(i).Split(","c)(2)
                     If args(i).Split(","c).Length > 3 Then sDBPath = args(i).Split(","c)(3)
                 Else
-                    Downuri += args(i)
+                    Downuri += args(i) & " "
                 End If
 
 
@@ -64,7 +64,7 @@ Public Class FrmDownload
                 IO.File.Delete(sDBPath & "\" & sClientDB & ".tmp")
             Catch ex As Exception
             End Try
-            Dim Zip1 As ZipFile = ZipFile.Read(Downuri)
+            Using Zip1 As ZipFile = ZipFile.Read(Downuri)
 
             ' Only an entry named exactly sClientDB is extracted, overwriting the current database
             ' in its folder.
@@ -74,7 +74,7 @@ Public Class FrmDownload
                 MsgBox("الملف المختار لا يحتوي قاعدة البيانات الفعالة يرجى التحقق")
                 Return
             End If
-            Zip1.Dispose()
+            End Using
             pbStatus.Value = 100
             Label4.Visible = True
             Button1.Enabled = True
