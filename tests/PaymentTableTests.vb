@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' The payment cheque table and what hangs off it (issue 4, jobs 7-13): table with totals, table
+''' The payment cheque table and what hangs off it: table with totals, table
 ''' print, execution, deleted cheques, payee report, settings, payees and cost centres, counters.
 ''' </summary>
 Public Class PaymentTableTests
