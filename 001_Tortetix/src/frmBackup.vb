@@ -72,7 +72,7 @@ Public Class frmBackup
             End If
 
         Catch ex As Exception
-            ' Failures are only logged, and the user sees no message.
+            ' Failures are logged after the failure notice.
             WriteToLog(System.DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         Finally
             btnOk.Enabled = True

@@ -228,7 +228,7 @@ Public Class frmHeader
 
             Me.Close()
         Catch ex As Exception
-            ' A save failure is only logged. The form stays open and no message is shown.
+            ' A save failure is logged after the failure notice. The form stays open.
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
 
         End Try

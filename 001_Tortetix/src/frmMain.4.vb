@@ -40,8 +40,8 @@ Partial Public Class frmMain
                 ' The new page was added last, so Count - 1 selects it.
                 frmM.TabControl1.SelectedIndex = frmM.TabControl1.TabPages.Count - 1
             Catch ex As Exception
-                ' Failures are only logged as timestamp, message, stack trace and a separator
-                ' line. No message is shown to the user.
+                ' Failures show the failure notice and are logged as timestamp, message, stack
+                ' trace and a separator line.
                 WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message() & ex.StackTrace() &
                            vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
             Finally

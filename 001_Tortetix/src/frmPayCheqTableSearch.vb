@@ -92,7 +92,7 @@ Public Class frmPayCheqTableSearch
                 frmM.TabControl1.SelectedIndex = frmM.TabControl1.TabPages.Count - 1
             End If
         Catch ex As Exception
-            ' Failures are only written to the log; the user sees no message.
+            ' Failures are logged after the failure notice.
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub

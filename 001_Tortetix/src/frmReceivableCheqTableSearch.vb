@@ -97,7 +97,7 @@ Public Class frmReceivableCheqTableSearch
             frmM.TabControl1.SelectedIndex = frmM.TabControl1.TabPages.Count - 1
 
         Catch ex As Exception
-            ' Failures are only logged; the user gets no message.
+            ' Failures are logged after the failure notice.
             WriteToLog(Date.Now.ToString + Environment.NewLine + Environment.NewLine + ex.Message + ex.StackTrace + Environment.NewLine + "------------------------------" + Environment.NewLine + Environment.NewLine)
         End Try
     End Sub

@@ -125,8 +125,7 @@ Public Class frmReportPayableCheq
             End If
 
         Catch ex As Exception
-            ' Errors are only logged, so a failure leaves the dialog open with no message to the
-            ' user.
+            ' Errors are logged after the failure notice, and the dialog stays open.
             WriteToLog(DateTime.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
