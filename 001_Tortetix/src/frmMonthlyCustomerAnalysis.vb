@@ -118,6 +118,7 @@ Public Class frmMonthlyCustomerAnalysis
         Return DateSerial(intYear, intMonth + 1, 0)
     End Function
     Private Sub FillGridView()
+        Dim tmpDate As Date = sDate
         Try
 
             Dim bChkBo As Boolean = True
@@ -134,7 +135,6 @@ Public Class frmMonthlyCustomerAnalysis
                 chkOpen = 0
             End If
 
-            Dim tmpDate As Date = sDate
             ' j is shared by both blocks. Rows from the second block follow on after the first,
             ' and cell 0 shows j + 1 as a running row number.
             Dim j As Integer = 0
@@ -233,6 +233,7 @@ Public Class frmMonthlyCustomerAnalysis
 
 
         Catch ex As Exception
+            sDate = tmpDate
             Throw ex
         End Try
 
@@ -383,6 +384,8 @@ Public Class frmMonthlyCustomerAnalysis
 
     End Sub
     Private Sub TSBExportToExl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim xlApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
@@ -395,10 +398,9 @@ Public Class frmMonthlyCustomerAnalysis
                 Exit Sub
             End If
 
-            Dim xlApp As New Microsoft.Office.Interop.Excel.Application
+            xlApp = New Microsoft.Office.Interop.Excel.Application
             Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
             Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
-            Dim oldCI As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' The thread culture is switched to Excel's UI language while the Interop calls run.
             Dim newCI As New Globalization.CultureInfo(xlApp.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = newCI
@@ -458,6 +460,7 @@ Public Class frmMonthlyCustomerAnalysis
             releaseObject(xlWorkSheet)
             releaseObject(xlWorkBook)
             releaseObject(xlApp)
+            xlApp = Nothing
             Diagnostics.Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
@@ -465,7 +468,16 @@ Public Class frmMonthlyCustomerAnalysis
             WriteToLog(Date.Now.ToString & ControlChars.NewLine &
                        ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine &
                        ControlChars.NewLine)
-
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Catch
+                End Try
+                releaseObject(xlApp)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
     End Sub
     Private Sub releaseObject(ByVal obj As Object)
