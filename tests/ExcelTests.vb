@@ -56,6 +56,16 @@ Public Class ExcelTests
                End Function
     End Function
 
+    ''' <summary>Presses Cancel in Mono's open or save dialog.</summary>
+    Private Shared Function Cancelled() As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim no = Controls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Cancel")
+                   If no Is Nothing Then Return False
+                   no.PerformClick()
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Once a validation window has checked the rows, presses OK if it allows it, or closes it.</summary>
     Private Shared Function Validated() As Func(Of Form, Boolean)
         Return Function(f)
@@ -267,5 +277,19 @@ Public Class ExcelTests
         Assert.Equal("منى علي", ws.Rows(5).Cells(1).Value)
         Assert.Equal(frm.DGVPayCheq.Rows(0).Cells(7).Value, ws.Rows(4).Cells(6).Value)
         Assert.Null(ws.Rows(4).Cells(7).Value)
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledExportLeavesTheEarlierFile()
+        Dim dir As String = Start()
+        Dim frm As New frmMonthlyCustomerAnalysis
+        frm.DGVPayCheq.Rows.Add(1, "خالد سعيد", 0, 0, 0, 0, 0, 0)
+        Dim file As String = Path.Combine(dir, "analysis.xlsx")
+        Using New Answers(FileIs(file), Cancelled())
+            frm.TSBToExcel.PerformClick()
+            frm.DGVPayCheq.Rows(0).Cells(1).Value = "منى علي"
+            frm.TSBToExcel.PerformClick()
+        End Using
+        Assert.Equal("خالد سعيد", Cell(file, 4, 1))
     End Sub
 End Class
