@@ -90,6 +90,7 @@ Public Class frmWeeklyCustomerAnalysis
     ''' and index 2 shows received only.
     ''' </summary>
     Private Sub FillGridView()
+        Dim TempeDate As Date = sDate
         Try
             Dim recived As Boolean = True
             Dim payed As Boolean = True
@@ -107,7 +108,6 @@ Public Class frmWeeklyCustomerAnalysis
             ' sDate is a shared field that is moved forward one day per cell, so it is restored
             ' from TempeDate after every client row and after each section. The day headers and
             ' the next client depend on it starting at sDate again.
-            Dim TempeDate As Date = sDate
             Dim i As Integer = 0
             ' Clearing the rows first lets this method run any number of times without duplicating
             ' clients.
@@ -196,6 +196,7 @@ Public Class frmWeeklyCustomerAnalysis
                 Me.DGVPayCheq.Rows(0).Selected = True
             End If
         Catch ex As Exception
+            sDate = TempeDate
             Throw ex
         End Try
 
@@ -442,10 +443,18 @@ Public Class frmWeeklyCustomerAnalysis
         Me.Close()
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(System.DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
-        FillGridView()
+        Try
+            FillGridView()
+        Catch ex As Exception
+            WriteToLog(System.DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        End Try
     End Sub
 End Class
