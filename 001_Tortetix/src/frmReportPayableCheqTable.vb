@@ -275,16 +275,17 @@ Public Class frmReportPayableCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim objExcel As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
             If SaveFileDialog1.FileName = "" Then Exit Sub
 
-            Dim objExcel As New Microsoft.Office.Interop.Excel.Application
+            objExcel = New Microsoft.Office.Interop.Excel.Application
 
-            Dim oldCI As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' Excel interop calls can fail when the thread culture differs from Excel's UI
             ' language, so the thread culture is switched to Excel's UI language for the calls
             ' that follow.
@@ -359,10 +360,21 @@ Public Class frmReportPayableCheqTable
             releaseObject(WS)
             releaseObject(WB)
             releaseObject(objExcel)
+            objExcel = Nothing
             ' Opens the saved file with the default handler for .xlsx.
             Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+            If objExcel IsNot Nothing Then
+                Try
+                    objExcel.DisplayAlerts = False
+                    objExcel.Quit()
+                Catch
+                End Try
+                releaseObject(objExcel)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
     End Sub
 
