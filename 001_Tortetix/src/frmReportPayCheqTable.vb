@@ -401,6 +401,8 @@ Public Class frmReportPayCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim xlApp As Excel.Application = Nothing
+        Dim currentCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
@@ -409,10 +411,9 @@ Public Class frmReportPayCheqTable
                 Exit Sub
             Else
                 'Start of Excel
-                Dim xlApp As New Excel.Application
+                xlApp = New Excel.Application
                 Dim xlWorkBook As Excel.Workbook
                 Dim xlWorkSheet As Excel.Worksheet
-                Dim currentCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
                 ' The thread culture follows Excel's UI language while the workbook is built. It
                 ' is put back once the COM objects are released.
                 Dim ci = New CultureInfo(xlApp.Application.LanguageSettings.LanguageID(Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -496,13 +497,23 @@ Public Class frmReportPayCheqTable
                 releaseObject(xlWorkSheet)
                 releaseObject(xlWorkBook)
                 releaseObject(xlApp)
-                Thread.CurrentThread.CurrentCulture = currentCulture
+                xlApp = Nothing
                 'End Excel
                 Process.Start(SaveFileDialog1.FileName)
             End If
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" & vbNewLine + vbNewLine)
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Catch
+                End Try
+                releaseObject(xlApp)
+            End If
+        Finally
+            Thread.CurrentThread.CurrentCulture = currentCulture
         End Try
     End Sub
     Private Sub releaseObject(ByVal obj As Object)
