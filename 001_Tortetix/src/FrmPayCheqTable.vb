@@ -366,6 +366,8 @@ Public Class frmPayCheqTable
     End Sub
 
     Private Sub TSBExportToExl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBToExcel.Click
+        Dim m_objExcel As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
@@ -374,13 +376,11 @@ Public Class frmPayCheqTable
 
             ' This starts an Excel instance that stays alive until Quit and the COM releases
             ' below.
-            Dim m_objExcel As New Microsoft.Office.Interop.Excel.Application
+            m_objExcel = New Microsoft.Office.Interop.Excel.Application
             Dim m_objBooks As Microsoft.Office.Interop.Excel.Workbook
             Dim m_objSheet As Microsoft.Office.Interop.Excel.Worksheet
 
-            Dim oldCI As System.Globalization.CultureInfo
             Dim newCI As System.Globalization.CultureInfo
-            oldCI = System.Threading.Thread.CurrentThread.CurrentCulture
             'Set the current thread's culture to the specified culture.
             newCI = New System.Globalization.CultureInfo(m_objExcel.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             ' The workbook calls below run under Excel's own UI language culture rather than the
@@ -441,11 +441,22 @@ Public Class frmPayCheqTable
             releaseObject(m_objSheet)
             releaseObject(m_objBooks)
             releaseObject(m_objExcel)
+            m_objExcel = Nothing
             Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & _
                        "------------------------------" & vbCrLf & vbCrLf)
+            If m_objExcel IsNot Nothing Then
+                Try
+                    m_objExcel.DisplayAlerts = False
+                    m_objExcel.Quit()
+                Catch
+                End Try
+                releaseObject(m_objExcel)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
     End Sub
 
