@@ -344,6 +344,9 @@ Public Class FrmCostCenter
         End Try
     End Sub
     Private Sub TSBExportToExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBExportToExcel.Click
+        Dim app As Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo =
+        System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             ' The grid is bound to dt only so the export loop below can read header texts and cell
             ' values from it.
@@ -356,9 +359,7 @@ Public Class FrmCostCenter
             Dim waitwnd As New WaitWndFun
             waitwnd.Show("جاري التصدير الى إكسل .. يرجى الانتظار")
 
-            Dim app As Excel.Application = New Excel.ApplicationClass()
-            Dim oldCI As System.Globalization.CultureInfo =
-            System.Threading.Thread.CurrentThread.CurrentCulture
+            app = New Excel.ApplicationClass()
             ' The thread culture is switched to Excel's UI language before any workbook call is
             ' made.
             Dim newCI As New System.Globalization.CultureInfo(app.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
@@ -420,12 +421,23 @@ Public Class FrmCostCenter
             releaseObject(worksheet)
             releaseObject(workbook)
             releaseObject(app)
+            app = Nothing
             waitwnd.Close()
             ' The saved file is opened with the program Windows associates with .xlsx files.
             Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
             writetolog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+            If app IsNot Nothing Then
+                Try
+                    app.DisplayAlerts = False
+                    app.Quit()
+                Catch
+                End Try
+                releaseObject(app)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
     End Sub
 
