@@ -312,6 +312,8 @@ Public Class FrmPayees
         End Try
     End Sub
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
+        Dim oExcel As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim originalCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             ' Binds the current table to the grid so the export reads the same rows the form
             ' navigates.
@@ -319,16 +321,15 @@ Public Class FrmPayees
 
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             ' The export stops here if no file name is set.
             If SaveFileDialog1.FileName = "" Then Exit Sub
             Dim frmWait As New WaitWndFun
             frmWait.Show("جاري التصدير الى إكسل .. يرجى الانتظار")
-            Dim oExcel As New Microsoft.Office.Interop.Excel.Application
+            oExcel = New Microsoft.Office.Interop.Excel.Application
             Dim oBooks As Microsoft.Office.Interop.Excel.Workbook
             Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
 
-            Dim originalCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' Excel is driven under the culture of its own UI language, not the form's culture.
             Dim MyCultureInfo As System.Globalization.CultureInfo = New System.Globalization.CultureInfo(oExcel.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = MyCultureInfo
@@ -378,11 +379,22 @@ Public Class FrmPayees
             releaseObject(oSheet)
             releaseObject(oBooks)
             releaseObject(oExcel)
+            oExcel = Nothing
             frmWait.Close()
             Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
+            If oExcel IsNot Nothing Then
+                Try
+                    oExcel.DisplayAlerts = False
+                    oExcel.Quit()
+                Catch
+                End Try
+                releaseObject(oExcel)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = originalCulture
         End Try
     End Sub
     Private Sub releaseObject(ByVal obj As Object)
