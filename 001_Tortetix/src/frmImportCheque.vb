@@ -377,20 +377,21 @@ Public Class frmImportCheque
     End Sub
 
     Private Sub btnDownload_Click(sender As Object, e As EventArgs) Handles btnDownload.Click
+        Dim MyApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo =
+        System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' An empty file name is treated as a cancelled dialog.
             If SaveFileDialog1.FileName = "" Then
                 Exit Sub
             End If
-            Dim MyApp As New Microsoft.Office.Interop.Excel.Application
+            MyApp = New Microsoft.Office.Interop.Excel.Application
             Dim MyBook As Microsoft.Office.Interop.Excel.Workbook
             Dim MySheet As Microsoft.Office.Interop.Excel.Worksheet
             Dim mapCI As System.Globalization.CultureInfo
-            Dim oldCI As System.Globalization.CultureInfo =
-            System.Threading.Thread.CurrentThread.CurrentCulture
             ' The thread culture is switched to Excel's UI language before workbook calls. Interop
             ' calls made under a different culture can fail.
             mapCI =
@@ -446,9 +447,20 @@ Public Class frmImportCheque
             releaseObject(MySheet)
             releaseObject(MyBook)
             releaseObject(MyApp)
+            MyApp = Nothing
             Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+            If MyApp IsNot Nothing Then
+                Try
+                    MyApp.DisplayAlerts = False
+                    MyApp.Quit()
+                Catch
+                End Try
+                releaseObject(MyApp)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
 
     End Sub
