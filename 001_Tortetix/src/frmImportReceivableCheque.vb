@@ -346,8 +346,9 @@ Public Class frmImportReceivableCheque
     End Sub
 
     Private Sub btnDownload_Click(sender As System.Object, e As System.EventArgs) Handles btnDownload.Click
+        Dim objExcel As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim oldCI As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
-            Dim objExcel As Microsoft.Office.Interop.Excel.Application
             Dim objBook As Microsoft.Office.Interop.Excel.Workbook
             Dim objSheet As Microsoft.Office.Interop.Excel.Worksheet
 
@@ -359,9 +360,8 @@ Public Class frmImportReceivableCheque
             If SaveFileDialog1.FileName = "" Then Return
 
             objExcel = New Microsoft.Office.Interop.Excel.Application
-            Dim oldCI As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
             ' Excel calls run with the thread culture set to Excel's UI language. The old culture
-            ' is restored only after the export succeeds.
+            ' is restored when the handler ends, whether the export succeeds or fails.
             Dim newCI As System.Globalization.CultureInfo = New System.Globalization.CultureInfo(objExcel.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = newCI
 
@@ -410,11 +410,21 @@ Public Class frmImportReceivableCheque
             releaseObject(objSheet)
             releaseObject(objBook)
             releaseObject(objExcel)
+            objExcel = Nothing
 
-            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
             Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+            If objExcel IsNot Nothing Then
+                Try
+                    objExcel.DisplayAlerts = False
+                    objExcel.Quit()
+                Catch
+                End Try
+                releaseObject(objExcel)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         End Try
     End Sub
 
