@@ -354,25 +354,25 @@ Public Class frmImportReceivableCheque1
     End Sub
 
     Private Sub btnDownload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDownload.Click
+        Dim oXL As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
+        Dim oOrigCult As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             SaveFileDialog1.Title = "Save Excel File"
             SaveFileDialog1.Filter = "Excel Files (*.xlsx)|*.xlsx"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
-            ' An empty name means the dialog was cancelled with no earlier name set.
+            ' An empty name is treated as a cancelled dialog.
             If SaveFileDialog1.FileName = "" Then
                 Exit Sub
             End If
 
-            Dim oXL As New Microsoft.Office.Interop.Excel.ApplicationClass
+            oXL = New Microsoft.Office.Interop.Excel.ApplicationClass
             Dim oWB As Microsoft.Office.Interop.Excel.Workbook
             Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
-            Dim oOrigCult As System.Globalization.CultureInfo
             Dim oNewCult As System.Globalization.CultureInfo
 
             ' The thread culture is switched to Excel's UI language, because Interop calls can
             ' fail when the two differ.
-            oOrigCult = System.Threading.Thread.CurrentThread.CurrentCulture
             oNewCult = New System.Globalization.CultureInfo(oXL.Application.LanguageSettings.LanguageID(Office.MsoAppLanguageID.msoLanguageIDUI))
             System.Threading.Thread.CurrentThread.CurrentCulture = oNewCult
 
@@ -428,10 +428,21 @@ Public Class frmImportReceivableCheque1
             releaseObject(oSheet)
             releaseObject(oWB)
             releaseObject(oXL)
+            oXL = Nothing
             Process.Start(SaveFileDialog1.FileName)
 
         Catch ex As Exception
             WriteToLog(Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+            If oXL IsNot Nothing Then
+                Try
+                    oXL.DisplayAlerts = False
+                    oXL.Quit()
+                Catch
+                End Try
+                releaseObject(oXL)
+            End If
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oOrigCult
         End Try
 
     End Sub
