@@ -153,13 +153,12 @@ Partial Public Class frmReceivableCheques
                 End Using
 
             End If
-            ' The list is reloaded before Notes is read from row iCount, so the row reflects what
-            ' was just saved.
+            ' The list is reloaded so that browsing includes the saved cheque; sNotes already holds
+            ' the saved notes.
             dt = objMain.GetReceivableCheques(iNotebook)
 
             ' The notes button turns red when the record has notes and khaki when it has none.
             If Not String.IsNullOrEmpty(sNotes) Then
-                sNotes = dt.Rows(iCount).Item("Notes")
                 btnNotes.BackColor = Color.Red
             Else
                 btnNotes.BackColor = Color.DarkKhaki
