@@ -275,12 +275,12 @@ Partial Public Class frmReceivableCheques
                             ' DBNull or empty displacement counts as 0, and any conversion error
                             ' also resets both offsets to 0. These offsets are added as raw
                             ' pixels, unlike the centimetre dimensions.
-                            If Not IsDBNull(dtFieldforAdjustment.Rows(0)("DisplacementV")) And Not String.IsNullOrEmpty(dtFieldforAdjustment.Rows(0)("DisplacementV")) Then
+                            If Not IsDBNull(dtFieldforAdjustment.Rows(0)("DisplacementV")) AndAlso Not String.IsNullOrEmpty(dtFieldforAdjustment.Rows(0)("DisplacementV")) Then
                                 DisplacementV_L = dtFieldforAdjustment.Rows(0)("DisplacementV")
                             Else
                                 DisplacementV_L = 0
                             End If
-                            If Not IsDBNull(dtFieldforAdjustment.Rows(0)("DisplacementH")) And Not String.IsNullOrEmpty(dtFieldforAdjustment.Rows(0)("DisplacementH")) Then
+                            If Not IsDBNull(dtFieldforAdjustment.Rows(0)("DisplacementH")) AndAlso Not String.IsNullOrEmpty(dtFieldforAdjustment.Rows(0)("DisplacementH")) Then
                                 DisplacementH_L = dtFieldforAdjustment.Rows(0)("DisplacementH")
                             Else
                                 DisplacementH_L = 0
