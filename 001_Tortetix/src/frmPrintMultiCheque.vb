@@ -778,12 +778,12 @@ Public Class frmPrintMultiCheque
                     x1 = 0
                     If dt1.Rows.Count > 0 Then
                         Try
-                            If Not IsDBNull(dt1.Rows(0)("DisplacementV")) And Not String.IsNullOrEmpty(dt1.Rows(0)("DisplacementV")) Then
+                            If Not IsDBNull(dt1.Rows(0)("DisplacementV")) AndAlso Not String.IsNullOrEmpty(dt1.Rows(0)("DisplacementV")) Then
                                 y1 = dt1.Rows(0)("DisplacementV")
                             Else
                                 y1 = 0
                             End If
-                            If Not IsDBNull(dt1.Rows(0)("DisplacementH")) And Not String.IsNullOrEmpty(dt1.Rows(0)("DisplacementH")) Then
+                            If Not IsDBNull(dt1.Rows(0)("DisplacementH")) AndAlso Not String.IsNullOrEmpty(dt1.Rows(0)("DisplacementH")) Then
                                 x1 = dt1.Rows(0)("DisplacementH")
                             Else
                                 x1 = 0
