@@ -102,7 +102,10 @@ Partial Public Class frmReceivableCheques
                 Exit Sub
             End If
 
-            saverecordTemplate()
+            Try
+                saverecordTemplate()
+            Catch
+            End Try
 
             Dim sdate As String
             ' An undated cheque is stored as 0. A dated one is stored as a yyyyMMdd integer, for

@@ -91,7 +91,11 @@ Partial Public Class frmReceivableCheques
     End Sub
 
     Private Sub TSBSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBSave.Click
-        saverecordTemplate()
+        Try
+            saverecordTemplate()
+        Catch ex As Exception
+            Exit Sub
+        End Try
         Using fMsg As New frmMessage
             fMsg.cBackColor = Color.Transparent
             fMsg.lblMessage.Text = "تمت العملية بنجاح "
@@ -108,7 +112,8 @@ Partial Public Class frmReceivableCheques
         Try
             If activeControl2 Is Nothing AndAlso DisplacementV_L = 0 AndAlso DisplacementH_L = 0 Then Exit Sub
             For Each lbl As Label In New Label() {txtBeneficiaryName2, txtdate2, txtPlace2, txtCurrency2, txtCheckstatement2, txtsignaturename2, txtduedate2, txtAccountNo2, txtUnderlinecheck2, txtFullamount2, txtCorrectamount2, txtFractionalamount2, txtSpotting2}
-                Dim bUnderline As Boolean = lbl Is txtUnderlinecheck2 AndAlso (DisplacementV_L > 0 Or DisplacementH_L > 0)
+                ' The crossing is also written when either displacement is nonzero, negative too.
+                Dim bUnderline As Boolean = lbl Is txtUnderlinecheck2 AndAlso (DisplacementV_L <> 0 Or DisplacementH_L <> 0)
                 If (lbl.Visible AndAlso lbl.BackColor = Color.FromArgb(70, 0, 255, 255)) Or bUnderline Then
                     Dim objBankfieldesc As New clsFields
                     ' The layout row is named after the input control: txtdate2 -> txtdate.
@@ -131,6 +136,7 @@ Partial Public Class frmReceivableCheques
             disableTemplateControl()
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+            Throw
         End Try
     End Sub
 
