@@ -201,8 +201,13 @@ Partial Public Class FrmRegistercheks
             ' The stream is not disposed, because GDI+ images created by Image.FromStream need
             ' their source stream to stay open for as long as they are used.
             Dim stream As New MemoryStream(CType(dt1.Rows(0)("image"), Byte()))
+            Dim oldImage As Image = PBCheque.Image
+            Dim oldCheque As Image = chequeiamge
             PBCheque.Image = Image.FromStream(stream)
+            stream.Position = 0
             chequeiamge = Image.FromStream(stream)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldCheque IsNot Nothing AndAlso oldCheque IsNot oldImage Then oldCheque.Dispose()
 
             ' The stored width and height are divided by 10 before the centimetre conversion. For
             ' example, a stored 175 becomes 17.5 cm.
