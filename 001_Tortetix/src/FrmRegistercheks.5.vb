@@ -652,6 +652,8 @@ Partial Public Class FrmRegistercheks
             End If
             g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 45 + dV, PBCheque.Location.X + 45 + dH, PBCheque.Location.Y + dV)
             g.DrawLine(MyPen, PBCheque.Location.X + dH, PBCheque.Location.Y + 70 + dV, PBCheque.Location.X + 70 + dH, PBCheque.Location.Y + dV)
+            MyPen.Dispose()
+            myBrush.Dispose()
         End If
     End Sub
 
