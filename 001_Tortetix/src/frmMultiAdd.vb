@@ -518,6 +518,7 @@ Public Class frmMultiAdd
     Private Sub txtTotalAmount_TextChanged(sender As Object, e As EventArgs) Handles txtTotalAmount.TextChanged
         If Me.txtTotalAmount.Text.Trim = "" Then
             Me.txtmonthlyInstallment.Text = ""
+            FillGrid()
             Return
         End If
         If Val(Me.txtmonthlyInstallment.Text) >= Val(Me.txtTotalAmount.Text) Then

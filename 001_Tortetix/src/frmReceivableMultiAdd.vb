@@ -508,6 +508,7 @@ Public Class frmReceivableMultiAdd
     Private Sub txtTotalAmount_TextChanged(sender As Object, e As EventArgs) Handles txtTotalAmount.TextChanged
         If txtTotalAmount.Text.Trim = "" Then
             txtmonthlyInstallment.Text = ""
+            FillGrid()
         ElseIf Val(txtmonthlyInstallment.Text) >= Val(txtTotalAmount.Text) Then
             txtmonthlyInstallment.Text = ""
             txtmonthlyInstallment.SelectAll()
