@@ -5,9 +5,9 @@
 Public Class OldReceiptTests
 
     ''' <summary>Saves a pending cheque of the old family in book 1 and returns its id.</summary>
-    Private Function SaveCheque(chqNo As String, client As String, amount As String, Optional chqDate As Integer = 20260110, Optional voucherId As Integer = 0) As Integer
+    Private Function SaveCheque(chqNo As String, client As String, amount As String, Optional chqDate As Integer = 20260110, Optional voucherId As Integer = 0, Optional notes As String = "") As Integer
         Dim id As Integer
-        objMain.insertPayableCheque(objMain.GetNextPayableChequesNo(1), "1", "البنك العربي", chqNo, "0", "", chqDate, client, amount, "1", "دفعة", 20260101, False, "", 1, "في الصندوق", 1, id, voucherId)
+        objMain.insertPayableCheque(objMain.GetNextPayableChequesNo(1), "1", "البنك العربي", chqNo, "0", notes, chqDate, client, amount, "1", "دفعة", 20260101, False, "", 1, "في الصندوق", 1, id, voucherId)
         Return id
     End Function
 
@@ -201,6 +201,28 @@ Public Class OldReceiptTests
         Assert.Equal(3, f.DGVCheuqe.Rows.Count)
         Assert.Equal("7003", f.DGVCheuqe.Rows(2).Cells(1).Value.ToString)
         Assert.Equal(300.0, CDbl(f.DGVCheuqe.Rows(2).Cells(2).Value))
+        f.txtTotalAmount.Text = ""
+        Assert.Equal(0, f.DGVCheuqe.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AChequeOpenedByItsIdKeepsItsNotesThroughUpdateAndSave()
+        FreshDatabase()
+        language = "ar-JO"
+        iDateValidUntil = 7 : bActiveDemo = False : iLicType = 3
+        If frmM Is Nothing Then frmM = New frmMain
+        SaveCheque("5001", "أحمد", "250.5", notes:="note A")
+        Dim id = SaveCheque("5002", "سامي", "1000", notes:="note B")
+        Dim f As New frmpayablecheque With {.iNotebook = 1, .iID = id}
+        f.Show()
+        Dim t = CloseMessagesSoon()
+        For k = 1 To 2
+            f.btnupdate.PerformClick()
+            f.btnsave.PerformClick()
+        Next
+        t.Stop()
+        Assert.Equal("note B", objMain.GetPayableChequesByID(id).Rows(0)("Notes"))
         f.Close()
     End Sub
 

@@ -52,6 +52,10 @@ Public Class ReceivableEntryTests
             Dim s As frmReceivableChequeSearch = f
             s.lvTaxpayers.Items.Cast(Of ListViewItem)().First(Function(it) CInt(it.Tag) = iPickID).Selected = True
             s.btnOK.PerformClick()
+        ElseIf TypeOf f Is FrmRegNotes Then
+            Dim n As FrmRegNotes = f
+            n.txtNotes.Text = "paid by hand"
+            n.btnOk.PerformClick()
         ElseIf TypeOf f Is frmReceivableMultiAdd Then
             Dim m As frmReceivableMultiAdd = f
             m.txtClientName.Text = "Sami Noor"
@@ -98,6 +102,20 @@ Public Class ReceivableEntryTests
             Assert.Equal({"1", "2"}, dt.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ChequeNo"))))
             frm.btnfirst.PerformClick()
             Assert.Equal("Mohammad Ahmad", frm.txtClientName.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheNotesOfAnAddedChequeAreKeptThroughUpdateAndSave()
+        Using frm = EntryFormWithCheque("Mohammad Ahmad", "300")
+            frm.btnadd.PerformClick()
+            frm.txtClientName.Text = "Khalid Saleh"
+            frm.txtAmount.Text = "200"
+            frm.btnNotes.PerformClick()
+            frm.btnsave.PerformClick()
+            frm.btnupdate.PerformClick()
+            frm.btnsave.PerformClick()
+            Assert.Equal("paid by hand", objMain.GetReceivableCheques(1).Rows(1)("Notes"))
         End Using
     End Sub
 
