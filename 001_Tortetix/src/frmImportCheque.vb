@@ -42,11 +42,17 @@ Public Class frmImportCheque
                 End If
             End If
             For Each row As DataGridViewRow In DGVSales.Rows
+                If objTools.GetBankByName(CountryValue, row.Cells(2).Value, lan).Rows.Count = 0 Then
+                    MsgBox("اسم البنك غير صحيح في السطر " & row.Cells(0).Value)
+                    Exit Sub
+                End If
+            Next
+
+            For Each row As DataGridViewRow In DGVSales.Rows
                 objbank = New DataTable
                 ' The bank is looked up by the name text in column 2, using the same language
-                ' column that filled it. A name with no match leaves Rows(0) missing, which throws
-                ' into the catch. Cheques from earlier rows are already inserted by then, and the
-                ' form stays open.
+                ' column that filled it. Every name was checked before this loop, so no row is
+                ' inserted when one of them does not match.
                 objbank = objTools.GetBankByName(CountryValue, row.Cells(2).Value, lan)
                 index = objbank.Rows(0)("id")
                 Dim IsDetailCheck As Boolean = False
@@ -121,6 +127,7 @@ Public Class frmImportCheque
 
                 If dialog.ShowDialog = DialogResult.OK Then
                     txtFilePath.Text = dialog.FileName
+                    btnOk.Enabled = False
                     DGVSales.Rows.Clear()
                     Dim lan As String
                     If language = "ar-JO" Then
@@ -209,10 +216,13 @@ Public Class frmImportCheque
                         FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
-                        ' Only the free-license row-limit error gets a message. Any other load
-                        ' error is dropped, and the grid keeps the rows added before it.
+                        ' Only the free-license row-limit error gets its own message. Any other
+                        ' load error clears the grid and shows the error.
                         If ex.Message.ToLower.Contains("free version is limited to 150 rows and 5 sheets") Then
                             MsgBox(" الحد الأقصى لعدد الأسطر المستورده هو 150")
+                        Else
+                            DGVSales.Rows.Clear()
+                            MsgBox("تعذر تحميل ملف الإكسل" & vbCrLf & ex.Message)
                         End If
 
                     End Try
