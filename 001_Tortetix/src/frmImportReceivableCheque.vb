@@ -29,10 +29,17 @@ Public Class frmImportReceivableCheque
             End If
             Dim iNewId As Integer
             For Each row As DataGridViewRow In DGVSales.Rows
+                If objTools.GetBankByName(CountryValue, row.Cells(2).Value, colname).Rows.Count = 0 Then
+                    MsgBox("اسم البنك غير صحيح في السطر " & row.Cells(0).Value)
+                    Exit Sub
+                End If
+            Next
+
+            For Each row As DataGridViewRow In DGVSales.Rows
                 Dim dtbankid As New DataTable
                 ' The bank id comes from the name shown in column 2, not from the code in the
-                ' sheet. If no bank matches, Rows(0) throws and the catch only logs, so rows
-                ' inserted earlier in this loop stay saved and the form stays open.
+                ' sheet. Every name was checked before this loop, so no row is inserted when one
+                ' of them does not match.
                 dtbankid = objTools.GetBankByName(CountryValue, row.Cells(2).Value, colname)
                 Dim bankid As Integer = dtbankid.Rows(0)("id")
                 Dim bPayname = False
@@ -94,6 +101,7 @@ Public Class frmImportReceivableCheque
                 openFD.RestoreDirectory = False
                 If openFD.ShowDialog() = DialogResult.OK Then
                     txtFilePath.Text = openFD.FileName
+                    btnOk.Enabled = False
                     DGVSales.Rows.Clear()
                     Dim colname As String
                     If language = "ar-JO" Then
@@ -198,10 +206,13 @@ Public Class frmImportReceivableCheque
                         DGVSales.Refresh()
 
                     Catch ex As Exception
-                        ' This matches on the library's message text. Any other load error is
-                        ' dropped without a message, and rows already added stay in the grid.
+                        ' This matches on the library's message text. Any other load error
+                        ' clears the grid and shows the error.
                         If ex.Message.ToLower.Contains("free version is limited to 150 rows and 5 sheets") Then
                             MsgBox(" الحد الأقصى لعدد الأسطر المستورده هو 150")
+                        Else
+                            DGVSales.Rows.Clear()
+                            MsgBox("تعذر تحميل ملف الإكسل" & vbCrLf & ex.Message)
                         End If
                     End Try
                     ' Validate is enabled only when at least one row was loaded. btnOk depends on
