@@ -37,6 +37,13 @@ Public Class frmImportReceivableCheque1
                 strLangname = "fr_name"
             End If
             Dim n As Integer = 0
+            For Each rw As DataGridViewRow In DGVSales.Rows
+                If objTools.GetBankByName(CountryValue, rw.Cells(2).Value, strLangname).Rows.Count = 0 Then
+                    MsgBox("اسم البنك غير صحيح في السطر " & rw.Cells(0).Value)
+                    Exit Sub
+                End If
+            Next
+
             ' Grid columns used here: 1 cheque number, 2 bank name, 3 amount, 4 date, 5 name, 6
             ' description, 7 type, 8 statement, 9 place, 10 signature, 11 book number, 12 client
             ' name.
@@ -44,9 +51,8 @@ Public Class frmImportReceivableCheque1
                 Dim dt As New DataTable()
                 dt = objTools.GetBankByName(CountryValue, rw.Cells(2).Value, strLangname)
 
-                ' The grid holds the bank name, so it is turned back into an id. If the lookup
-                ' returns no row, this line throws. The loop stops there, rows already inserted
-                ' stay saved, and no success message is shown.
+                ' The grid holds the bank name, so it is turned back into an id. Every name was
+                ' checked before this loop, so no row is inserted when one of them does not match.
                 Dim bankname As Integer = dt.Rows(0)("id")
 
                 Dim chqsaless As Boolean = False
@@ -107,6 +113,7 @@ Public Class frmImportReceivableCheque1
 
                 If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtFilePath.Text = fd.FileName
+                    btnOk.Enabled = False
                     ' Loading a new file replaces any rows already in the grid.
                     DGVSales.Rows.Clear()
                     Dim strLangname As String
@@ -215,10 +222,13 @@ Public Class frmImportReceivableCheque1
                         FitRowHeights(DGVSales)
                         DGVSales.Refresh()
                     Catch ex As Exception
-                        ' Only the free-licence row limit gets a message. Any other load error is
-                        ' dropped, and the rows read so far stay in the grid.
+                        ' Only the free-licence row limit gets its own message. Any other load
+                        ' error clears the grid and shows the error.
                         If ex.Message.ToLower().Contains("free version is limited to 150 rows and 5 sheets") Then
                             MsgBox(" الحد الأقصى لعدد الأسطر المستورده هو 150")
+                        Else
+                            DGVSales.Rows.Clear()
+                            MsgBox("تعذر تحميل ملف الإكسل" & vbCrLf & ex.Message)
                         End If
                     End Try
                     ' Validation is offered only when at least one row was loaded.
