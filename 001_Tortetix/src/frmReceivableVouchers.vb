@@ -150,7 +150,6 @@ Public Class frmReceivableVouchers
             ' Currencies must be bound before FillReceivableVouchers, because FillData and Clear
             ' set cmbCurrency.SelectedValue.
             FillCurrencyRec()
-            FillReceivableVouchers()
 
             cmbkeeping.ValueMember = "id"
             If language = "ar-JO" Then
@@ -166,6 +165,7 @@ Public Class frmReceivableVouchers
             If cmbkeeping.Items.Count > 0 Then
                 cmbkeeping.SelectedIndex = 0
             End If
+            FillReceivableVouchers()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
@@ -385,8 +385,7 @@ Public Class frmReceivableVouchers
     End Sub
 
     ''' <summary>
-    ''' True locks the fields (read-only or disabled) and False unlocks them. The grid's ReadOnly is
-    ''' set only when locking.
+    ''' True locks the fields (read-only or disabled) and False unlocks them, the grid included.
     ''' </summary>
     Protected Overridable Sub EnableDisableControl(ByVal bEnable As Boolean)
 
@@ -416,7 +415,7 @@ Public Class frmReceivableVouchers
 
 
         Else
-
+            DGVPayVoucher.ReadOnly = False
         End If
 
     End Sub
@@ -537,9 +536,7 @@ Public Class frmReceivableVouchers
                 ElseIf language = "en-GB" Then
                     s = ZALRETRAEnglish(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
                 Else
-                    ' The French path parses with en-US, so "." is the decimal separator there
-                    ' whatever the current culture.
-                    s = ZALRETRAFrance(Double.Parse(sValue, New CultureInfo("en-US")), CInt(cmbCurrency.SelectedValue), False, True)
+                    s = ZALRETRAFrance(CDbl(sValue), CInt(cmbCurrency.SelectedValue), False, True)
                 End If
 
                 lblTafaqet.Text = s
