@@ -174,7 +174,9 @@ Public Class frmHeader
         Try
             FillControl()
         Catch ex As Exception
-            ' A load failure is only logged. The form still opens with its designer defaults.
+            ' A load failure is logged, and Save is disabled if the stored row could not be read.
+            ' The form still opens with its designer defaults.
+            If badd Then btnSave.Enabled = False
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
 
         End Try
