@@ -167,6 +167,7 @@ Public Class frmHeaderReceipt
         Try
             FillControl()
         Catch ex As Exception
+            If badd Then btnSave.Enabled = False
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
