@@ -77,6 +77,7 @@ Public Class frmCompanyLogo
         Try
             Call FillControl()
         Catch ex As Exception
+            If badd Then btnSave.Enabled = False
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
         End Try
     End Sub
