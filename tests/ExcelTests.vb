@@ -213,6 +213,39 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
+    Public Sub ABankNameEditedAfterValidationSavesNoRow()
+        Dim dir As String = Start()
+        Dim file As String = Sheet(dir,
+            {700501, "البنك العربي", 100, New Date(2026, 10, 5), "عمر حسن", "دفعة", Nothing, Nothing, 1},
+            {700502, "البنك العربي", 200, New Date(2026, 10, 6), "عمر حسن", "دفعة", Nothing, Nothing, 1})
+        Dim frm As New frmImportPayableChq
+        frm.Show()
+        Using New Answers(FileIs(file), Validated())
+            frm.btnBrowse.PerformClick()
+            frm.btnValidate.PerformClick()
+            frm.DGVSales.Rows(1).Cells(2).Value = "بنك غير موجود"
+            frm.btnOk.PerformClick()
+        End Using
+        frm.Close()
+        Assert.Equal(0, objMain.GetDataTable("select id from PayableCheques").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ASheetWithoutCustodyStillImports()
+        Dim dir As String = Start()
+        Dim file As String = Sheet(dir, {700601, "البنك العربي", 100, New Date(2026, 10, 5), "عمر حسن", "دفعة"})
+        Dim frm As New frmImportPayableChq
+        frm.Show()
+        Using New Answers(FileIs(file), Validated(), Closes(Of frmMessage)())
+            frm.btnBrowse.PerformClick()
+            frm.btnValidate.PerformClick()
+            frm.btnOk.PerformClick()
+        End Using
+        frm.Close()
+        Assert.Equal(1, objMain.GetDataTable("select id from PayableCheques").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub PayeesClientsAndCostCentresComeInAsTheirCallersReadThem()
         Dim dir As String = Start()
         Using New Answers(Browses(), FileIs(Sheet(dir, {"شركة الفجر", "P-11"}, {"مؤسسة الرواد", 12})), Imported())
