@@ -5,9 +5,9 @@
 Public Class OldReceiptTests
 
     ''' <summary>Saves a pending cheque of the old family in book 1 and returns its id.</summary>
-    Private Function SaveCheque(chqNo As String, client As String, amount As String, Optional chqDate As Integer = 20260110, Optional voucherId As Integer = 0, Optional notes As String = "") As Integer
+    Private Function SaveCheque(chqNo As String, client As String, amount As String, Optional chqDate As Integer = 20260110, Optional voucherId As Integer = 0, Optional notes As String = "", Optional keeping As Integer = 1) As Integer
         Dim id As Integer
-        objMain.insertPayableCheque(objMain.GetNextPayableChequesNo(1), "1", "البنك العربي", chqNo, "0", notes, chqDate, client, amount, "1", "دفعة", 20260101, False, "", 1, "في الصندوق", 1, id, voucherId)
+        objMain.insertPayableCheque(objMain.GetNextPayableChequesNo(1), "1", "البنك العربي", chqNo, "0", notes, chqDate, client, amount, "1", "دفعة", 20260101, False, "", keeping, "في الصندوق", 1, id, voucherId)
         Return id
     End Function
 
@@ -141,6 +141,20 @@ Public Class OldReceiptTests
         Assert.Equal("2026/02/10", dt.Rows(0)("CheqDate").ToString)
         Assert.Contains("خمسمائة", ZALRETRA(500.0, 1, False, False))
         Assert.Equal(2, objMain.GetNextReceiptVoucherNo(1))
+    End Sub
+
+    <Fact>
+    Public Sub AVoucherShowsItsChequesKeepingPlace()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        objMain.AddChqKeeping("لدى البنك", "At the bank", "À la banque")
+        Dim vid As Integer
+        objMain.insertReceiptVouchers(1, 20260110, 1, "أحمد", 1, "500", "1", 1, "فاتورة 15", 1, 1, vid, "", "-1", "")
+        SaveCheque("5001", "أحمد", "500", 20260210, vid, 2)
+        Dim f As New frmReceiptVouchers
+        f.Show()
+        Assert.Equal(2, CInt(f.cmbkeeping.SelectedValue))
+        f.Close()
     End Sub
 
     <Fact>

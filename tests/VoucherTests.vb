@@ -33,6 +33,21 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub TheReceiptVoucherFormShowsItsChequesKeepingPlace()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        objMain.AddChqKeeping("لدى البنك", "At the bank", "À la banque")
+        Dim iVoucherID As Integer
+        objMain.insertReceivableVouchers(1, 20260110, 1, "", 1, 200, "1", 1, "Rent", 1, 1, iVoucherID, "", "-1", "", "Khalid Omar", 2)
+        Dim id As Long
+        objMain.insertReceivableCheque("1", 20260210, "", "", "200", "1", "Rent", "", "", 20260110, "", 0, False, "7001", "", "البنك العربي", 1, objMain.GetNextReceivableChequesNo(1), 20260110, 0, id, 2, "", "Khalid Omar", iVoucherID)
+        Dim f As New frmReceivableVouchers
+        f.Show()
+        Assert.Equal(2, CInt(f.cmbkeeping.SelectedValue))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PaymentVoucherSettingsKeepAddMrAndPhraseAndAFontThePrinterCanRead()
         FreshDatabase()
         Dim sFont As String = ConvertFont.ConvertToInvariantString(New System.Drawing.Font("Arial", 14))
