@@ -315,6 +315,9 @@ Public Class frmPayPrinter
                 Dim titleRect As New RectangleF(New PointF(headerOffsetY, titleOffsetY + titleLeft), size)
                 Dim bx As Brush = Brushes.Black
                 g.DrawString(sPayCheqTable, titleFont, bx, titleRect, sf1)
+                stringFormat.Dispose()
+                sf1.Dispose()
+                sf2.Dispose()
 
                 ' Header cells take their visibility and height from the row about to be printed.
                 row = DGVPayCheq.Rows(mRow)
@@ -390,11 +393,13 @@ Public Class frmPayPrinter
                     If mRow <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
+                        sf.Dispose()
                         Return
                     End If
                 End If
 
             Next
+            sf.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
@@ -447,6 +452,9 @@ Public Class frmPayPrinter
                 Dim titleRect As New RectangleF(New PointF(headerOffsetY, titleOffsetY + titleLeft), size)
                 Dim bx As Brush = Brushes.Black
                 g.DrawString(sPayCheqTable, titleFont, bx, titleRect, sf1)
+                stringFormat.Dispose()
+                sf1.Dispose()
+                sf2.Dispose()
 
                 row = DGVPayCheq.Rows(mRow)
 
@@ -473,6 +481,7 @@ Public Class frmPayPrinter
                 top += height
             End If
 
+            font.Dispose()
             newpage = False
 
             For i As Integer = mRow To DGVPayCheq.RowCount - 1
@@ -518,11 +527,13 @@ Public Class frmPayPrinter
                     If mRow <= DGVPayCheq.RowCount - 1 AndAlso Not DGVPayCheq.Rows(mRow).IsNewRow Then
                         e.HasMorePages = True
                         newpage = True
+                        sf.Dispose()
                         Return
                     End If
                 End If
 
             Next
+            sf.Dispose()
 
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
