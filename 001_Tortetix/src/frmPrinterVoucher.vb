@@ -303,6 +303,7 @@ Public Class frmPrinterVoucher
             Dim pen As New Pen(Color.Black, 2.0F)
 
             e.Graphics.DrawLine(pen, leftMargin, bottomMargin - 20, rightMargin, bottomMargin - 20)
+            pen.Dispose()
         End If
         ' The company line goes at a fixed place near the bottom margin, not after the footer.
         If CompanyInfo <> "" Then
@@ -519,66 +520,72 @@ Public Class frmPrinterVoucher
     ''' </summary>
     Private Sub SetData(ByVal g As Graphics, ByVal VocherName As String, iSpaceHeader As Integer)
         Dim fpr As New StringFormat
+        Dim fTitle As New Font("Arial", 25, FontStyle.Underline)
+        Dim f14 As New Font("Arial", 14)
+        Dim f17 As New Font("Arial", 17)
+        Dim f18 As New Font("Arial", 18)
+        Dim f19 As New Font("Arial", 19)
+        Dim f19B As New Font("Arial", 19, FontStyle.Bold)
         Try
             CurrentY = CurrentY + iSpaceHeader
             CurrentX = leftMargin
             ' Centres the title: with width 727 and a 201-wide title, 50 + 263 = 313.
-            Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25, FontStyle.Underline)).Width)) / 2
-            g.DrawString(VocherName, New Font("Arial", 25, FontStyle.Underline), BlackBrush, iPos, CurrentY)
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 25, FontStyle.Underline).GetHeight(g)) + 20
+            Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, fTitle).Width)) / 2
+            g.DrawString(VocherName, fTitle, BlackBrush, iPos, CurrentY)
+            CurrentY = CurrentY + Convert.ToInt32(fTitle.GetHeight(g)) + 20
             Dim iNo As String = "رقم السند  " & iVochNo
-            Dim xpos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(iNo, New Font("Arial", 18)).Width))
+            Dim xpos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(iNo, f18).Width))
             ' The number is drawn right-to-left, so it sits at the right end of rect. The date
             ' goes into the same rect with near alignment, which puts both on one line at opposite
             ' ends.
             Dim stringFormat As New StringFormat(StringFormatFlags.DirectionRightToLeft)
-            Dim rect As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)))
-            g.DrawString(iNo, New Font("Arial", 18), BlackBrush, rect, stringFormat)
+            Dim rect As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString(iNo, f18, BlackBrush, rect, stringFormat)
 
             fpr.Alignment = StringAlignment.Near
             fpr.LineAlignment = StringAlignment.Near
 
-            g.DrawString(" تاريخ السند " & dVochDate, New Font("Arial", 18), BlackBrush, rect, fpr)
-            CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)) + 20
+            g.DrawString(" تاريخ السند " & dVochDate, f18, BlackBrush, rect, fpr)
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
             ' On continuation pages only the title, voucher number and date are repeated; payment
             ' type, payee, amount and description stay on the first page.
             If newpage = False Then
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Center
                 fpr.LineAlignment = StringAlignment.Center
-                g.DrawString(Paytype, New Font("Arial", 14), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)) + 35
+                g.DrawString(Paytype, f14, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 35
 
 
                 ' The rect is sized for 19 pt while the text is 17 pt; Far line alignment places
                 ' it at the bottom of that space.
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 19)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Far
                 fpr.LineAlignment = StringAlignment.Far
-                g.DrawString(sPayee, New Font("Arial", 17), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)) + 20
+                g.DrawString(sPayee, f17, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 20
 
                 If Not String.IsNullOrEmpty(LegalDocument) Then
-                    rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 19)).GetHeight(g)))
+                    rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19.GetHeight(g)))
                     fpr.Alignment = StringAlignment.Far
                     fpr.LineAlignment = StringAlignment.Far
-                    g.DrawString(LegalDocument, New Font("Arial", 17), BlackBrush, rect, fpr)
-                    CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)) + 20
+                    g.DrawString(LegalDocument, f17, BlackBrush, rect, fpr)
+                    CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 20
                 End If
 
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19B.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Center
                 fpr.LineAlignment = StringAlignment.Center
-                g.DrawString(sAmount, New Font("Arial", 19, FontStyle.Bold), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)) + 20
+                g.DrawString(sAmount, f19B, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
 
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f17.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Center
                 fpr.LineAlignment = StringAlignment.Center
-                g.DrawString(Tafaqet, New Font("Arial", 17), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)) + 35
+                g.DrawString(Tafaqet, f17, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 35
 
-                Dim fontiteminv = New Font("Arial", 17)
+                Dim fontiteminv = f17
                 Dim stringItemFormat As New StringFormat(StringFormatFlags.DirectionRightToLeft)
                 stringFormat.Alignment = StringAlignment.Near
                 stringFormat.LineAlignment = StringAlignment.Near
@@ -593,6 +600,13 @@ Public Class frmPrinterVoucher
 
         Catch ex As Exception
             Throw ex
+        Finally
+            fTitle.Dispose()
+            f14.Dispose()
+            f17.Dispose()
+            f18.Dispose()
+            f19.Dispose()
+            f19B.Dispose()
         End Try
     End Sub
 
@@ -602,68 +616,76 @@ Public Class frmPrinterVoucher
     ''' </summary>
     Private Sub SetDataEN(ByVal g As Graphics, ByVal VocherName As String, iSpaceHeader As Integer)
         Dim fpr As New StringFormat
+        Dim fTitle As New Font("Arial", 25, FontStyle.Underline)
+        Dim f14 As New Font("Arial", 14)
+        Dim f17 As New Font("Arial", 17)
+        Dim f17B As New Font("Arial", 17, FontStyle.Bold)
+        Dim f18 As New Font("Arial", 18)
+        Dim f18B As New Font("Arial", 18, FontStyle.Bold)
+        Dim f19B As New Font("Arial", 19, FontStyle.Bold)
+        Dim f20 As New Font("Arial", 20)
         Try
             CurrentY = CurrentY + iSpaceHeader
             CurrentX = leftMargin
-            Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, New Font("Arial", 25, FontStyle.Underline)).Width)) / 2
-            g.DrawString(VocherName, New Font("Arial", 25, FontStyle.Underline), BlackBrush, iPos, CurrentY)
-            CurrentY = CurrentY + Convert.ToInt32(New Font("Arial", 25, FontStyle.Underline).GetHeight(g)) + 20
+            Dim iPos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(VocherName, fTitle).Width)) / 2
+            g.DrawString(VocherName, fTitle, BlackBrush, iPos, CurrentY)
+            CurrentY = CurrentY + Convert.ToInt32(fTitle.GetHeight(g)) + 20
             Dim iNo As String = "Voucher No " & iVochNo
-            Dim xpos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(iNo, New Font("Arial", 18)).Width))
+            Dim xpos As Integer = CurrentX + (InvoiceWidth - Convert.ToInt32(g.MeasureString(iNo, f18).Width))
             fpr.Alignment = StringAlignment.Far
             fpr.LineAlignment = StringAlignment.Far
-            Dim rect As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)))
-            g.DrawString(iNo, New Font("Arial", 18), BlackBrush, rect, fpr)
+            Dim rect As New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString(iNo, f18, BlackBrush, rect, fpr)
 
-            CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)) + 20
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
             fpr.Alignment = StringAlignment.Far
             fpr.LineAlignment = StringAlignment.Far
-            rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)))
-            g.DrawString("Voucher Date " & dVochDate, New Font("Arial", 18), BlackBrush, rect, fpr)
-            CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 18)).GetHeight(g)) + 20
+            rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18.GetHeight(g)))
+            g.DrawString("Voucher Date " & dVochDate, f18, BlackBrush, rect, fpr)
+            CurrentY = CurrentY + Convert.ToInt32(f18.GetHeight(g)) + 20
 
             If newpage = False Then
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 18, FontStyle.Bold)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f18B.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Near
                 fpr.LineAlignment = StringAlignment.Near
-                g.DrawString("Payment Method: ", New Font("Arial", 18, FontStyle.Bold), BlackBrush, rect, fpr)
+                g.DrawString("Payment Method: ", f18B, BlackBrush, rect, fpr)
                 ' The 14 pt value is moved down 3 units next to the 18 pt bold caption.
-                g.DrawString(Paytype, New Font("Arial", 14), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Payment Method: ", New Font("Arial", 18, FontStyle.Bold)).Width), CurrentY + 3)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 18, FontStyle.Bold)).GetHeight(g)) + 35
+                g.DrawString(Paytype, f14, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Payment Method: ", f18B).Width), CurrentY + 3)
+                CurrentY = CurrentY + Convert.ToInt32(f18B.GetHeight(g)) + 35
 
 
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 20)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f20.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Near
                 fpr.LineAlignment = StringAlignment.Near
                 ' sPayee2 supplies the caption text here, and sPayee is the value.
-                g.DrawString(sPayee2 & ": ", New Font("Arial", 17, FontStyle.Bold), BlackBrush, rect, fpr)
-                g.DrawString(sPayee, New Font("Arial", 17), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString(sPayee2 & ": ", New Font("Arial", 17, FontStyle.Bold)).Width), CurrentY)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)) + 20
+                g.DrawString(sPayee2 & ": ", f17B, BlackBrush, rect, fpr)
+                g.DrawString(sPayee, f17, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString(sPayee2 & ": ", f17B).Width), CurrentY)
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
 
                 If Not String.IsNullOrEmpty(LegalDocument) Then
-                    rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 20)).GetHeight(g)))
+                    rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f20.GetHeight(g)))
                     fpr.Alignment = StringAlignment.Near
                     fpr.LineAlignment = StringAlignment.Near
-                    g.DrawString("Pay To: ", New Font("Arial", 17, FontStyle.Bold), BlackBrush, rect, fpr)
-                    g.DrawString(LegalDocument, New Font("Arial", 17), BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Pay To: ", New Font("Arial", 17, FontStyle.Bold)).Width), CurrentY)
-                    CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)) + 20
+                    g.DrawString("Pay To: ", f17B, BlackBrush, rect, fpr)
+                    g.DrawString(LegalDocument, f17, BlackBrush, CurrentX + Convert.ToInt32(g.MeasureString("Pay To: ", f17B).Width), CurrentY)
+                    CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
                 End If
 
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f19B.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Center
                 fpr.LineAlignment = StringAlignment.Center
-                g.DrawString(sAmount, New Font("Arial", 19, FontStyle.Bold), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 19, FontStyle.Bold)).GetHeight(g)) + 20
+                g.DrawString(sAmount, f19B, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f19B.GetHeight(g)) + 20
 
-                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)))
+                rect = New Rectangle(CurrentX, CurrentY, InvoiceWidth, Convert.ToInt32(f17.GetHeight(g)))
                 fpr.Alignment = StringAlignment.Center
                 fpr.LineAlignment = StringAlignment.Center
-                g.DrawString(Tafaqet, New Font("Arial", 17), BlackBrush, rect, fpr)
-                CurrentY = CurrentY + Convert.ToInt32((New Font("Arial", 17)).GetHeight(g)) + 35
+                g.DrawString(Tafaqet, f17, BlackBrush, rect, fpr)
+                CurrentY = CurrentY + Convert.ToInt32(f17.GetHeight(g)) + 35
 
                 Dim labelText As String = "Purpose of: "
-                Dim labelFont As New Font("Arial", 17, FontStyle.Bold)
-                Dim dataFont As New Font("Arial", 17)
+                Dim labelFont As Font = f17B
+                Dim dataFont As Font = f17
 
                 ' Calculate the width of the label
                 Dim labelWidth As Single = g.MeasureString(labelText, labelFont).Width
@@ -700,6 +722,15 @@ Public Class frmPrinterVoucher
 
         Catch ex As Exception
             Throw ex
+        Finally
+            fTitle.Dispose()
+            f14.Dispose()
+            f17.Dispose()
+            f17B.Dispose()
+            f18.Dispose()
+            f18B.Dispose()
+            f19B.Dispose()
+            f20.Dispose()
         End Try
     End Sub
 
