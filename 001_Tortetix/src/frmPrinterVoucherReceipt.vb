@@ -777,6 +777,12 @@ Public Class frmPrinterVoucherReceipt
             row = DGVPayCheq.Rows(mRow)
             left = Convert.ToInt32(CurrentX + (InvoiceWidth - iwidth) / 2)
 
+            If newpage = False AndAlso top + 2 * row.Height + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                newpage = True
+                Return
+            End If
+
 
             ' Columns are laid out from the last to the first, so in the Arabic layout the first
             ' column ends up at the right edge.
@@ -910,6 +916,12 @@ Public Class frmPrinterVoucherReceipt
 
             row = DGVPayCheq.Rows(mRow)
             left = Convert.ToInt32(CurrentX + (InvoiceWidth - iwidth) / 2)
+
+            If newpage = False AndAlso top + 2 * row.Height + CentimeterToPixel(1) > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                newpage = True
+                Return
+            End If
 
 
             For x As Integer = 0 To row.Cells.Count - 1
