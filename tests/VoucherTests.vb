@@ -102,6 +102,37 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub APaymentVoucherWithALongDescriptionPrintsItsChequeOnASecondPage()
+        FreshDatabase()
+        language = "ar-JO"
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 4}
+        grid.Rows.Add("5001", "البنك العربي", "20260201", "150")
+        Dim p As New frmPrinterVoucher
+        p.DGVPayCheq = grid
+        p.Desc = String.Join(" ", Enumerable.Repeat("وصف", 900))
+        Dim preview As New System.Drawing.Printing.PreviewPrintController
+        p.PrintDocument1.PrintController = preview
+        p.PrintDocument1.Print()
+        Assert.Equal(2, preview.GetPreviewPageInfo().Length)
+    End Sub
+
+    <Fact>
+    Public Sub AReceiptVoucherWithATallHeaderPrintsItsChequeOnASecondPage()
+        FreshDatabase()
+        language = "ar-JO"
+        objMain.UpdateReceiptVoucherSettings("سند قبض", 0, "", "", "100", "0")
+        objMain.AddReceiptVoucherHeader("شركة", "عمان", "الأردن", "هاتف", "Arial,48pt", "Arial,48pt", "Arial,48pt", "Arial,48pt", 2, 2, 2, 2, 2, "")
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 4}
+        grid.Rows.Add("7001", "البنك العربي", "20260210", "200")
+        Dim p As New frmPrinterVoucherReceipt
+        p.DGVPayCheq = grid
+        Dim preview As New System.Drawing.Printing.PreviewPrintController
+        p.PrintDocument1.PrintController = preview
+        p.PrintDocument1.Print()
+        Assert.Equal(2, preview.GetPreviewPageInfo().Length)
+    End Sub
+
+    <Fact>
     Public Sub TheAmountIsWrittenInWordsInTheVoucherCurrency()
         Assert.Contains("ثلاثمائة", ZALRETRA(300, 1, False, True))
         Assert.Contains("Three Hundred", ZALRETRAEnglish(300, 1, False, True), StringComparison.OrdinalIgnoreCase)
