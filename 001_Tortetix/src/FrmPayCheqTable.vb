@@ -224,12 +224,12 @@ Public Class frmPayCheqTable
             ' Rows(0) needs the font table to have at least one row; otherwise the exception is
             ' logged and no dialog opens.
             Dim sScreenAll As String = dtFont.Rows(0).Item("screenFont")
-            If sScreenAll.Contains(",") Then
+            If sScreenAll.Contains(";") Then
                 ' Two stored formats are handled, "name,size" and "name;size", each with an
                 ' optional pt suffix. For example, "Arial, 14.25pt" becomes "Arial" and 14.25.
-                sScreenFont = sScreenAll.Split(",")
-            Else
                 sScreenFont = sScreenAll.Split(";")
+            Else
+                sScreenFont = sScreenAll.Split(",")
             End If
             Try
                 FontDialogScreen.Font = New Font(sScreenFont(0), CSng(sScreenFont(1).Replace("pt", "")))
