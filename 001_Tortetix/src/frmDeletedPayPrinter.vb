@@ -81,10 +81,10 @@ Public Class frmDeletedPayPrinter
             ' screenFont holds a family and a size split by "," or ";". For example "Arial, 12pt"
             ' gives " 12pt", then " 12", then 12.
             Dim sOrgOptions As String = dtFontColorOptions.Rows(0)("screenFont")
-            If sOrgOptions.Contains(",") Then
-                sOptions = sOrgOptions.Split(",")
-            Else
+            If sOrgOptions.Contains(";") Then
                 sOptions = sOrgOptions.Split(";")
+            Else
+                sOptions = sOrgOptions.Split(",")
             End If
 
             Try
