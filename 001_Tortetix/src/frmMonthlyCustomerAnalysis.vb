@@ -282,10 +282,10 @@ Public Class frmMonthlyCustomerAnalysis
             ' Needs at least one row from GetPayCheqTableFont. If there is none, the exception is
             ' only logged and no dialog opens.
             Dim sFonnt As String = dtFont.Rows(0)("screenFont")
-            If sFonnt.Contains(",") Then
-                fontt = sFonnt.Split(",")
-            Else
+            If sFonnt.Contains(";") Then
                 fontt = sFonnt.Split(";")
+            Else
+                fontt = sFonnt.Split(",")
             End If
             Try
                 ' The stored font is read as name then size, separated by "," or ";", with "pt"
