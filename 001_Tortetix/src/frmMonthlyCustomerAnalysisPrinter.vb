@@ -90,10 +90,10 @@ Public Class frmMonthlyCustomerAnalysisPrinter
             ' "pt". If both this and the converter fallback fail, font14 keeps its previous value.
             Dim sFont As String = dtFontColorOptions.Rows(0)("screenFont")
             Dim Font() As String
-            If sFont.Contains(",") Then
-                Font = sFont.Split(",")
-            Else
+            If sFont.Contains(";") Then
                 Font = sFont.Split(";")
+            Else
+                Font = sFont.Split(",")
             End If
             Try
                 font14 = New Font(Font(0), CType(Font(1).Replace("pt", ""), Single))
