@@ -267,10 +267,10 @@ Public Class frmMonthlyCustomerAnalysisReceivable
             ' 14.25". CSng parses the number with the thread culture set in New.
             Dim FontScreen As String = dt1.Rows(0)("screenFont")
 
-            If FontScreen.Contains(",") Then
-                FontArr = FontScreen.Split(",")
-            Else
+            If FontScreen.Contains(";") Then
                 FontArr = FontScreen.Split(";")
+            Else
+                FontArr = FontScreen.Split(",")
             End If
             Try
                 FontDialogScreen.Font = New Font(FontArr(0), CSng(FontArr(1).Replace("pt", "")))
