@@ -19,10 +19,10 @@ Public Class frmPayCheqDeletedTable
             Dim dtFont As DataTable = objMain.GetPayCheqTableFont()
             Dim arr() As String
             Dim sfont As String = dtFont.Rows(0)("screenFont")
-            If sfont.Contains(",") Then
-                arr = sfont.Split(",")
-            Else
+            If sfont.Contains(";") Then
                 arr = sfont.Split(";")
+            Else
+                arr = sfont.Split(",")
             End If
             Try
                 FontDialogScreen.Font = New Font(arr(0), CSng(arr(1).Replace("pt", "")))
