@@ -97,10 +97,10 @@ Public Class frmPayPrinter
             ' point font.
             Dim s As String = dtFontColorOptions.Rows(0)("screenFont")
             Dim words As String()
-            If s.Contains(",") Then
-                words = s.Split(","c)
-            Else
+            If s.Contains(";") Then
                 words = s.Split(";"c)
+            Else
+                words = s.Split(","c)
             End If
 
             Try
