@@ -124,10 +124,10 @@ Public Class frmReceivableCheqDeletedTable
             ' The saved font is read as "name,size" or "name;size", with an optional "pt" after
             ' the size. For example, "Arial, 14.25pt" gives Arial at 14.25.
             Dim sfont As String = dt.Rows(0)("screenFont")
-            If sfont.Contains(",") Then
-                arr = sfont.Split(",")
-            Else
+            If sfont.Contains(";") Then
                 arr = sfont.Split(";")
+            Else
+                arr = sfont.Split(",")
             End If
             Try
                 FontDialogScreen.Font = New Font(arr(0), CSng(arr(1).Replace("pt", "")))
