@@ -218,10 +218,10 @@ Public Class frmReceivableCheqTable
             dtFont = objMain.GetReceivableCheqTableFont()
             Dim fontStr As String = dtFont.Rows(0)("screenFont")
 
-            If fontStr.Contains(",") Then
-                fontArr = fontStr.Split(",")
-            Else
+            If fontStr.Contains(";") Then
                 fontArr = fontStr.Split(";")
+            Else
+                fontArr = fontStr.Split(",")
             End If
             Try
                 FontDialogScreen.Font = New Font(fontArr(0), CSng(fontArr(1).Replace("pt", "")))
