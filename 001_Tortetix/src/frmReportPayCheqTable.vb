@@ -259,15 +259,15 @@ Public Class frmReportPayCheqTable
 
             Dim aFont As String() = Nothing
             ' Rows(0) needs the font query to return at least one row. The stored text is split on
-            ' a comma if it has one, otherwise on a semicolon. The first part is the font name and
+            ' a semicolon if it has one, otherwise on a comma. The first part is the font name and
             ' the second is the size, with an optional "pt" suffix; for example, "Arial,12pt"
             ' gives Arial at 12 points.
             Dim fontStr As String = CStr(dt.Rows(0)("screenFont"))
 
-            If fontStr.Contains(",") Then
-                aFont = fontStr.Split(","c)
-            Else
+            If fontStr.Contains(";") Then
                 aFont = fontStr.Split(";"c)
+            Else
+                aFont = fontStr.Split(","c)
             End If
             Try
                 ' Text that CSng cannot parse falls through to the fallback below.
