@@ -170,7 +170,7 @@ Public Class frmReportPayableCheqTable
             Dim screenFont As String = result11.Rows(0)("screenFont")
             ' The stored font is "name,size" or "name;size", with an optional "pt" suffix. For
             ' example "Arial, 14.25pt" gives "Arial" and 14.25.
-            If screenFont.Contains(",") Then arScreenFont = screenFont.Split(",") Else arScreenFont = screenFont.Split(";")
+            If screenFont.Contains(";") Then arScreenFont = screenFont.Split(";") Else arScreenFont = screenFont.Split(",")
             Try
                 ' CSng parses with the thread culture set in New, so the decimal separator must
                 ' match that culture; on failure the whole string is parsed by the fallback below.
