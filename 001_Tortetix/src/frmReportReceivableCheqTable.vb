@@ -268,10 +268,10 @@ Public Class frmReportReceivableCheqTable
             ' "pt". For example, "Arial, 14.25pt" gives name "Arial" and size 14.25. If that parse
             ' fails, a whole-string conversion is tried. If both fail, the dialog opens with its
             ' current font.
-            If sfont.Contains(",") Then
-                aryFonts = sfont.Split(New Char() {","c})
-            Else
+            If sfont.Contains(";") Then
                 aryFonts = sfont.Split(New Char() {";"c})
+            Else
+                aryFonts = sfont.Split(New Char() {","c})
             End If
             Try
                 FontDialogScreen.Font = New Font(aryFonts(0), CSng(aryFonts(1).Replace("pt", "")))
