@@ -245,10 +245,10 @@ Public Class frmWeeklyCustomerAnalysis
             ' The stored font looks like "name,size" or "name;size", and the size may end in "pt".
             ' For example, "Arial,14.25pt" gives Arial at 14.25.
             Dim sFont As String = dt.Rows(0).Item("screenFont")
-            If sFont.Contains(",") Then
-                x = sFont.Split(",")
-            Else
+            If sFont.Contains(";") Then
                 x = sFont.Split(";")
+            Else
+                x = sFont.Split(",")
             End If
             Try
                 ' If there is no size part or it cannot be parsed, this throws and the string is
