@@ -263,10 +263,10 @@ Public Class frmWeeklyCustomerAnalysisReceivable
             Dim fnt As String = dt.Rows(0)("screenFont")
             ' The saved font text may be separated by commas or by semicolons. For example,
             ' "Arial, 14.25pt" becomes "Arial" and "14.25" once "pt" is removed.
-            If (fnt.Contains(",")) Then
-                strFontParts = fnt.Split(New Char() {","c})
-            Else
+            If (fnt.Contains(";")) Then
                 strFontParts = fnt.Split(New Char() {";"c})
+            Else
+                strFontParts = fnt.Split(New Char() {","c})
             End If
             Try
                 FontDialogScreen.Font = New Font(strFontParts(0), strFontParts(1).Replace("pt", ""))
