@@ -150,7 +150,7 @@ Public Class OldReceiptTests
         objMain.AddChqKeeping("لدى البنك", "At the bank", "À la banque")
         Dim vid As Integer
         objMain.insertReceiptVouchers(1, 20260110, 1, "أحمد", 1, "500", "1", 1, "فاتورة 15", 1, 1, vid, "", "-1", "")
-        SaveCheque("5001", "أحمد", "500", 20260210, vid, 2)
+        SaveCheque("5001", "أحمد", "500", 20260210, vid, keeping:=2)
         Dim f As New frmReceiptVouchers
         f.Show()
         Assert.Equal(2, CInt(f.cmbkeeping.SelectedValue))
