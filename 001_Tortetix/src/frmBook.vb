@@ -94,6 +94,10 @@ Public Class frmBook
         btnUpdate.Enabled = True
     End Sub
 
+    Private Sub DGVBook_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGVBook.SelectionChanged
+        If DGVBook.CurrentRow IsNot Nothing Then irow = DGVBook.CurrentRow.Index
+    End Sub
+
     Private Sub fillGrid()
         Try
             Dim dt As New DataTable
