@@ -180,6 +180,7 @@ Public Class frmBookPayable
                         objMain.DelReceivableBook(DGVBook.Rows(irow).Cells(0).Value)
                     End If
                     fillGrid()
+                    irow = -1
                 End If
 
             End If
