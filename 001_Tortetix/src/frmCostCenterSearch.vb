@@ -158,15 +158,14 @@ Public Class frmCostCenterSearch
                 End If
 
             Case Else
-                txtSearch.Focus()
-                ' bWrite is set only after arrow keys moved focus to the list. The character then
-                ' missed the text box and is appended by hand; otherwise the text box inserts it
-                ' itself.
-                If bWrite Then
+                ' The character is appended by hand only when focus was elsewhere, since it then
+                ' missed the text box; otherwise the text box inserts it itself.
+                If Not txtSearch.Focused Then
 
 
                     txtSearch.Text = txtSearch.Text & e.KeyChar
                 End If
+                txtSearch.Focus()
                 ' Puts the caret at the end of the text.
                 txtSearch.Select(txtSearch.Text.Length, 1)
 
