@@ -180,12 +180,12 @@ Public Class frmPayableChequeSearch
                     txtSearch.Text = txtSearch.Text.Substring(0, txtSearch.Text.Length - 1)
                 End If
             Case Else
-                txtSearch.Focus()
-                ' bWrite is true only after an arrow key moved focus to the list. Otherwise the
-                ' text box already received the character itself.
-                If bWrite Then
+                ' The key is added here only when focus was elsewhere; otherwise the text box
+                ' receives it itself.
+                If Not txtSearch.Focused Then
                     txtSearch.Text = txtSearch.Text + e.KeyChar
                 End If
+                txtSearch.Focus()
 
                 txtSearch.Select(txtSearch.Text.Length, 1)
                 bWrite = False
