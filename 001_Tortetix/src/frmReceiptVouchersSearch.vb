@@ -254,12 +254,12 @@ Public Class frmReceiptVouchersSearch
                 End If
 
             Case Else
-                txtSearch.Focus()
-                ' bWrite is set only after an arrow key moved focus to the list. The typed
-                ' character then reaches the list, not txtSearch, so it is appended here.
-                If bWrite Then
+                ' Only when focus was elsewhere did the typed character miss txtSearch, so it is
+                ' appended here.
+                If Not txtSearch.Focused Then
                     txtSearch.Text = txtSearch.Text & e.KeyChar
                 End If
+                txtSearch.Focus()
                 txtSearch.Select(txtSearch.Text.Length, 1)
                 bWrite = False
                 index = 0
