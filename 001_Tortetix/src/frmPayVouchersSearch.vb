@@ -201,12 +201,12 @@ Public Class frmPayVouchersSearch
                     txtSearch.Text = txtSearch.Text.Substring(0, txtSearch.Text.Length - 1)
                 End If
             Case Else
-                txtSearch.Focus()
-                ' bWrite is only True after focus moved to the list, where the character would not
+                ' The key is added here only when focus was elsewhere, where the character would not
                 ' reach the text box on its own.
-                If bWrite = True Then
+                If Not txtSearch.Focused Then
                     txtSearch.Text = txtSearch.Text & e.KeyChar
                 End If
+                txtSearch.Focus()
                 txtSearch.Select(txtSearch.Text.Length, 1)
                 bWrite = False
                 ' The list is refilled below, so the remembered row no longer applies.
@@ -230,8 +230,8 @@ Public Class frmPayVouchersSearch
                         lvTaxpayers.Items(index).Selected = True
                     End If
                 End If
-                ' Marks that the next typed character must be appended by the form's KeyPress
-                ' handler.
+                ' Focus is now in the list, so the next typed character is appended by the form's
+                ' KeyPress handler.
                 bWrite = True
         End Select
     End Sub
