@@ -239,6 +239,7 @@ Partial Class FrmCostCenter
         'FrmCostCenter
         '
         resources.ApplyResources(Me, "$this")
+        MyBase.Name = "FrmCostCenter"
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.ControlBox = False

@@ -344,6 +344,7 @@ Partial Class frmPayCheqTable
         Me.Controls.Add(Me.btnClose)
         Me.DoubleBuffered = True
         Me.KeyPreview = True
+        MyBase.Name = "frmPayCheqTable"
         Me.ToolTip1.SetToolTip(Me, resources.GetString("$this.ToolTip"))
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         CType(Me.DGVPayCheq, System.ComponentModel.ISupportInitialize).EndInit()

@@ -239,6 +239,7 @@ Partial Class FrmPayees
         'FrmPayees
         '
         resources.ApplyResources(Me, "$this")
+        MyBase.Name = "FrmPayees"
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.ControlBox = False

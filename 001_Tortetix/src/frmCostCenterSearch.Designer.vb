@@ -128,6 +128,7 @@ Partial Class frmCostCenterSearch
         Me.DoubleBuffered = True
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.KeyPreview = True
+        MyBase.Name = "frmCostCenterSearch"
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
