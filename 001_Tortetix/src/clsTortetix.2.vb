@@ -335,7 +335,7 @@ Partial Public Class clsTortetix
 				sAnd = " and "
 			End If
 
-			If Not String.IsNullOrEmpty(sDateStart) Then
+			If sDateStart > 0 OrElse sDateEnd > 0 Then
 				sWhere &= sAnd & " (CheqDate between " & sDateStart & " and " & sDateEnd & " or (CheqDate=0)) "
 				sAnd = " and "
 			End If
