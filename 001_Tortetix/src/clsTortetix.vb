@@ -391,7 +391,7 @@ Partial Public Class clsTortetix
             Dim sAnd As String = ""
             If Not String.IsNullOrEmpty(sValue) Then
                 If IsNumeric(sValue) Then
-                    sWhere = " ChequeNo=" & sValue
+                    sWhere = " ChequeNo=" & CDbl(sValue).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
 
                 Else
                     sWhere = " ClientName like'%" & Replace(sValue, "'", "''") & "%'"  'ClientName
@@ -427,7 +427,7 @@ Partial Public Class clsTortetix
             Dim sAnd As String = ""
             If Not String.IsNullOrEmpty(sValue) Then
                 If IsNumeric(sValue) Then
-                    sWhere = " ChqNo=" & sValue
+                    sWhere = " ChqNo=" & CDbl(sValue).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
 
                 Else
                     sWhere = " ClientName like'%" & Replace(sValue, "'", "''") & "%'"  'ClientName
@@ -466,7 +466,7 @@ Partial Public Class clsTortetix
             Dim sAnd As String = ""
             If Not String.IsNullOrEmpty(sValue) Then
                 If IsNumeric(sValue) Then
-                    sWhere = " ChequeNo=" & sValue
+                    sWhere = " ChequeNo=" & CDbl(sValue).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
 
                 Else
                     ' Spaces become wildcards, so a multi-word search matches those words in order
@@ -517,7 +517,7 @@ Partial Public Class clsTortetix
             Dim sAnd As String = ""
             If Not String.IsNullOrEmpty(sValue) Then
                 If IsNumeric(sValue) Then
-                    sWhere = " ChequeNo=" & sValue
+                    sWhere = " ChequeNo=" & CDbl(sValue).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
 
                 Else
                     sValue = sValue.Replace(" ", "%")
