@@ -416,7 +416,9 @@ Partial Public Class frmMain
             End If
             For i As Integer = 0 To frmM.TabControl1.TabPages.Count - 1
                 If frmM.TabControl1.TabPages(i).Text = ResCheque.GetString("ReceiptCheqTableDeleted") Then
+                    Dim oldPage As TabPage = frmM.TabControl1.TabPages(i)
                     frmM.TabControl1.TabPages.RemoveAt(i)
+                    oldPage.Dispose()
                     Exit For
                 End If
             Next
