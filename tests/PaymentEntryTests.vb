@@ -321,6 +321,33 @@ Public Class PaymentEntryTests
     End Sub
 
     <Fact>
+    Public Sub PressingDeleteAgainAfterABookIsDeletedDeletesNoOtherBook()
+        objMain.AddBook("Book B")
+        objMain.AddBook("Book C")
+        Using frm As New frmBook
+            frm.Show()
+            GetType(frmBook).GetField("irow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, 1)
+            For i As Integer = 1 To 2
+                ' Delete the book? Yes. Undo the delete? No.
+                answers.Enqueue(DialogResult.Yes) : answers.Enqueue(DialogResult.No)
+                frm.btndel.PerformClick()
+            Next
+        End Using
+        Assert.Equal(2, objMain.GetBook(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ThePayeeSearchClosedFromTheTitleBarReturnsNoPayee()
+        objMain.insertPayee("Omar Haddad", "")
+        Dim name As String = ""
+        ' The timer closes the search with Close, as the title-bar close does.
+        Using s As New frmPayessSearch
+            Assert.Equal(0.0, s.StartForm(name))
+        End Using
+        Assert.Equal("", name)
+    End Sub
+
+    <Fact>
     Public Sub ADeletedChequeLeavesTheBookButIsKept()
         Using frm = EntryFormWithCheque("Al Noor Trading", "300")
             ' Delete the cheque? Yes. Undo the delete? No.

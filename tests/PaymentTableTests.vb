@@ -104,6 +104,14 @@ Public Class PaymentTableTests
     End Sub
 
     <Fact>
+    Public Sub AChequeNumberTypedWithAThousandsCommaIsFound()
+        Start()
+        AddCheque("1000", "Ahmad", "100", "1", Now.Date.AddDays(-1))
+        Assert.Equal(1, objMain.GetChequesPaymentCheque(True, "1,000").Rows.Count)
+        Assert.Equal(1, objMain.GetChequesPaymentDaily("", "1,000", -1).Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub ADeletedChequeIsListedApartAndComesBackWhenRestored()
         Start()
         Dim id As Long = AddCheque("1", "Ahmad", "100", "1", Now.Date.AddDays(1))

@@ -248,6 +248,20 @@ Public Class ReceivableEntryTests
     End Sub
 
     <Fact>
+    Public Sub AReceivedChequeBookReachedWithTheKeyboardIsTheOneDeleted()
+        objMain.AddReceivableBook("Book B")
+        Using frm As New frmBookPayable With {.bReceivable = True}
+            frm.Show()
+            ' The arrow keys move the current cell without a click.
+            frm.DGVBook.CurrentCell = frm.DGVBook.Rows(1).Cells(1)
+            ' Delete the book? Yes. Undo the delete? No.
+            answers.Enqueue(DialogResult.Yes) : answers.Enqueue(DialogResult.No)
+            frm.btndel.PerformClick()
+        End Using
+        Assert.Equal(1, objMain.GetReceivableBook(0).Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub ADeletedReceivedChequeLeavesTheBookButIsKept()
         Using frm = EntryFormWithCheque("Mohammad Ahmad", "300")
             objMain.deleteReceivableCheque(frm.lblid.Text, "admin")
