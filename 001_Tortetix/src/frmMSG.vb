@@ -1,5 +1,5 @@
 ''' <summary>
-''' Asked before activation while a trial still has days left (frmMain.3.vb, used through its default
+''' Asked before activation while a trial still has days left (frmMain.PaymentMenu.vb, used through its default
 ''' instance): OK goes on to FrmActivatePay, Cancel aborts.
 ''' </summary>
 Public Class frmMSG
