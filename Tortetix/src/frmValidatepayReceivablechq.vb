@@ -42,12 +42,6 @@ Public Class frmValidatepayReceivablechq
             Dim bOK As Boolean = False
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = _dg.Rows.Count
-            Dim percentage As Integer = 0
-            If _dg.Rows.Count > 0 Then
-                ' "/" divides as Double and the result is rounded into an Integer, so 3 rows give
-                ' 33 per row.
-                percentage = 100 / _dg.Rows.Count
-            End If
             Dim index As Integer = 0
             lblResult.Text = String.Empty
             lblStatus.Text = String.Empty

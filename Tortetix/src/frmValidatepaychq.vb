@@ -50,11 +50,6 @@ Public Class frmValidatepaychq
             Dim flag As Boolean = False
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = _dg.Rows.Count
-            Dim furtherProgress As Integer = 0
-            If _dg.Rows.Count > 0 Then
-                ' One step per row, matching the Maximum of the row count.
-                furtherProgress = 1
-            End If
 
             Dim iRows As Integer = 0
             lblResult.Text = String.Empty
@@ -149,7 +144,7 @@ Public Class frmValidatepaychq
                     End If
                     ' The bar and the count of correct rows advance only after a row passes every
                     ' check.
-                    Me.ProgressBar1.Increment(furtherProgress)
+                    Me.ProgressBar1.Increment(1)
                     iRows += 1
                     Me.lblStatus.Text = "إجمالي عدد الاسطر الصحيحة  (" & iRows & ")"
                     ' Set after every passing row. A later failure resets it to False, so it ends
@@ -205,7 +200,7 @@ Public Class frmValidatepaychq
                             Exit For
                         End If
                     End If
-                    Me.ProgressBar1.Increment(furtherProgress)
+                    Me.ProgressBar1.Increment(1)
                     iRows += 1
                     Me.lblStatus.Text = "إجمالي عدد الاسطر الصحيحة  (" & iRows & ")"
                     flag = True
