@@ -524,17 +524,12 @@ Public Class frmpayablecheque
                 End Using
             End If
 
-            ' The notebook is reloaded after every save, so dt reflects the stored rows before the
-            ' notes lookup below. A new cheque is the last row, so iCount moves to it.
+            ' The notebook is reloaded after every save, so browsing includes the saved cheque;
+            ' sNotes already holds the saved notes. A new cheque is the last row, so iCount moves
+            ' to it.
             dt = objMain.GetpayableCheques(iNotebook)
             If BAdd Then iCount = dt.Rows.Count - 1
             If Not String.IsNullOrEmpty(sNotes) Then
-                For i = 0 To dt.Rows.Count - 1
-                    If dt.Rows(i)("id").ToString = lblid.Text Then
-                        sNotes = dt.Rows(i)("Notes")
-                        Exit For
-                    End If
-                Next
                 btnNotes.BackColor = Color.Red
             Else
                 btnNotes.BackColor = SystemColors.ActiveCaption
