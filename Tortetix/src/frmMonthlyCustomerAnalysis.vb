@@ -503,17 +503,7 @@ Public Class frmMonthlyCustomerAnalysis
         Me.Close()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Try
-            FillGridView()
-        Catch ex As Exception
-            WriteToLog(Date.Now.ToString & ControlChars.NewLine &
-                       ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine &
-                       ControlChars.NewLine)
-        End Try
-    End Sub
-
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged
         Try
             FillGridView()
         Catch ex As Exception
