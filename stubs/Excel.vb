@@ -120,9 +120,6 @@ Namespace Microsoft.Office.Interop.Excel
                 book.SaveAs(CStr(Filename))
             End Using
         End Sub
-
-        Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
-        End Sub
     End Class
 
     Public Class Workbook

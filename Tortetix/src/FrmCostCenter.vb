@@ -429,11 +429,7 @@ Public Class FrmCostCenter
         Catch ex As Exception
             writetolog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
             If app IsNot Nothing Then
-                Try
-                    app.DisplayAlerts = False
-                    app.Quit()
-                Catch
-                End Try
+                QuitExcel(app)
                 releaseObject(app)
             End If
         Finally

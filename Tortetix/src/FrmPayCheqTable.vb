@@ -448,11 +448,7 @@ Public Class frmPayCheqTable
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & _
                        "------------------------------" & vbCrLf & vbCrLf)
             If m_objExcel IsNot Nothing Then
-                Try
-                    m_objExcel.DisplayAlerts = False
-                    m_objExcel.Quit()
-                Catch
-                End Try
+                QuitExcel(m_objExcel)
                 releaseObject(m_objExcel)
             End If
         Finally

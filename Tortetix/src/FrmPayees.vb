@@ -386,11 +386,7 @@ Public Class FrmPayees
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
             If oExcel IsNot Nothing Then
-                Try
-                    oExcel.DisplayAlerts = False
-                    oExcel.Quit()
-                Catch
-                End Try
+                QuitExcel(oExcel)
                 releaseObject(oExcel)
             End If
         Finally

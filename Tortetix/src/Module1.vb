@@ -198,6 +198,18 @@ Module Module1
     End Sub
 
     ''' <summary>
+    ''' Closes the Excel an export started, when the export failed. With alerts off Quit drops the
+    ''' unsaved workbook without asking; an Excel that has already gone is ignored.
+    ''' </summary>
+    Public Sub QuitExcel(ByVal app As Microsoft.Office.Interop.Excel.Application)
+        Try
+            app.DisplayAlerts = False
+            app.Quit()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' True when the text holds only ASCII letters and spaces, compared case-sensitively. An empty
     ''' string returns True, and any digit or punctuation gives False.
     ''' </summary>

@@ -462,11 +462,7 @@ Public Class frmImportCheque
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
             If MyApp IsNot Nothing Then
-                Try
-                    MyApp.DisplayAlerts = False
-                    MyApp.Quit()
-                Catch
-                End Try
+                QuitExcel(MyApp)
                 releaseObject(MyApp)
             End If
         Finally

@@ -427,11 +427,7 @@ Public Class frmImportReceivableCheque
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
             If objExcel IsNot Nothing Then
-                Try
-                    objExcel.DisplayAlerts = False
-                    objExcel.Quit()
-                Catch
-                End Try
+                QuitExcel(objExcel)
                 releaseObject(objExcel)
             End If
         Finally

@@ -444,11 +444,7 @@ Public Class frmImportReceivableCheque1
         Catch ex As Exception
             WriteToLog(Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
             If oXL IsNot Nothing Then
-                Try
-                    oXL.DisplayAlerts = False
-                    oXL.Quit()
-                Catch
-                End Try
+                QuitExcel(oXL)
                 releaseObject(oXL)
             End If
         Finally

@@ -469,11 +469,7 @@ Public Class frmMonthlyCustomerAnalysis
                        ControlChars.NewLine & ex.Message & ex.StackTrace & ControlChars.NewLine & "------------------------------" & ControlChars.NewLine &
                        ControlChars.NewLine)
             If xlApp IsNot Nothing Then
-                Try
-                    xlApp.DisplayAlerts = False
-                    xlApp.Quit()
-                Catch
-                End Try
+                QuitExcel(xlApp)
                 releaseObject(xlApp)
             End If
         Finally

@@ -420,12 +420,7 @@ Public Class frmMonthlyCustomerAnalysisReceivable
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
             If x IsNot Nothing Then
-                Try
-                    x.DisplayAlerts = False
-                    x.Workbooks.Close()
-                    x.Quit()
-                Catch ex2 As Exception
-                End Try
+                QuitExcel(x)
                 releaseObject(x)
             End If
         Finally

@@ -350,14 +350,10 @@ Public Class frmPayableCheqTable
                        "------------------------------" + _
                        Chr(13) + Chr(10) + _
                        Chr(13) + Chr(10))
-            Try
-                If appl IsNot Nothing Then
-                    appl.DisplayAlerts = False
-                    appl.Quit()
-                    releaseObject(appl)
-                End If
-            Catch
-            End Try
+            If appl IsNot Nothing Then
+                QuitExcel(appl)
+                releaseObject(appl)
+            End If
         Finally
             System.Threading.Thread.CurrentThread.CurrentCulture = ci
         End Try

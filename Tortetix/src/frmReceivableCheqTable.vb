@@ -464,14 +464,7 @@ Public Class frmReceivableCheqTable
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString + vbCrLf + vbCrLf + ex.Message + ex.StackTrace + vbCrLf + _
               "------------------------------" + vbCrLf + vbCrLf)
-            Try
-                If oBook IsNot Nothing Then oBook.Close(False)
-                If oApp IsNot Nothing Then
-                    oApp.DisplayAlerts = False
-                    oApp.Quit()
-                End If
-            Catch
-            End Try
+            If oApp IsNot Nothing Then QuitExcel(oApp)
             If oSheet IsNot Nothing Then releaseObject(oSheet)
             If oBook IsNot Nothing Then releaseObject(oBook)
             If oApp IsNot Nothing Then releaseObject(oApp)

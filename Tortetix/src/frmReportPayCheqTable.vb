@@ -505,11 +505,7 @@ Public Class frmReportPayCheqTable
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" & vbNewLine + vbNewLine)
             If xlApp IsNot Nothing Then
-                Try
-                    xlApp.DisplayAlerts = False
-                    xlApp.Quit()
-                Catch
-                End Try
+                QuitExcel(xlApp)
                 releaseObject(xlApp)
             End If
         Finally

@@ -366,11 +366,7 @@ Public Class frmReportPayableCheqTable
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
             If objExcel IsNot Nothing Then
-                Try
-                    objExcel.DisplayAlerts = False
-                    objExcel.Quit()
-                Catch
-                End Try
+                QuitExcel(objExcel)
                 releaseObject(objExcel)
             End If
         Finally

@@ -502,11 +502,7 @@ Public Class frmReportReceivableCheqTable
         Finally
             System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
             If app IsNot Nothing Then
-                Try
-                    app.DisplayAlerts = False
-                    app.Quit()
-                Catch
-                End Try
+                QuitExcel(app)
                 releaseObject(app)
             End If
         End Try

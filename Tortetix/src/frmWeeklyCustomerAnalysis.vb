@@ -403,12 +403,8 @@ Public Class frmWeeklyCustomerAnalysis
             System.Threading.Thread.CurrentThread.CurrentCulture = savedCulture
             Catch exExport As Exception
                 System.Threading.Thread.CurrentThread.CurrentCulture = savedCulture
-                Try
-                    xlApp.DisplayAlerts = False
-                    xlApp.Quit()
-                Finally
-                    releaseObject(xlApp)
-                End Try
+                QuitExcel(xlApp)
+                releaseObject(xlApp)
                 Throw
             End Try
 

@@ -416,8 +416,7 @@ Public Class frmWeeklyCustomerAnalysisReceivable
                 releaseObject(Wkb)
                 releaseObject(ex)
                 Catch
-                    ex.DisplayAlerts = False
-                    ex.Quit()
+                    QuitExcel(ex)
                     releaseObject(ex)
                     Throw
                 Finally
