@@ -74,6 +74,9 @@ Public Class AdminTests
         Assert.Equal(DialogResult.OK, Login("sami", "s1"))
         Assert.Equal("sami", sUserID)
         Assert.Equal(1, iLevel)
+        ' Another user's password does not let sami in.
+        objMain.InsertUser("huda", "h1", 0)
+        Assert.False(objMain.CheckUser("sami", "h1"))
     End Sub
 
     <Fact>
@@ -166,6 +169,15 @@ Public Class AdminTests
             Assert.True(zip.ContainsEntry(sClientDB))
             Assert.Equal(New FileInfo(Path.Combine(dir, sClientDB)).Length, zip(sClientDB).UncompressedSize)
         End Using
+        ' With b.zip and b(3).zip there, the next backup is neither of them.
+        File.WriteAllText(Path.Combine(dir, "Backups", "b(3).zip"), "old")
+        Using frm As New frmBackup
+            frm.Show()
+            frm.txtManualPath.Text = zipPath
+            frm.btnOk.PerformClick()
+        End Using
+        Assert.Equal("old", File.ReadAllText(Path.Combine(dir, "Backups", "b(3).zip")))
+        Assert.True(File.Exists(Path.Combine(dir, "Backups", "b(4).zip")))
     End Sub
 
     <Fact>

@@ -192,6 +192,24 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
+    Public Sub AReceivedChequeWithABadDateStopsTheImportAndASecondOkSavesNoRowAgain()
+        Dim dir As String = Start()
+        Dim file As String = Sheet(dir,
+            {500401, 2, 1200, New Date(2026, 9, 10), "شركتنا", "ثمن بضاعة"},
+            {500402, 2, 800, "notadate", "شركتنا", "دفعة"})
+        Dim frm As New frmImportReceivableCheque
+        frm.Show()
+        Using New Answers(FileIs(file), Validated())
+            frm.btnBrowse.PerformClick()
+            frm.btnValidate.PerformClick()
+            frm.btnOk.PerformClick()
+            frm.btnOk.PerformClick()
+        End Using
+        frm.Close()
+        Assert.Equal(1, objMain.GetDataTable("select id from ReceivableCheques").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub OlderReceiptChequesImportWithKeepingAndIssueDate()
         Dim dir As String = Start()
         Dim file As String = Sheet(dir,

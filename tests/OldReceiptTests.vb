@@ -76,6 +76,7 @@ Public Class OldReceiptTests
     Public Sub TickedDueChequesAreDeposited()
         FreshDatabase()
         language = "ar-JO"
+        If frmM Is Nothing Then frmM = New frmMain
         Dim id = SaveCheque("5001", "أحمد", "250.5", 20260110)
         SaveCheque("5002", "سامي", "1000", 29991231)
         Dim f As New frmPaymentPayableCheque
@@ -237,6 +238,32 @@ Public Class OldReceiptTests
         Next
         t.Stop()
         Assert.Equal("note B", objMain.GetPayableChequesByID(id).Rows(0)("Notes"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheReceiptSettingsEditTheKeepingPlaceClickedBeforeAStatusRow()
+        FreshDatabase()
+        language = "ar-JO"
+        objMain.AddChqKeeping("في البنك", "At the bank", "A la banque")
+        Dim f As New frmReceiptSettings
+        f.Show()
+        Dim click = Sub(g As DataGridView, r As Integer)
+                        g.CurrentCell = g.Rows(r).Cells(1)
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(1, r)})
+                    End Sub
+        click(f.DGVBook, 1)
+        click(f.DGVChqStatus, 0)
+        Dim shown As String = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.OfType(Of frmaddChqKeeping)().ToList().ForEach(Sub(a)
+                                                                                                       shown = a.txtArName.Text
+                                                                                                       a.Close()
+                                                                                                   End Sub)
+        t.Start()
+        f.btnUpdate.PerformClick()
+        t.Stop()
+        Assert.Equal("في البنك", shown)
         f.Close()
     End Sub
 

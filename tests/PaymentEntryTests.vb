@@ -17,6 +17,8 @@ Public Class PaymentEntryTests
     Dim answers As New Queue(Of DialogResult)
     Dim previewPages As PreviewPageInfo()
     Dim iPickID As Integer
+    ''' <summary>The multi-add dialog's first instalment once its total box was left.</summary>
+    Dim sInstalment As String
     Dim sBookName As String
 
     Public Sub New()
@@ -59,8 +61,12 @@ Public Class PaymentEntryTests
         ElseIf TypeOf f Is frmMultiAdd Then
             Dim m As frmMultiAdd = f
             m.txtBeneficiaryName.Text = "Sami Noor"
-            m.txtTotalAmount.Text = "900"
+            m.txtTotalAmount.Text = "1200"
             m.txtChequecount.Text = "3"
+            m.txtmonthlyInstallment.Text = "200"
+            ' Leaving the total box groups its thousands; the first instalment stays below it.
+            GetType(frmMultiAdd).GetMethod("txtTotalAmount_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, EventArgs.Empty})
+            sInstalment = m.txtmonthlyInstallment.Text
             m.btnOk.PerformClick()
         ElseIf TypeOf f Is frmaddBook Then
             Dim b As frmaddBook = f
@@ -275,7 +281,8 @@ Public Class PaymentEntryTests
             frm.TSBAddMulti.PerformClick()
             Dim rows = objMain.GetCheques(1).Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("BeneficiaryName")) = "Sami Noor").ToList()
             Assert.Equal({"2", "3", "4"}, rows.Select(Function(r) CStr(r("ChequeNo"))))
-            Assert.All(rows, Sub(r) Assert.Equal(300.0, CDbl(r("Amount"))))
+            Assert.Equal("200", sInstalment)
+            Assert.Equal({200.0, 500.0, 500.0}, rows.Select(Function(r) CDbl(r("Amount"))))
             Assert.Equal(DateTime.Today.AddMonths(2).ToString("yyyyMMdd"), CStr(rows(2)("CheqDate")))
         End Using
     End Sub

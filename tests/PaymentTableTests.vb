@@ -33,9 +33,12 @@ Public Class PaymentTableTests
         AddCheque("2", "Ahmad", "49.5", "1", #1/20/2026#)
         AddCheque("3", "Ahmad", "300", "2", #2/1/2026#)
         AddCheque("4", "Sami", "10", "1", #2/2/2026#)
+        objMain.GetDataTable("update RegisterCheques set issuedate=20251201 where id=" & AddCheque("5", "Ahmad", "1000", "1", #2/3/2026#))
         Dim s As New frmPayCheqTableSearch
         s.Show()
         s.txtPayee.Text = "Ahmad"
+        ' A cheque issued before the narrowed issue-date range is left out of the rows and the totals.
+        s.DTPIssuedDateStart.Value = #1/1/2026#
         s.btnOK.PerformClick()
         Dim dt As DataTable = _frmPayCheqTable.dt
         Assert.Equal(3 + 1 + 2, dt.Rows.Count)
@@ -79,7 +82,9 @@ Public Class PaymentTableTests
         Assert.Equal(1, f.DGVPayCheq.Rows.Count)
         f.RBAll.Checked = True
         Assert.Equal(2, f.DGVPayCheq.Rows.Count)
-        f.DGVPayCheq.Rows.Cast(Of DataGridViewRow)().First(Function(r) CLng(r.Cells("id").Value) = due).Cells("checkBoxColumn").Value = True
+        Dim dueRow As Integer = f.DGVPayCheq.Rows.Cast(Of DataGridViewRow)().First(Function(r) CLng(r.Cells("id").Value) = due).Index
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DGVPayCheq, {New DataGridViewCellEventArgs(0, dueRow)})
+        Assert.Equal("1", f.lblCount.Text)
         Dim t = CloseMessagesSoon()
         f.btnOk.PerformClick()
         t.Stop()
@@ -87,6 +92,7 @@ Public Class PaymentTableTests
         Assert.Equal(1, CInt(row(0)))
         Assert.Equal(Now.ToString("yyyyMMdd"), CStr(row(1)))
         Assert.Equal(1, f.DGVPayCheq.Rows.Count)
+        Assert.Equal("", f.lblCount.Text)
         Assert.Equal("50", frmM.lbl30Days.Text)
         f.Close()
     End Sub

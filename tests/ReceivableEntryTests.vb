@@ -17,6 +17,8 @@ Public Class ReceivableEntryTests
     Dim answers As New Queue(Of DialogResult)
     Dim previewPages As PreviewPageInfo()
     Dim iPickID As Integer
+    ''' <summary>The multi-add dialog's first instalment once its total box was left.</summary>
+    Dim sInstalment As String
     Dim sBookName As String
 
     Public Sub New()
@@ -60,8 +62,12 @@ Public Class ReceivableEntryTests
             Dim m As frmReceivableMultiAdd = f
             m.txtClientName.Text = "Sami Noor"
             m.txtBeneficiaryName.Text = "Al Noor Co"
-            m.txtTotalAmount.Text = "900"
+            m.txtTotalAmount.Text = "1200"
             m.txtChequecount.Text = "3"
+            m.txtmonthlyInstallment.Text = "200"
+            ' Leaving the total box groups its thousands; the first instalment stays below it.
+            GetType(frmReceivableMultiAdd).GetMethod("txtTotalAmount_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, EventArgs.Empty})
+            sInstalment = m.txtmonthlyInstallment.Text
             m.btnOk.PerformClick()
         ElseIf TypeOf f Is frmaddBookPayable Then
             Dim b As frmaddBookPayable = f
@@ -207,7 +213,8 @@ Public Class ReceivableEntryTests
             Dim rows = objMain.GetReceivableCheques(1).Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("ClientName")) = "Sami Noor").ToList()
             Assert.Equal({"1", "2", "3"}, rows.Select(Function(r) CStr(r("ChequeNo"))))
             Assert.All(rows, Sub(r) Assert.Equal(2, CInt(r("bankid"))))
-            Assert.All(rows, Sub(r) Assert.Equal(300.0, CDbl(r("Amount"))))
+            Assert.Equal("200", sInstalment)
+            Assert.Equal({200.0, 500.0, 500.0}, rows.Select(Function(r) CDbl(r("Amount"))))
             Assert.Equal(DateTime.Today.AddMonths(2).ToString("yyyyMMdd"), CStr(rows(2)("CheqDate")))
         End Using
     End Sub
@@ -259,6 +266,19 @@ Public Class ReceivableEntryTests
             frm.btndel.PerformClick()
         End Using
         Assert.Equal(1, objMain.GetReceivableBook(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AReceiptVoucherBookReachedWithTheKeyboardIsTheOneDeleted()
+        objMain.AddBookVoucherReceivableBook("Book B")
+        objMain.AddBookVoucherReceivableBook("Book C")
+        Using frm As New frmReceivableBook
+            frm.Show()
+            frm.DGVBook.CurrentCell = frm.DGVBook.Rows(1).Cells(1)
+            answers.Enqueue(DialogResult.Yes) : answers.Enqueue(DialogResult.No)
+            frm.btndel.PerformClick()
+        End Using
+        Assert.Equal({"1", "3"}, objMain.GetVoucherReceivableBook(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("id"))))
     End Sub
 
     <Fact>

@@ -40,9 +40,14 @@ Public Class ReceivableTableTests
         AddCheque("أحمد", "50", "1", Day(20), "13")
         Assert.Equal(3, Search().Rows.Count)
         Assert.Equal(2, Search("أحمد").Rows.Count)
-        Dim sums As DataTable = objMain.GetReceivableChequesbyValueSum(-1, "", Day(-400), Day(400), "", "", 0, "", 0, 0, "", "")
+        ' A bank with no branch rows adds no bank condition, and the payee condition still reads.
+        Dim sSql As String = ""
+        Assert.Equal(3, objMain.GetReceivableChequesbyValue(99, "الشركة", Day(-400), Day(400), "", sSql, 0, 0, "", 0).Rows.Count)
+        Dim sums As DataTable = objMain.GetReceivableChequesbyValueSum(-1, "", Day(-400), Day(400), "", 0, 0, "", 0, "", 0, 0, "", "")
         Assert.Equal(150.0, CDbl(sums.Select("currencyid=1")(0)(0)))
         Assert.Equal(250.5, CDbl(sums.Select("currencyid=2")(0)(0)))
+        ' The cheques were issued 30 days ago, before this issue-date range.
+        Assert.Equal(0, objMain.GetReceivableChequesbyValueSum(-1, "", Day(-400), Day(400), "", Day(-10), Day(0), "", 0, "", 0, 0, "", "").Rows.Count)
     End Sub
 
     <Fact>

@@ -44,6 +44,12 @@ Public Class VoucherTests
         Dim f As New frmReceivableVouchers
         f.Show()
         Assert.Equal(2, CInt(f.cmbkeeping.SelectedValue))
+        ' Two rows in a row with no amount, one of them emptied, are both dropped before the
+        ' voucher is checked.
+        f.DGVPayVoucher.Rows.Add() : f.DGVPayVoucher.Rows.Add()
+        f.DGVPayVoucher.Rows(1).Cells("Amount").Value = ""
+        Assert.True(CBool(GetType(frmReceivableVouchers).GetMethod("Valid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)))
+        Assert.Equal(1, f.DGVPayVoucher.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
         f.Close()
     End Sub
 

@@ -329,13 +329,13 @@ Public Class FrmClient
         End If
     End Sub
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
+        Dim WF As New WaitWndFun
         Try
 
             Using frm As New frmImportClients
                 Dim myDataGrid As New DataGridView
                 myDataGrid = frm.sStartForm
                 If Not IsNothing(myDataGrid) Then
-                    Dim WF As New WaitWndFun
                     WF.Show("جاري التحميل من إكسل .. يرجى الانتظار")
                     For Each row As DataGridViewRow In myDataGrid.Rows
                         ' Each row is inserted by its own call, so a failure part way through leaves
@@ -352,6 +352,9 @@ Public Class FrmClient
             End Using
         Catch ex As Exception
             WriteToLog(Date.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
+        Finally
+            ' A row that fails to insert must not leave the wait window open.
+            WF.Close()
         End Try
     End Sub
 End Class

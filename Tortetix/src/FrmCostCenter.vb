@@ -320,12 +320,12 @@ Public Class FrmCostCenter
     End Sub
 
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
+        Dim waitwnd As New WaitWndFun
         Try
             Using frm As New frmImportCostCenter
                 Dim dgv As New DataGridView
                 dgv = frm.sStartForm
                 If Not IsNothing(dgv) Then 'في حال تم استلام جدول
-                    Dim waitwnd As New WaitWndFun
                     waitwnd.Show("جاري التحميل من إكسل .. يرجى الانتظار")
                     For Each dgvr As DataGridViewRow In dgv.Rows
                         ' Rows are inserted one at a time. An exception stops the loop, and rows
@@ -341,6 +341,9 @@ Public Class FrmCostCenter
             End Using
         Catch ex As Exception
             writetolog(Date.Now.ToString & vbCrLf & vbCrLf & ex.Message & ex.StackTrace & vbCrLf & "------------------------------" & vbCrLf & vbCrLf)
+        Finally
+            ' A row that fails to insert must not leave the wait window open.
+            waitwnd.Close()
         End Try
     End Sub
     Private Sub TSBExportToExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBExportToExcel.Click

@@ -553,7 +553,6 @@ Partial Public Class clsTortetix
             Dim sConds = ""
             Dim sCondOperator = ""
             If idBank > 0 Then
-                sCondOperator = " and "
                 Dim dt As New DataTable
                 Dim sListBranches As String = ""
                 dt = objTools.GetBranchBankBymainbank(idBank)
@@ -566,6 +565,7 @@ Partial Public Class clsTortetix
                 If list.Count > 0 Then
                     sListBranches = String.Join(",", list.ToArray())
                     sConds = "bankid in (" & sListBranches & ") "
+                    sCondOperator = " and "
                 End If
             End If
             If Not String.IsNullOrEmpty(sPayee) Then

@@ -180,7 +180,7 @@ Partial Public Class clsTortetix
 	''' Returns one total per currency for payable cheques, ANDing every filter that is set. Zero or
 	''' empty arguments add no condition.
 	''' </summary>
-	Public Function GetChequesbyValueSum(idBank As Integer, sPayee As String, sDateStart As Integer, sDateEnd As Integer, sDesc As String, NotebookNo As String, iChequeStatus As Integer, signaturename As String, iCostCenter As Integer, CurrencyID As Integer, Amount As String) As DataTable
+	Public Function GetChequesbyValueSum(idBank As Integer, sPayee As String, sDateStart As Integer, sDateEnd As Integer, sDesc As String, IssuedDateStart As Integer, IssuedDateEnd As Integer, NotebookNo As String, iChequeStatus As Integer, signaturename As String, iCostCenter As Integer, CurrencyID As Integer, Amount As String) As DataTable
 		Try
 
 			Dim sWhere As String = ""
@@ -205,6 +205,11 @@ Partial Public Class clsTortetix
 				sAnd = " and "
 			End If
 
+			' The issue-date range is applied as in GetChequesbyValue, so the totals match its rows.
+			If IssuedDateStart > 0 Then
+				sWhere &= sAnd & " (issuedate between " & IssuedDateStart & " and " & IssuedDateEnd & ") "
+				sAnd = " and "
+			End If
 			' The date range is applied when either bound is non-zero.
 			If sDateStart > 0 OrElse sDateEnd > 0 Then
 				' Cheques with CheqDate 0 are counted whatever the range, so undated cheques
@@ -311,7 +316,7 @@ Partial Public Class clsTortetix
 	''' Same filters as the payable total, plus a ClientName substring filter, applied to
 	''' ReceivableCheques.
 	''' </summary>
-	Public Function GetReceivableChequesbyValueSum(idBank As Integer, sPayee As String, sDateStart As Integer, sDateEnd As Integer, sDesc As String, NotebookNo As String, iChequeStatus As Integer, signaturename As String, iCostCenter As Integer, CurrencyID As Integer, Amount As String, ClientName As String) As DataTable
+	Public Function GetReceivableChequesbyValueSum(idBank As Integer, sPayee As String, sDateStart As Integer, sDateEnd As Integer, sDesc As String, IssuedDateStart As Integer, IssuedDateEnd As Integer, NotebookNo As String, iChequeStatus As Integer, signaturename As String, iCostCenter As Integer, CurrencyID As Integer, Amount As String, ClientName As String) As DataTable
 		Try
 
 			Dim sWhere As String = ""
@@ -335,6 +340,10 @@ Partial Public Class clsTortetix
 				sAnd = " and "
 			End If
 
+			If IssuedDateStart > 0 Then
+				sWhere &= sAnd & " (issuedate between " & IssuedDateStart & " and " & IssuedDateEnd & ") "
+				sAnd = " and "
+			End If
 			If sDateStart > 0 OrElse sDateEnd > 0 Then
 				sWhere &= sAnd & " (CheqDate between " & sDateStart & " and " & sDateEnd & " or (CheqDate=0)) "
 				sAnd = " and "

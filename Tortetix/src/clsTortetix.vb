@@ -24,10 +24,10 @@ Partial Public Class clsTortetix
 
     ''' <summary>
     ''' Returns True without checking the password while the users table is empty, so a first run
-    ''' reaches setup. Otherwise it matches on password alone; when several users share it, the
-    ''' first returned row sets sUserID and iLevel.
+    ''' reaches setup. Otherwise the user name and password must match one user, whose row sets
+    ''' sUserID and iLevel.
     ''' </summary>
-    Function CheckUser(ByVal password As String) As Boolean
+    Function CheckUser(ByVal name As String, ByVal password As String) As Boolean
         Try
             'check if no user at all go for setup
 
@@ -37,7 +37,7 @@ Partial Public Class clsTortetix
 
             Dim dtteamlead As New DataTable
             ' Quotes are doubled so a password containing ' stays inside the SQL string literal.
-            dtteamlead = GetDataTable("select * from users where password='" & Replace(password, "'", "''") & "'")
+            dtteamlead = GetDataTable("select * from users where username='" & Replace(name, "'", "''") & "' and password='" & Replace(password, "'", "''") & "'")
             If dtteamlead.Rows.Count > 0 Then
                 sUserID = dtteamlead.Rows(0).Item("username")
                 iLevel = dtteamlead.Rows(0).Item("level")

@@ -35,10 +35,14 @@ Public Class frmBackup
                     Dim d As New DirectoryInfo(filedir)
                     Dim Files() As FileInfo
                     Files = d.GetFiles(Path.GetFileNameWithoutExtension(filename) & "*")
-                    ' The suffix is one more than the number of files whose names start with the
-                    ' base name. With B.zip and B(1).zip present, the count is 2 and the new name
-                    ' is B(3).zip.
-                    filename = "\" & Path.GetFileNameWithoutExtension(filename) & "(" & CStr(Files.Length + 1) & ")" & ".zip"
+                    ' The suffix starts one above the number of files whose names start with the
+                    ' base name, and goes up past any backup of that name already there. With B.zip
+                    ' and B(1).zip present, the count is 2 and the new name is B(3).zip.
+                    Dim n As Integer = Files.Length + 1
+                    Do While File.Exists(filedir & "\" & Path.GetFileNameWithoutExtension(filename) & "(" & CStr(n) & ").zip")
+                        n += 1
+                    Loop
+                    filename = "\" & Path.GetFileNameWithoutExtension(filename) & "(" & CStr(n) & ")" & ".zip"
                 End If
                 ' The databases live in GetDataBasePath(), which is the program folder unless
                 ' frmDBPath or maindbpath.txt chose another.

@@ -52,6 +52,8 @@ Public Class frmExecutionReceivableChq
                 End If
             Next
             frmM.fillChequeWaitNo()
+            arrlist.Clear()
+            lblCount.Text = ""
 
             FillDG()
             Using fr As New frmMessage

@@ -48,6 +48,9 @@ Public Class frmImportCheque
                 End If
             Next
 
+            ' OK is off from the first insert, so a row failing part way cannot be followed by a
+            ' second OK that saves the rows before it again; a new validation turns it back on.
+            btnOk.Enabled = False
             For Each row As DataGridViewRow In DGVSales.Rows
                 objbank = New DataTable
                 ' The bank is looked up by the name text in column 2, using the same language

@@ -51,6 +51,9 @@ Public Class frmImportPayableChq
                 End If
             Next
 
+            ' OK is off from the first insert, so a row failing part way cannot be followed by a
+            ' second OK that saves the rows before it again; a new validation turns it back on.
+            btnOk.Enabled = False
             For Each row As DataGridViewRow In DGVSales.Rows
                 Dim tbbankcatch As New DataTable
                 ' The bank name shown in the grid is looked up again in the current language

@@ -35,6 +35,9 @@ Public Class frmImportReceivableCheque
                 End If
             Next
 
+            ' OK is off from the first insert, so a row failing part way cannot be followed by a
+            ' second OK that saves the rows before it again; a new validation turns it back on.
+            btnOk.Enabled = False
             For Each row As DataGridViewRow In DGVSales.Rows
                 Dim dtbankid As New DataTable
                 ' The bank id comes from the name shown in column 2, not from the code in the

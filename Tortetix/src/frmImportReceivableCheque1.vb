@@ -44,6 +44,9 @@ Public Class frmImportReceivableCheque1
                 End If
             Next
 
+            ' OK is off from the first insert, so a row failing part way cannot be followed by a
+            ' second OK that saves the rows before it again; a new validation turns it back on.
+            btnOk.Enabled = False
             ' Grid columns used here: 1 cheque number, 2 bank name, 3 amount, 4 date, 5 name, 6
             ' description, 7 type, 8 statement, 9 place, 10 signature, 11 book number, 12 client
             ' name.

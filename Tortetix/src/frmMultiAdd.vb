@@ -521,7 +521,7 @@ Public Class frmMultiAdd
             FillGrid()
             Return
         End If
-        If Val(Me.txtmonthlyInstallment.Text) >= Val(Me.txtTotalAmount.Text) Then
+        If Val(Me.txtmonthlyInstallment.Text) >= Val(Me.txtTotalAmount.Text.Replace(Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")) Then
             Me.txtmonthlyInstallment.Text = ""
             Me.txtmonthlyInstallment.SelectAll()
             MsgBox("قسط اول شهر يجب ان يكون اقل من المبلغ الكلي")

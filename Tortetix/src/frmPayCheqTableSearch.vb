@@ -57,7 +57,7 @@ Public Class frmPayCheqTableSearch
 
                 Dim dtSum As New DataTable
                 dtSum = objMain.GetChequesbyValueSum(CInt(cmbBank.SelectedValue), Me.txtPayee.Text.Trim, CInt(DTPStart.Value.ToString("yyyyMMdd")), CInt(DTPEnd.Value.ToString("yyyyMMdd")), _
-                                           Me.txtDesc.Text.Trim, txtNotebookNo.Text.Trim, Me.cmbChequeStatus.SelectedIndex, txtsignaturename.Text.Trim, CostCenterId, CInt(Me.cmbcurrency.SelectedValue), txtAmount.Text.Trim)
+                                           Me.txtDesc.Text.Trim, fromdate, todate, txtNotebookNo.Text.Trim, Me.cmbChequeStatus.SelectedIndex, txtsignaturename.Text.Trim, CostCenterId, CInt(Me.cmbcurrency.SelectedValue), txtAmount.Text.Trim)
                 Me.Close()
                 Me.Hide()
 

@@ -192,6 +192,9 @@ Public Class frmPaymentCheque
                 End If
             Next
             frmM.fillChequeWaitNo()
+            ' The executed cheques leave the list, so their ticks and the count go with them.
+            arrlist.Clear()
+            lblCount.Text = ""
 
             FillDG()
             Using fr As New frmMessage
@@ -201,7 +204,7 @@ Public Class frmPaymentCheque
                 fr.ShowDialog()
             End Using
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 

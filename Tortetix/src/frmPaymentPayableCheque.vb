@@ -55,6 +55,8 @@ Public Class frmPaymentPayableCheque
                 End If
             Next
             frmM.fillChequeWaitNo()
+            arrlist.Clear()
+            lblCount.Text = ""
 
             FillDG()
             Using fr As New frmMessage
@@ -63,7 +65,7 @@ Public Class frmPaymentPayableCheque
                 fr.ShowDialog()
             End Using
         Catch ex As Exception
-
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & ex.Message & ex.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 End Class

@@ -200,8 +200,8 @@ Public Class frmPaymentVouchers
             If rbChq.Checked Then
                 dTotal = 0
                 DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-                For Each Row As DataGridViewRow In DGVPayVoucher.Rows
-                    If IsNothing(Row.Cells("Amount").Value) OrElse CInt(Row.Cells("Amount").Value) = 0 Then
+                For Each Row As DataGridViewRow In DGVPayVoucher.Rows.Cast(Of DataGridViewRow)().ToList()
+                    If String.IsNullOrEmpty(Convert.ToString(Row.Cells("Amount").Value)) OrElse CInt(Row.Cells("Amount").Value) = 0 Then
                         If Not Row.IsNewRow Then DGVPayVoucher.Rows.Remove(Row)
                     End If
                 Next

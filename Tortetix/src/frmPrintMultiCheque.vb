@@ -266,6 +266,7 @@ Public Class frmPrintMultiCheque
                 Next
             End If
         Catch EX As Exception
+            WriteToLog(DateTime.Now.ToString & vbNewLine & vbNewLine & EX.Message & EX.StackTrace & vbNewLine & "------------------------------" & vbNewLine & vbNewLine)
         End Try
     End Sub
 

@@ -189,14 +189,13 @@ Partial Public Class frmPrinter
         If bMulti = True Then
             Me.Close()
         Else
+            ' Both paper modes print on the printer chosen in the combo box.
+            PrintDocument1.PrinterSettings.PrinterName = cboInstalledPrinters.Text
             If bPrintSpecialLocal = False Then
 
                 Dim mg As New Margins(0, 0, 0, 0)
 
                 PrintDocument1.DefaultPageSettings.Margins = mg
-
-                ' Only this path points PrintDocument1 at the printer chosen in the combo box.
-                PrintDocument1.PrinterSettings.PrinterName = cboInstalledPrinters.Text
 
                 PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes().Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = 9).FirstOrDefault
 

@@ -1,8 +1,9 @@
 Public Class frmReceiptSettings
     ''' <summary>
-    ''' Index of the last clicked row, shared by both grids; it stays -1 until a cell is clicked.
+    ''' Index of the last clicked row of each grid; it stays -1 until a cell is clicked.
     ''' </summary>
     Private irow As Integer = -1
+    Private irowChqStatus As Integer = -1
 
     Public Sub New()
         ' The culture must be set before InitializeComponent, because ApplyResources reads the
@@ -80,7 +81,7 @@ Public Class frmReceiptSettings
         btnUpdate.Enabled = True
     End Sub
     Private Sub DGVChqStatus_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVChqStatus.CellClick
-        irow = DGVChqStatus.CurrentRow.Index
+        irowChqStatus = DGVChqStatus.CurrentRow.Index
         btnUpdateChqStatus.Enabled = True
     End Sub
     Private Sub fillGrid()
@@ -136,7 +137,7 @@ Public Class frmReceiptSettings
             Using frmAdd As New frmaddChqKeeping
                 frmAdd.bChqStatus = True
                 frmAdd.bnew = False
-                frmAdd.id = CInt(DGVChqStatus.Rows(irow).Cells(0).Value)
+                frmAdd.id = CInt(DGVChqStatus.Rows(irowChqStatus).Cells(0).Value)
                 If frmAdd.startForm Then fillGrid()
             End Using
         Catch ex As Exception

@@ -74,9 +74,13 @@ Public Class frmReceivableBook
     End Sub
 
     Private Sub DGVBook_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVBook.CellClick
-        ' Update and delete act on the row recorded here, not on the grid's current selection.
         irow = Me.DGVBook.CurrentRow.Index
         Me.btnUpdate.Enabled = True
+    End Sub
+
+    ' A row reached with the keyboard is recorded too, so update and delete act on the current row.
+    Private Sub DGVBook_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGVBook.SelectionChanged
+        If Me.DGVBook.CurrentRow IsNot Nothing Then irow = Me.DGVBook.CurrentRow.Index
     End Sub
     Private Sub fillGrid()
         Try
@@ -84,8 +88,7 @@ Public Class frmReceivableBook
 
             dt = objMain.GetVoucherReceivableBook(0)
             Me.DGVBook.DataSource = dt
-            ' The grid is left with no selected row after every refill, while irow keeps its
-            ' previous index.
+            ' The grid is left with no selected row after every refill.
             Me.DGVBook.ClearSelection()
             FitRowHeights(Me.DGVBook)
             Me.DGVBook.Refresh()

@@ -62,7 +62,7 @@ Public Class frmReceivableCheqTableSearch
             dtTotal = objMain.GetReceivableChequesbyValueSum(CInt(cmbBank.SelectedValue), txtPayee.Text.Trim,
                                                     CInt(DTPStart.Value.ToString("yyyyMMdd")),
                                                     CInt(DTPEnd.Value.ToString("yyyyMMdd")),
-                                                    txtDesc.Text.Trim, txtNotebookNo.Text.Trim, cmbChequeStatus.SelectedIndex, txtsignaturename.Text.Trim, CostCenter, CInt(cmbcurrency.SelectedValue), txtAmount.Text.Trim, txtClientName.Text.Trim)
+                                                    txtDesc.Text.Trim, d1, d2, txtNotebookNo.Text.Trim, cmbChequeStatus.SelectedIndex, txtsignaturename.Text.Trim, CostCenter, CInt(cmbcurrency.SelectedValue), txtAmount.Text.Trim, txtClientName.Text.Trim)
             Me.Close()
             Me.Hide()
             ' A blank separator row comes first, then one total row per currency. In dtTotal,

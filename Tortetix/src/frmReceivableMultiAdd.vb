@@ -509,7 +509,7 @@ Public Class frmReceivableMultiAdd
         If txtTotalAmount.Text.Trim = "" Then
             txtmonthlyInstallment.Text = ""
             FillGrid()
-        ElseIf Val(txtmonthlyInstallment.Text) >= Val(txtTotalAmount.Text) Then
+        ElseIf Val(txtmonthlyInstallment.Text) >= Val(txtTotalAmount.Text.Replace(NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")) Then
             txtmonthlyInstallment.Text = ""
             txtmonthlyInstallment.SelectAll()
             MsgBox("قسط اول شهر يجب ان يكون اقل من المبلغ الكلي")

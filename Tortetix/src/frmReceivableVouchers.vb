@@ -685,11 +685,12 @@ Public Class frmReceivableVouchers
 
                 dTotal = 0
                 DGVPayVoucher.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-                ' DataGridView Amount Null And Not End Row
-                For Each Row As DataGridViewRow In DGVPayVoucher.Rows
+                ' DataGridView Amount Null And Not End Row. A copy of the rows is walked, so
+                ' removing one skips none after it.
+                For Each Row As DataGridViewRow In DGVPayVoucher.Rows.Cast(Of DataGridViewRow)().ToList()
                     ' CInt rounds to even, so an amount of 0.5 or less counts as zero and its row
                     ' is removed, just like an empty one.
-                    If IsNothing(Row.Cells("Amount").Value) OrElse CInt(Row.Cells("Amount").Value) = 0 Then
+                    If String.IsNullOrEmpty(Convert.ToString(Row.Cells("Amount").Value)) OrElse CInt(Row.Cells("Amount").Value) = 0 Then
                         If Not Row.IsNewRow Then DGVPayVoucher.Rows.Remove(Row)
                     End If
                 Next
