@@ -151,10 +151,20 @@ Public Class OldReceiptTests
         objMain.AddChqKeeping("لدى البنك", "At the bank", "À la banque")
         Dim vid As Integer
         objMain.insertReceiptVouchers(1, 20260110, 1, "أحمد", 1, "500", "1", 1, "فاتورة 15", 1, 1, vid, "", "-1", "")
-        SaveCheque("5001", "أحمد", "500", 20260210, vid, keeping:=2)
+        SaveCheque("5001", "أحمد", "300", 20260210, vid, keeping:=2)
+        SaveCheque("5002", "أحمد", "200", 20260310, vid, keeping:=2)
         Dim f As New frmReceiptVouchers
         f.Show()
         Assert.Equal(2, CInt(f.cmbkeeping.SelectedValue))
+        ' The voucher edited without its second cheque keeps only the first.
+        iDateValidUntil = 7 : bActiveDemo = False : iLicType = 3
+        f.btnupdate.PerformClick()
+        f.DGVPayVoucher.Rows.RemoveAt(1)
+        f.txtAmount.Text = "300"
+        Dim t = CloseMessagesSoon()
+        f.btnsave.PerformClick()
+        t.Stop()
+        Assert.Equal({"5001"}, objMain.GetPayablebyVoucher(vid).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ChqNo"))))
         f.Close()
     End Sub
 

@@ -201,9 +201,12 @@ Public Class PaymentEntryTests
         ' The cheque printed at the page's left edge (the "reverse" setting), as Mono's preview
         ' pages are portrait; the place (8.5 cm in) and the words (2.5 cm in) are drawn there.
         bReverseBeginPrint = True
+        ' Dates reordered with a separator other than the culture's.
+        bAlignDate = True : DateSeparator = "-"
         Try
             Using frm = EntryFormWithCheque("Al Noor Trading", "300")
                 frm.btnPrint.PerformClick()
+                Assert.False(File.Exists(Path.Combine(Module1.FilePath, "ErrorLog.txt")))
                 Assert.Equal(1, CInt(objMain.GetCheques(1).Rows(0)("Printed")))
                 Assert.True(frm.PanelPrinted.Visible)
                 Dim page As System.Drawing.Bitmap = previewPages(0).Image
@@ -217,7 +220,21 @@ Public Class PaymentEntryTests
                 Assert.True(inked > 50)
             End Using
         Finally
-            bReverseBeginPrint = False
+            bReverseBeginPrint = False : bAlignDate = False : DateSeparator = "/"
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SpecialPaperIsTheStoredPaperSizeItself()
+        objMain.UpdatePaymentSettingsMargin(0, 0, 0, 0, "A5", 1)
+        bPrintSpecial = True
+        Try
+            Using p As New frmPrinter
+                p.Show()
+                Assert.Equal("A5", p.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
+            End Using
+        Finally
+            bPrintSpecial = False
         End Try
     End Sub
 
@@ -234,8 +251,15 @@ Public Class PaymentEntryTests
             Dim ctl As New PreviewPrintController
             multi.PrintDocument1.PrintController = ctl
             multi.Button1.PerformClick()
-            multi.btnOk.PerformClick()
+            ' Dates reordered with a separator other than the culture's.
+            bAlignDate = True : DateSeparator = "-"
+            Try
+                multi.btnOk.PerformClick()
+            Finally
+                bAlignDate = False : DateSeparator = "/"
+            End Try
             Assert.All(objMain.GetCheques(1).Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal(1, CInt(r("Printed"))))
+            Assert.False(File.Exists(Path.Combine(Module1.FilePath, "ErrorLog.txt")))
         End Using
     End Sub
 
@@ -285,6 +309,30 @@ Public Class PaymentEntryTests
             Assert.Equal({200.0, 500.0, 500.0}, rows.Select(Function(r) CDbl(r("Amount"))))
             Assert.Equal(DateTime.Today.AddMonths(2).ToString("yyyyMMdd"), CStr(rows(2)("CheqDate")))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub MultiAddInFrenchReadsTheTotalWithItsDecimalComma()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        language = "fr-FR"
+        Try
+            Using m As New frmMultiAdd With {.sBankvalue = "1", .iNotebook = 1, .cmbcurrency = 1}
+                m.Show()
+                m.txtTotalAmount.Text = "1200,5"
+                m.txtChequecount.Text = "3"
+                m.txtmonthlyInstallment.Text = "200"
+                GetType(frmMultiAdd).GetMethod("txtTotalAmount_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, New KeyEventArgs(Keys.D5)})
+                Assert.Equal(ZALRETRAFrance(1200.5, 1, False, False), m.lblTafaqet.Text)
+                GetType(frmMultiAdd).GetMethod("txtTotalAmount_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, EventArgs.Empty})
+                Assert.Equal({200D, 500.25D, 500.25D}, m.DGVCheuqe.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToDecimal(r.Cells("amount").Value)))
+                ' The amounts are stored as numbers.
+                m.txtBeneficiaryName.Text = "Sami Noor"
+                m.btnOk.PerformClick()
+                Assert.Equal(1200.5, CDbl(objMain.GetDataTable("select sum(Amount) from RegisterCheques").Rows(0)(0)))
+            End Using
+        Finally
+            language = "ar-JO" : Threading.Thread.CurrentThread.CurrentCulture = ci : Threading.Thread.CurrentThread.CurrentUICulture = ci
+        End Try
     End Sub
 
     Private Sub DeleteBook(row As Integer)

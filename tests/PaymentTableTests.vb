@@ -142,6 +142,9 @@ Public Class PaymentTableTests
         AddCheque("2", "Ahmad", "50", "2", #1/11/2026#)
         objMain.UpdateChequesPaymentStatus(AddCheque("3", "Ahmad", "30", "1", #1/12/2026#))
         AddCheque("4", "Sami", "70", "1", #1/13/2026#)
+        objMain.deleteCheque(AddCheque("5", "Omar", "20", "1", #1/14/2026#), "admin")
+        ' A payee whose only cheque is deleted has nothing to report.
+        Assert.Equal(0, objMain.GetChequesbyPayee("Omar", "").Rows.Count)
         Dim r As New frmReportPayCheq
         r.Show()
         r.txtPayee.Text = "Ahmad"

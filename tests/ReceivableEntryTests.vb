@@ -169,9 +169,12 @@ Public Class ReceivableEntryTests
         ' The cheque printed at the page's left edge (the receivable "reverse" setting), as Mono's
         ' preview pages are portrait; the place (8.5 cm in) and the words (2.5 cm in) are drawn there.
         bReverseBeginPrintReceivable = True
+        ' Dates reordered with a separator other than the culture's.
+        bAlignDateReceivable = True : DateSeparatorReceivable = "-"
         Try
             Using frm = EntryFormWithCheque("Mohammad Ahmad", "300")
                 frm.btnPrint.PerformClick()
+                Assert.False(File.Exists(Path.Combine(Module1.FilePath, "ErrorLog.txt")))
                 Assert.Equal(1, CInt(objMain.GetReceivableCheques(1).Rows(0)("Printed")))
                 Assert.True(frm.PanelPrinted.Visible)
                 Dim page As System.Drawing.Bitmap = previewPages(0).Image
@@ -185,7 +188,7 @@ Public Class ReceivableEntryTests
                 Assert.True(inked > 50)
             End Using
         Finally
-            bReverseBeginPrintReceivable = False
+            bReverseBeginPrintReceivable = False : bAlignDateReceivable = False : DateSeparatorReceivable = "/"
         End Try
     End Sub
 
@@ -217,6 +220,30 @@ Public Class ReceivableEntryTests
             Assert.Equal({200.0, 500.0, 500.0}, rows.Select(Function(r) CDbl(r("Amount"))))
             Assert.Equal(DateTime.Today.AddMonths(2).ToString("yyyyMMdd"), CStr(rows(2)("CheqDate")))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub MultiAddInFrenchReadsTheTotalWithItsDecimalComma()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        language = "fr-FR"
+        Try
+            Using m As New frmReceivableMultiAdd With {.sBankvalue = "1", .iNotebook = 1, .cmbcurrency = 1}
+                m.Show()
+                m.txtTotalAmount.Text = "1200,5"
+                m.txtChequecount.Text = "3"
+                m.txtmonthlyInstallment.Text = "200"
+                GetType(frmReceivableMultiAdd).GetMethod("txtTotalAmount_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, New KeyEventArgs(Keys.D5)})
+                Assert.Equal(ZALRETRAFrance(1200.5, 1, False, True), m.lblTafaqet.Text)
+                GetType(frmReceivableMultiAdd).GetMethod("txtTotalAmount_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m.txtTotalAmount, EventArgs.Empty})
+                Assert.Equal({200D, 500.25D, 500.25D}, m.DGVCheuqe.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToDecimal(r.Cells("amount").Value)))
+                ' The amounts are stored as numbers.
+                m.txtBeneficiaryName.Text = "Sami Noor" : m.txtClientName.Text = "Sami Noor"
+                m.btnOk.PerformClick()
+                Assert.Equal(1200.5, CDbl(objMain.GetDataTable("select sum(Amount) from ReceivableCheques").Rows(0)(0)))
+            End Using
+        Finally
+            language = "ar-JO" : Threading.Thread.CurrentThread.CurrentCulture = ci : Threading.Thread.CurrentThread.CurrentUICulture = ci
+        End Try
     End Sub
 
     Private Sub DeleteBook(row As Integer)

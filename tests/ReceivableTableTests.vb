@@ -102,6 +102,8 @@ Public Class ReceivableTableTests
         Assert.Equal(1, objMain.GetReceivableChequesbyClientAndStatus("أحمد", 0).Rows.Count)
         Assert.Equal(1, objMain.GetReceivableChequesbyClientAndStatus("أحمد", 1).Rows.Count)
         Assert.Equal(100.0, CDbl(objMain.GetReceivableChequesbyPayeeAndStatusSum("أحمد", 0).Rows(0)(0)))
+        Assert.Equal(2, objMain.GetReceivableChequesbyClient("أحمد", "").Rows.Count)
+        Assert.Equal(2, objMain.GetReceivableChequesbyValueupdate(0, "أحمد", Day(-10), Day(10), "", "", 0).Rows.Count)
     End Sub
 
     <Fact>

@@ -75,6 +75,11 @@ Public Class VoucherTests
         objMain.insertReceivableCheque("1", 20260105, "", "", "100", "1", "", "", "", 20260101, "", 0, False, "8001", "", "البنك العربي", 1, 1, 20260101, 0, id, 0, "", "Khalid Omar")
         objMain.insertReceivableCheque("1", 20260107, "", "", "50", "1", "", "", "", 20260101, "", 0, False, "8002", "", "البنك العربي", 1, 2, 20260101, 0, id, 0, "", "Khalid Omar")
         objMain.insertReceivableCheque("1", 20260210, "", "", "70", "1", "", "", "", 20260101, "", 0, False, "8003", "", "البنك العربي", 1, 3, 20260101, 0, id, 0, "", "Khalid Omar")
+        ' Deleted cheques are neither summed nor listed.
+        objMain.insertReceivableCheque("1", 20260106, "", "", "999", "1", "", "", "", 20260101, "", 0, False, "8004", "", "البنك العربي", 1, 4, 20260101, 0, id, 0, "", "Khalid Omar")
+        objMain.deleteReceivableCheque(id, "admin")
+        objMain.insertReceivableCheque("1", 20260106, "", "", "40", "1", "", "", "", 20260101, "", 0, False, "8005", "", "البنك العربي", 1, 5, 20260101, 0, id, 0, "", "Nadia Saleh")
+        objMain.deleteReceivableCheque(id, "admin")
 
         Dim m As New frmMonthlyCustomerAnalysisReceivable
         m.iBank = 1 : m.sDate = New Date(2026, 1, 1) : m.eDate = New Date(2026, 6, 30)
@@ -82,6 +87,7 @@ Public Class VoucherTests
         Assert.Equal("Khalid Omar", m.DGVPayCheq.Rows(0).Cells(1).Value)
         Assert.Equal(150.0, CDbl(m.DGVPayCheq.Rows(0).Cells(2).Value))
         Assert.Equal(70.0, CDbl(m.DGVPayCheq.Rows(0).Cells(3).Value))
+        Assert.DoesNotContain("Nadia Saleh", m.DGVPayCheq.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToString(r.Cells(1).Value)))
         m.Close()
 
         Dim w As New frmWeeklyCustomerAnalysisReceivable
@@ -90,6 +96,33 @@ Public Class VoucherTests
         Assert.Equal(100.0, CDbl(w.DGVPayCheq.Rows(0).Cells(2).Value))
         Assert.Equal(50.0, CDbl(w.DGVPayCheq.Rows(0).Cells(4).Value))
         w.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AChequeRowRemovedFromAnEditedVoucherIsDeletedWithIt()
+        FreshDatabase()
+        language = "ar-JO" : CountryValue = 1
+        iDateValidUntil = 7 : bActiveDemo = False : iLicType = 3
+        If frmM Is Nothing Then frmM = New frmMain
+        Dim rid, pid As Integer, id As Long
+        objMain.insertReceivableVouchers(1, 20260110, 1, "", 1, 300, "1", 1, "Rent", 1, 1, rid, "", "-1", "", "Khalid Omar", 2)
+        objMain.insertReceivableCheque("1", 20260210, "", "", "200", "1", "Rent", "", "", 20260110, "", 0, False, "7001", "", "البنك العربي", 1, 1, 20260110, 0, id, 2, "", "Khalid Omar", rid)
+        objMain.insertReceivableCheque("1", 20260310, "", "", "100", "1", "Rent", "", "", 20260110, "", 0, False, "7002", "", "البنك العربي", 1, 2, 20260110, 0, id, 2, "", "Khalid Omar", rid)
+        objMain.insertPaymentVouchers(1, 20260110, 1, "Ahmad Saleh", 1, 300, "1", 1, "Office", 1, 1, pid, "", "", "-1", "")
+        objMain.insertCheque("1", 20260201, "", "Ahmad Saleh", "200", "1", "Office", "", "", 20260110, "", 0, False, "5001", "", "البنك العربي", 1, 1, 20260110, 0, id, pid)
+        objMain.insertCheque("1", 20260301, "", "Ahmad Saleh", "100", "1", "Office", "", "", 20260110, "", 0, False, "5002", "", "البنك العربي", 1, 2, 20260110, 0, id, pid)
+        Dim t = CloseMessagesSoon()
+        For Each f As frmReceivableVouchers In {New frmReceivableVouchers, New frmPaymentVouchers}
+            f.Show()
+            f.btnupdate.PerformClick()
+            f.DGVPayVoucher.Rows.RemoveAt(1)
+            f.txtAmount.Text = "200"
+            f.btnsave.PerformClick()
+            f.Close()
+        Next
+        t.Stop()
+        Assert.Equal(1, objMain.GetReceivableChequesbyVoucher(rid).Rows.Count)
+        Assert.Equal(1, objMain.GetChequesbyVoucher(pid).Rows.Count)
     End Sub
 
     <Fact>
@@ -141,6 +174,10 @@ Public Class VoucherTests
     <Fact>
     Public Sub TheAmountIsWrittenInWordsInTheVoucherCurrency()
         Assert.Contains("ثلاثمائة", ZALRETRA(300, 1, False, True))
+        ' The alternative hundred spelling joins eight as one word too.
+        bMaaaTafqeetReceivable = True
+        Assert.Contains("ثمانمئة", ZALRETRA(800, 1, False, True))
+        bMaaaTafqeetReceivable = False
         Assert.Contains("Three Hundred", ZALRETRAEnglish(300, 1, False, True), StringComparison.OrdinalIgnoreCase)
     End Sub
 End Class

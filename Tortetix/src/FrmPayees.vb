@@ -283,12 +283,12 @@ Public Class FrmPayees
         End Using
     End Sub
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
+        Dim frmWait As New WaitWndFun
         Try
             Using g As New frmImportPayees
                 Dim dgv As New DataGridView
                 dgv = g.sStartForm
                 If Not IsNothing(dgv) Then
-                    Dim frmWait As New WaitWndFun
                     frmWait.Show("جاري التحميل من إكسل .. يرجى الانتظار")
                     For Each dr As DataGridViewRow In dgv.Rows
                         ' Every grid row is inserted as it is, one call each. A cell whose Value is
@@ -309,6 +309,9 @@ Public Class FrmPayees
             End Using
         Catch ex As Exception
             WriteToLog(DateTime.Now.ToString() + vbNewLine + vbNewLine + ex.Message + ex.StackTrace + vbNewLine + "------------------------------" + vbNewLine + vbNewLine)
+        Finally
+            ' A row that fails to insert must not leave the wait window open.
+            frmWait.Close()
         End Try
     End Sub
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click

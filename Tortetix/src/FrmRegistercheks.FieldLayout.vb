@@ -286,7 +286,7 @@ Partial Public Class FrmRegistercheks
                     txtsignaturename2.Location = cLocation
                     txtsignaturename2.ForeColor = fclr
                 Case "txtduedate"
-                    str = txtduedate.Value
+                    str = txtduedate.Value.ToShortDateString.Replace("/", DateSeparator)
                     If bAlignDate Then
                         ' The due date's string form must also split into three parts here.
                         str = str.Split(DateSeparator)(2) & DateSeparator & str.Split(DateSeparator)(1) & DateSeparator & str.Split(DateSeparator)(0)

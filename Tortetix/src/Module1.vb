@@ -721,7 +721,7 @@ Module Module1
             End Select
             ' Only eight needs a different joined form, so the composed string for eight is
             ' swapped for SHMAN_LocalVar, which follows the bMaaaTafqeetLocal spelling.
-            If tn_pl = "ثمانيمائة" Then tn_pl = SHMAN_LocalVar
+            If tn_pl = "ثماني" & SAB3MIA_LocalVar Then tn_pl = SHMAN_LocalVar
             If tn_pl <> "" And ten_pl <> "" Then
                 tn_pl = tn_pl & " و" & ten_pl
             End If

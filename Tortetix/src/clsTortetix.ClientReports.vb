@@ -210,7 +210,7 @@ Partial Public Class clsTortetix
                 sCondOperator = " and "
             End If
             If Not String.IsNullOrEmpty(sConds) Then
-                sConds = " where " & sConds
+                sConds = " where deleted=0 and " & sConds
             Else
                 sConds = " where  deleted=0 "
             End If
@@ -252,8 +252,9 @@ Partial Public Class clsTortetix
                 sCondOperator = " and "
             End If
             If Not String.IsNullOrEmpty(sConds) Then
-                sConds = " where " & sConds
-
+                sConds = " where deleted=0 and " & sConds
+            Else
+                sConds = " where  deleted=0 "
             End If
             sSql = "select  id,ChequeNo ,BankName,ClientName,Amount,substr(CheqDate,1,4) ||'/'|| substr(CheqDate,5,2)||'/'|| substr(CheqDate,7,2) as ChqDate,Checkstatement as ChqDesc" &
                 " from ReceivableCheques " & sConds
@@ -414,7 +415,7 @@ Partial Public Class clsTortetix
                 sCondOperator = " and "
             End If
             If Not String.IsNullOrEmpty(sConds) Then
-                sConds = " where " & sConds
+                sConds = " where deleted=0 and " & sConds
 
             End If
 
@@ -487,7 +488,7 @@ Partial Public Class clsTortetix
             End If
 
             If Not String.IsNullOrEmpty(sConds) Then
-                sConds = " where " & sConds
+                sConds = " where deleted=0 and " & sConds
 
             End If
             Dim Sql As String = "select  distinct ClientName from ReceivableCheques " & sConds
@@ -641,7 +642,7 @@ Partial Public Class clsTortetix
             End If
 
             If Not String.IsNullOrEmpty(sConds) Then
-                sConds = " where " & sConds
+                sConds = " where deleted=0 and " & sConds
             End If
             Dim lang As String = "ar_name"
             If language = "ar-JO" Then

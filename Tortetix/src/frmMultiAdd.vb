@@ -350,10 +350,10 @@ Public Class frmMultiAdd
                     chqNumber += 1
                     sqlNum += 1
 
-                    ' Group separators "," are stripped from the total before parsing. The first
-                    ' instalment goes on its own cheque and the other count − 1 cheques share the
-                    ' rest.
-                    Dim restAmount As Decimal = Decimal.Subtract(Convert.ToDecimal(Me.txtTotalAmount.Text.Replace(",", "")), Convert.ToDecimal(Me.txtmonthlyInstallment.Text))
+                    ' The culture's group separators are stripped from the total before parsing.
+                    ' The first instalment goes on its own cheque and the other count − 1 cheques
+                    ' share the rest.
+                    Dim restAmount As Decimal = Decimal.Subtract(Convert.ToDecimal(Me.txtTotalAmount.Text.Replace(Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")), Convert.ToDecimal(Me.txtmonthlyInstallment.Text))
                     Dim monylestAmo As Decimal = Decimal.Divide(restAmount, (CInt(Me.txtChequecount.Text) - 1))
 
                     Dim pDifrence As Decimal = 0
@@ -638,7 +638,7 @@ Public Class frmMultiAdd
                     ' GetNextRegisterChequesNo is called once per row, so each cheque takes the
                     ' next register number at the moment it is inserted. Today's date goes in as a
                     ' yyyyMMdd integer.
-                    objMain.insertCheque(cmbBankName.SelectedValue, chqDate, Me.txtPlace.Text.Trim, Me.txtBeneficiaryName.Text.Trim, DGVCheuqe.Rows(i).Cells(2).Value, Me.cmbcurrency1.SelectedValue, (txtCheckstatement.Text.Trim), (txtUnderlinecheck.Text.Trim), (txtsignaturename.Text.Trim), CInt(Now.Date.ToString("yyyyMMdd")), "", 0, CkBUnderline.Checked, DGVCheuqe.Rows(i).Cells(1).Value, "", cmbBankName.Text, iNotebook, objMain.GetNextRegisterChequesNo(iNotebook), CInt(Now.Date.ToString("yyyyMMdd")), 0, chqNo, 0)
+                    objMain.insertCheque(cmbBankName.SelectedValue, chqDate, Me.txtPlace.Text.Trim, Me.txtBeneficiaryName.Text.Trim, Convert.ToDecimal(DGVCheuqe.Rows(i).Cells(2).Value).ToString(CultureInfo.InvariantCulture), Me.cmbcurrency1.SelectedValue, (txtCheckstatement.Text.Trim), (txtUnderlinecheck.Text.Trim), (txtsignaturename.Text.Trim), CInt(Now.Date.ToString("yyyyMMdd")), "", 0, CkBUnderline.Checked, DGVCheuqe.Rows(i).Cells(1).Value, "", cmbBankName.Text, iNotebook, objMain.GetNextRegisterChequesNo(iNotebook), CInt(Now.Date.ToString("yyyyMMdd")), 0, chqNo, 0)
                 Next
                 objMain.UpdateConfigDefualtByKey("MultiAddBank", cmbBankName.SelectedValue)
                 Using frmMessage As New frmMessage
@@ -692,7 +692,8 @@ Public Class frmMultiAdd
 
     ''' <summary>
     ''' Shows the total in words as the user types. A trailing "." is dropped first so an unfinished
-    ''' decimal like "12." still parses. The French wording parses with en-US rules.
+    ''' decimal like "12." still parses. The French wording parses with the thread culture, whose
+    ''' decimal separator the box takes.
     ''' </summary>
     Private Sub txtTotalAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles txtTotalAmount.KeyUp
         Try
@@ -712,7 +713,7 @@ Public Class frmMultiAdd
                 ElseIf language = "en-GB" Then
                     strr = Module1.ZALRETRAEnglish(CDbl(ss), CInt(cmbcurrency1.SelectedValue), False, False)
                 Else
-                    strr = Module1.ZALRETRAFrance(Double.Parse(ss, New Globalization.CultureInfo("en-US")), CInt(cmbcurrency1.SelectedValue), False, False)
+                    strr = Module1.ZALRETRAFrance(Double.Parse(ss), CInt(cmbcurrency1.SelectedValue), False, False)
                 End If
 
                 Me.lblTafaqet.Text = strr

@@ -314,6 +314,10 @@ Public Class frmPaymentVouchers
                                         txtAmount.Text.Trim, cmbCurrency.SelectedValue, iChequeType, txtDesc.Text.Trim, iNotebookID, lblCounter.Text, lblid.Text, txtLegalInfo.Text.Trim, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text)
 
                 If rbChq.Checked Then
+                    ' A cheque of this voucher whose row was removed from the grid is deleted.
+                    For Each r As DataRow In objMain.GetChequesbyVoucher(lblid.Text).Rows
+                        If Not DGVPayVoucher.Rows.Cast(Of DataGridViewRow).Any(Function(g) CStr(g.Cells("chqno").Value) = CStr(r("ChequeNo"))) Then objMain.deleteCheque(r("id"), sUserID)
+                    Next
                     For Each item As DataGridViewRow In DGVPayVoucher.Rows
                         Dim dtCheque As New DataTable()
                         If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).Value) Then

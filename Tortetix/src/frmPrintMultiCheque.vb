@@ -804,8 +804,9 @@ Public Class frmPrintMultiCheque
                     txtsignaturename2.Location = location
                 Case "txtduedate"
 
-                    ' CStr of a Date uses the current culture's date format before any reordering.
-                    str = CStr(txtduedate.Value)
+                    ' As for txtdate, the short date follows the current culture and every "/"
+                    ' becomes DateSeparatorLocal before any reordering.
+                    str = txtduedate.Value.ToShortDateString().Replace("/", DateSeparatorLocal)
                     If bAlignDateLocal Then
                         str = str.Split(DateSeparatorLocal)(2) & DateSeparatorLocal & str.Split(DateSeparatorLocal)(1) & DateSeparatorLocal & str.Split(DateSeparatorLocal)(0)
                     End If

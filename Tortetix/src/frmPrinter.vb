@@ -134,8 +134,9 @@ Partial Public Class frmPrinter
                 ps = PaperKind.A4
 
                 ' Paper sizes are looked up on the printer PrintDocument1 targets at this point,
-                ' not on the one chosen in the combo box. If no size has the stored name, A4 is
-                ' kept.
+                ' not on the one chosen in the combo box. The size with the stored name is used
+                ' itself, as a custom form has no kind of its own. If no size has that name, A4
+                ' is kept.
                 If Not sPaperSize = "" Then
 
 
@@ -147,7 +148,7 @@ Partial Public Class frmPrinter
                         End If
                     Next
 
-                    PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes().Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = ps).FirstOrDefault
+                    PrintDocument1.DefaultPageSettings.PaperSize = If(i9 < PrintDocument1.PrinterSettings.PaperSizes.Count, PrintDocument1.PrinterSettings.PaperSizes.Item(i9), PrintDocument1.PrinterSettings.PaperSizes().Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = ps).FirstOrDefault)
                 Else
                     PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes().Cast(Of System.Drawing.Printing.PaperSize).Where(Function(s) s.RawKind = 9).FirstOrDefault
                 End If
@@ -807,9 +808,10 @@ Partial Public Class frmPrinter
                     txtsignaturename2.TextAlign = dr("Alignment")
                     txtsignaturename2.Location = p
                 Case "txtduedate"
-                    ' Assigning the DateTime gives its current-culture text. txtduedate2 receives
-                    ' it before the reordering and spacing below, which change only str.
-                    str = txtduedate.Value
+                    ' As for txtdate, the short date follows the current culture and every "/"
+                    ' becomes DateSeparatorLocal. txtduedate2 receives it before the reordering
+                    ' and spacing below, which change only str.
+                    str = txtduedate.Value.ToShortDateString.Replace("/", DateSeparatorLocal)
                     txtduedate2.Text = str
 
                     txtduedate2.Width = dr("width")

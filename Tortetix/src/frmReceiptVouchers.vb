@@ -713,6 +713,10 @@ Public Class frmReceiptVouchers
                 txtDesc.Text.Trim, id, CInt(lblCounter.Text), lblid.Text, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text)
 
                 If rbChq.Checked Then
+                    ' A cheque of this voucher whose row was removed from the grid is deleted.
+                    For Each r As DataRow In objMain.GetPayablebyVoucher(lblid.Text).Rows
+                        If Not DGVPayVoucher.Rows.Cast(Of DataGridViewRow).Any(Function(g) CStr(g.Cells("chqno").Value) = CStr(r("ChqNo"))) Then objMain.deletePayableCheque(r("id"))
+                    Next
 
                     ' On update, a cheque number already on record is updated using its stored
                     ' idno and id; any other complete row is inserted as a new cheque.

@@ -316,9 +316,9 @@ Partial Public Class frmReceivableCheques
                     txtsignaturename2.ForeColor = TextColor1
 
                 Case "txtduedate"
-                    ' Unlike txtdate, this uses the default string conversion of Value. There is
-                    ' no "/" replacement and no numeral translation.
-                    str = txtduedate.Value
+                    ' As for txtdate, the short date has every "/" swapped for
+                    ' DateSeparatorReceivable. There is no numeral translation.
+                    str = txtduedate.Value.ToShortDateString.Replace("/", DateSeparatorReceivable)
                     If bAlignDateReceivable = True Then
                         str = str.Split(DateSeparatorReceivable)(2) & DateSeparatorReceivable & str.Split(DateSeparatorReceivable)(1) & DateSeparatorReceivable & str.Split(DateSeparatorReceivable)(0)
                     End If

@@ -348,7 +348,7 @@ Public Class frmReceivableMultiAdd
                         End If
                         noChq += 1
                         ser += 1
-                        Dim l As Decimal = (Convert.ToDecimal(txtTotalAmount.Text.Replace(",", "")) - Convert.ToDecimal(txtmonthlyInstallment.Text))
+                        Dim l As Decimal = (Convert.ToDecimal(txtTotalAmount.Text.Replace(NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")) - Convert.ToDecimal(txtmonthlyInstallment.Text))
 
 
                         ' A count of 1 divides by zero here. The catch logs it, and dtChq then
@@ -614,7 +614,7 @@ Public Class frmReceivableMultiAdd
 
                     Dim iChequeID As Integer
                     objMain.insertReceivableCheque(CStr(cmbBankName.SelectedValue), CInt(DuCheckDate), txtPlace.Text.Trim, _
-                                  txtBeneficiaryName.Text.Trim, CStr(DGVCheuqe.Rows(i).Cells(2).Value), CStr(cmbcurrency1.SelectedValue), _
+                                  txtBeneficiaryName.Text.Trim, Convert.ToDecimal(DGVCheuqe.Rows(i).Cells(2).Value).ToString(CultureInfo.InvariantCulture), CStr(cmbcurrency1.SelectedValue), _
                                  txtCheckstatement.Text.Trim, txtUnderlinecheck.Text.Trim, txtsignaturename.Text.Trim, CInt(Now.Date.ToString("yyyyMMdd")), "", _
                                   0, CkBUnderline.Checked, CStr(DGVCheuqe.Rows(i).Cells(1).Value), "", cmbBankName.Text, iNotebook, _
                                   CInt(objMain.GetNextReceivableChequesNo(iNotebook)), CInt(Now.Date.ToString("yyyyMMdd")), 0, iChequeID, CInt(cmbkeeping.SelectedValue), cmbkeeping.Text.Trim, txtClientName.Text.Trim, 0)
@@ -689,9 +689,9 @@ Public Class frmReceivableMultiAdd
                     s = ZALRETRAEnglish(CDbl(num), cmbcurrency1.SelectedValue, False, True)
                 Else
 
-                    ' This branch parses with en-US rules, so '.' is the decimal point whatever
-                    ' the thread culture.
-                    s = ZALRETRAFrance(Double.Parse(num, New CultureInfo("en-US")), cmbcurrency1.SelectedValue, False, True)
+                    ' The total is typed with the culture's decimal separator, so it is parsed
+                    ' with the thread culture.
+                    s = ZALRETRAFrance(Double.Parse(num), cmbcurrency1.SelectedValue, False, True)
                 End If
 
 

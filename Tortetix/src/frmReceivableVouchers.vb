@@ -833,6 +833,10 @@ Public Class frmReceivableVouchers
                                         txtAmount.Text.Trim, cmbCurrency.SelectedValue, iChequeType, txtDesc.Text.Trim, iNotebookID, lblCounter.Text, lblid.Text, txtTransferNo.Text.Trim, cmbBank.SelectedValue, cmbBank.Text, txtClientName.Text.Trim, cmbkeeping.SelectedValue)
 
                 If rbChq.Checked Then
+                    ' A cheque of this voucher whose row was removed from the grid is deleted.
+                    For Each r As DataRow In objMain.GetReceivableChequesbyVoucher(lblid.Text).Rows
+                        If Not DGVPayVoucher.Rows.Cast(Of DataGridViewRow).Any(Function(g) CStr(g.Cells("chqno").Value) = CStr(r("ChequeNo"))) Then objMain.deleteReceivableCheque(r("id"), sUserID)
+                    Next
                     For Each item As DataGridViewRow In DGVPayVoucher.Rows
                         Dim dtCheque As New DataTable()
                         If Not String.IsNullOrEmpty(item.Cells(0).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(1).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(2).Value) AndAlso Not String.IsNullOrEmpty(item.Cells(3).Value) Then
