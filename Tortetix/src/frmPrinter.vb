@@ -134,16 +134,15 @@ Partial Public Class frmPrinter
                 ps = PaperKind.A4
 
                 ' Paper sizes are looked up on the printer PrintDocument1 targets at this point,
-                ' not on the one chosen in the combo box. The size with the stored name is used
-                ' itself, as a custom form has no kind of its own. If no size has that name, A4
-                ' is kept.
+                ' not on the one chosen in the combo box. The loop stops i9 at the size with the
+                ' stored name, which is used itself, as a custom form has no kind of its own. If
+                ' no size has that name, A4 is kept.
                 If Not sPaperSize = "" Then
 
 
                     Dim i9 As Integer
                     For i9 = 0 To PrintDocument1.PrinterSettings.PaperSizes.Count - 1
                         If PrintDocument1.PrinterSettings.PaperSizes.Item(i9).PaperName = sPaperSize Then
-                            ps = PrintDocument1.PrinterSettings.PaperSizes.Item(i9).Kind
                             Exit For
                         End If
                     Next
